@@ -1,0 +1,1 @@
+Public Delegate Sub AuthenticationSelectedEventHandler(ByVal sender As Object, ByVal e As AuthenticationSelectedEventArgs)

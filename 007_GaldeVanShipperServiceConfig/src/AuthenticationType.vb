@@ -1,0 +1,4 @@
+Public Enum AuthenticationType
+    User
+    ASPNET
+End Enum

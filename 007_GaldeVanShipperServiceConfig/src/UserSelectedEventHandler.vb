@@ -1,0 +1,1 @@
+Public Delegate Sub UserSelectedEventHandler(ByVal sender As Object, ByVal e As UserSelectedEventArgs)

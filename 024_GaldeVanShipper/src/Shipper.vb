@@ -1,0 +1,30 @@
+Imports System.ComponentModel
+Imports GaldeVan.Licensing
+
+<LicenseProvider(GetType(Licensing.ExtendedLicenseProvider))> _
+Public Class Shipper
+	Implements IDisposable
+
+	Private Shared _license As System.ComponentModel.License
+	Public Sub New()
+		MyBase.New()
+		_license = LicenseManager.Validate(GetType(Shipper), Me)
+	End Sub
+
+	Public Shared ReadOnly Property License() As ExtendedLicense
+		Get
+			If _license Is Nothing Then
+				Return Nothing
+			Else
+				Return DirectCast(_license, ExtendedLicense)
+			End If
+		End Get
+	End Property
+
+	Public Sub Dispose() Implements IDisposable.Dispose
+		If Not _license Is Nothing Then
+			_license.Dispose()
+			_license = Nothing
+		End If
+	End Sub
+End Class

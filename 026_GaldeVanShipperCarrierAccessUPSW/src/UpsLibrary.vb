@@ -1,0 +1,440 @@
+Imports System.IO
+Imports System.Runtime.InteropServices
+Imports System.Text
+Imports GaldeVan.Shipper.DataAccess
+
+''' <summary>
+''' Reads WorldShip INI files through the Win32 profile API and manages the mapping files under the
+''' WorldShip net path. Failures are reported as CarrierException tagged with the caller's guid.
+''' </summary>
+Public Class UPSLibrary
+	
+#Region "Public Enumerations"
+	
+	Public Enum UPSApplicationType
+		LANAdministratorPC = 0
+		RemotePC = 1
+		StandalonePC = 2
+	End Enum
+	
+#End Region
+	
+#Region "Private Declarations"
+	
+	''' <summary>
+	''' Copies the value into the buffer and returns lpDefault when the section, the key or the file
+	''' is missing. Values longer than nSize are truncated.
+	''' </summary>
+	<DllImport("kernel32.dll", EntryPoint:="GetPrivateProfileString", SetLastError:=True)> _
+	Private Shared Function GetPrivateProfileString(lpAppName As String, lpKeyName As String, lpDefault As String, lpReturnedString As StringBuilder, nSize As Integer, lpFileName As String) As Integer
+	End Function
+
+	''' <summary>
+	''' Each name is both an embedded resource name, after the namespace prefix, and a file name in
+	''' ImpExp\Shipment.
+	''' </summary>
+	Private Shared MappingFiles() As String = { _
+		"From Shipper.dat", _
+		"To Shipper.dat" _
+	}
+	
+	''' <summary>
+	''' These files are only ever deleted, never installed.
+	''' </summary>
+	Private Shared OldMappingFiles() As String = { _
+		"From Shipper by Key.dat", _
+		"From Shipper by Order.dat" _
+	}
+	
+#End Region
+
+#Region "Public Methods"
+
+	''' <summary>
+	''' The auto-export map is used first. The end-of-day export map is read only when auto export
+	''' is off or its map path is empty. Returns empty when no export is configured, and throws when
+	''' a configured file does not exist.
+	''' </summary>
+	Public Shared Function GetExportMapping(guid As String) As String
+
+		Dim on_off, path As StringBuilder
+		on_off = New StringBuilder(1000)
+		path = New StringBuilder(1000)
+		
+		GetPrivateProfileString("Database", "enableAutoExport", "0", on_off, 1000, GetShipMainIniPath(guid))
+		If on_off.ToString = "1" Then
+			GetPrivateProfileString("Database", "autoExportMap", String.Empty, path, 1000, GetShipMainIniPath(guid))
+		End If
+		If path.ToString = String.Empty Then
+			GetPrivateProfileString("Database", "enableEODExport", "0", on_off, 1000, GetShipMainIniPath(guid))
+			If on_off.ToString = "1" Then
+				GetPrivateProfileString("Database", "activeExportMap", String.Empty, path, 1000, GetShipMainIniPath(guid))
+			End If
+		End If
+
+		If path.ToString = String.Empty Then
+			Return String.Empty
+
+		Else
+			If File.Exists(path.ToString) Then
+				Return path.ToString
+			Else
+				Throw New System.IO.FileNotFoundException( _
+					String.Format( _
+						"Export mapping file ""{0}"" is missing.", _
+						path.ToString _
+					) _
+				)
+			End If
+		End If
+		
+	End Function
+	
+	''' <summary>
+	''' Read from the user INI rather than the main INI. Only a keyed import map counts, and empty
+	''' means no import is configured.
+	''' </summary>
+	Public Shared Function GetImportMapping(guid As String) As String
+		Dim imex_ini_path As String = GetShipUserIniPath(guid)
+		Dim on_off, path As StringBuilder
+		on_off = New StringBuilder(1000)
+		path = New StringBuilder(1000)
+				
+		GetPrivateProfileString("Database", "enableKeyedImport", "0", on_off, 1000, imex_ini_path)
+		If on_off.ToString = "1" Then
+			GetPrivateProfileString("Database", "activeImportMap", String.Empty, path, 1000, imex_ini_path)
+		End If
+				
+		If path.ToString = String.Empty Then
+			Return String.Empty
+		Else
+			If File.Exists(path.ToString) Then
+				Return path.ToString
+			Else
+				Throw New System.IO.FileNotFoundException( _
+					String.Format( _
+						"Import mapping file ""{0}"" is missing.", _
+						path.ToString _
+					) _
+				)
+			End If
+		End If
+		
+	End Function
+	
+	''' <summary>
+	''' Only the first word is compared, ignoring case. For example, "LAN Administrator PC" gives
+	''' "lan". A missing key defaults to "Standalone PC", and any other first word throws.
+	''' </summary>
+	Public Shared Function GetUPSApplicationType(guid As String) As UPSApplicationType
+		Dim wsOptions As New StringBuilder(500)
+		GetPrivateProfileString( _
+			"Configuration", _
+			"ApplicationType", _
+			"Standalone PC", _
+			wsOptions, _
+			wsOptions.Capacity, _
+			UPSLibrary.GetShipUserIniPath(guid) _
+		)
+		
+		Dim strArray As String() = wsOptions.ToString.Split(" "c)
+		Dim appType As String = strArray(0).ToLower
+		If appType = "lan" Then Return UPSApplicationType.LANAdministratorPC
+		If appType = "remote" Then Return UPSApplicationType.RemotePC
+		If appType = "standalone" Then Return UPSApplicationType.StandalonePC
+		
+		Throw New CarrierException(guid, String.Format("UPS WorldShip® must be installed before you can enable the interface. [Unknown UPS configuration detected: {0}.]", wsOptions.ToString))
+	End Function
+	
+	''' <summary>
+	''' NetPath is read from the [Config] section. An empty or missing value throws.
+	''' </summary>
+	Public Shared Function GetUPSNetPath(guid As String) As String
+		
+		Dim buffer As New StringBuilder(1000)
+		GetPrivateProfileString( _
+			"Config", _
+			"NetPath", _
+			"", _
+			buffer, _
+			buffer.Capacity, _
+			UPSLibrary.GetUpsWorldShipIniPath(guid) _
+		)
+		If buffer.ToString = String.Empty Then
+			Throw New CarrierException(guid, "UPS WorldShip® must be installed before you can enable the interface. [UPS WorldShip® net path not found.]")
+		Else
+			Return buffer.ToString
+		End If
+		
+	End Function
+	
+	''' <summary>
+	''' Path is read from the [Config] section. An empty or missing value throws.
+	''' </summary>
+	Public Shared Function GetUPSPath(guid As String) As String
+		
+		Dim buffer As New StringBuilder(1000)
+		GetPrivateProfileString( _
+			"Config", _
+			"Path", _
+			"", _
+			buffer, _
+			buffer.Capacity, _
+			UPSLibrary.GetUpsWorldShipIniPath(guid) _
+		)
+		If buffer.ToString = String.Empty Then
+			Throw New CarrierException(guid, "UPS WorldShip® must be installed before you can enable the interface. [UPS WorldShip® path not found.]")
+		Else
+			Return buffer.ToString
+		End If
+		
+	End Function
+	
+	''' <summary>
+	''' Makes sure the mapping directory exists, then writes each mapping file from its resource
+	''' only when the text differs from the file on disk. Matching files are left untouched.
+	''' </summary>
+	Public Shared Sub InstallMappingFiles(guid As String)
+		
+		Dim mdir As String = System.IO.Path.Combine( _
+			System.IO.Path.Combine( _
+				UPSLibrary.GetUPSNetPath(guid), _
+				"ImpExp" _
+			), _
+			"Shipment" _
+		)
+		
+		Dim mappingFile As String = String.Empty
+		Try
+			If Not (System.IO.Directory.Exists(mdir)) Then
+				System.IO.Directory.CreateDirectory(mdir)
+			End If
+		Catch ex As Exception
+			Throw New CarrierException( _
+				guid, _
+				"Could not create UPS WorldShip import/export mapping directory." _
+			)
+		End Try
+		
+		Dim e As String
+		Dim p As String
+		Dim x As String
+		Dim r As System.IO.StreamReader = Nothing
+		Dim s As System.IO.Stream
+		Dim m As System.IO.StreamReader = Nothing
+		Dim f As System.IO.FileStream
+		Try
+			For Each e In MappingFiles
+
+				mappingFile = System.IO.Path.Combine(mdir, e)
+				p = String.Empty
+				' A missing file leaves p empty, so a non-empty resource will differ and be
+				' written.
+				If File.Exists(mappingFile) Then
+					f = File.OpenRead(mappingFile)
+					Try
+						If f IsNot Nothing Then
+							r = New System.IO.StreamReader(f)
+							p = r.ReadToEnd
+						End If
+					Finally
+						If r IsNot Nothing Then
+							r.Close()
+							r = Nothing
+						End If
+						If f IsNot Nothing Then
+							f.Close()
+							f = Nothing
+						End If
+					End Try
+				End If
+			
+				x = String.Empty
+				s = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream( _
+					"GaldeVan.Shipper.CarrierAccess.UPSWorldShip." & e _
+				)
+				Try
+					If s IsNot Nothing Then
+						m = New System.IO.StreamReader(s)
+					End If
+					x = m.ReadToEnd
+				
+					If x <> p Then
+						CustomInstallerLibrary.CreateFile(s, mappingFile, Nothing)
+						If Not File.Exists(mappingFile) _
+							Then Throw New IO.IOException("Could not create mapping file.")
+					End If
+				
+				Finally
+					If m IsNot Nothing Then
+						m.Close()
+						m = Nothing
+					End If
+					If s IsNot Nothing Then
+						s.Close()
+						s = Nothing
+					End If
+				End Try
+			Next
+		Catch ex As Exception
+			' mappingFile holds the file being processed, so the message names the one that
+			' failed.
+			Throw New CarrierException(guid, String.Format( _
+				"An error occurred while creating the mapping file '{0}'. [{1}]", _
+				mappingFile, _
+				ex.Message _
+			), ex)
+		End Try
+		
+	End Sub
+		
+	''' <summary>
+	''' The wstd-prefixed name is preferred over the plain one. Both are looked up in the net path,
+	''' while the user INI is looked up in the program path.
+	''' </summary>
+	Public Shared Function GetShipMainIniPath(guid As String) As String
+	
+		Dim basename As String = "wstdSHIPMAIN.INI"
+		Dim path As String = System.IO.Path.Combine(UPSLibrary.GetUPSNetPath(guid), basename)
+		
+		If Not File.Exists(path) Then
+		
+			basename = "SHIPMAIN.INI"
+			path = System.IO.Path.Combine(UPSLibrary.GetUPSNetPath(guid), basename)
+			If Not File.Exists(path) Then
+				Throw New CarrierException(guid, "UPS WorldShip® must be installed before you can enable the interface. [SHIPMAIN.INI and wstdSHIPMAIN.INI do not exist.]")
+			End If
+		
+		End If
+
+		Return path
+		
+	End Function
+
+	''' <summary>
+	''' WORLDSHIPTD.EXE is preferred over SHIPUPS.EXE. A product major version below 7 is rejected.
+	''' </summary>
+	Public Shared Function GetShipUpsVersion(guid As String) As String
+	
+		Dim parentdir As String = UPSLibrary.GetUPSPath(guid)
+		Dim exeName As String = "WORLDSHIPTD.EXE"
+		Dim path As String = System.IO.Path.Combine(parentdir, exeName)
+		
+		If Not File.Exists(path) Then
+		
+			exeName = "SHIPUPS.EXE"
+			path = System.IO.Path.Combine(parentdir, exeName)
+			If Not File.Exists(path) Then
+				Throw New CarrierException(guid, "UPS WorldShip® must be installed before you can enable the interface. [ShipUps.exe and WorldShipTD.exe do not exist.]")
+			End If
+		
+		End If
+		
+		Dim f As FileVersionInfo
+		Try
+			f = FileVersionInfo.GetVersionInfo(path)
+		Catch ex As Exception
+			Throw New CarrierException(guid, String.Format( _
+				"UPS WorldShip® must be installed before you can enable the interface. [Can not read file version information from {0}.]", _
+				exeName _
+			))
+		End Try
+
+		If f.ProductMajorPart < 7 Then
+			Throw New CarrierException(guid, String.Format( _
+				"UPS WorldShip® version 7 or higher must be installed before you can enable the interface. Please install UPS WorldShip® version 7 or higher. [Found version {0}.]", _
+				f.ProductVersion.Replace(","c, "."c) _
+			))
+		End If
+		Return f.ProductVersion.Replace(","c, "."c)
+
+	End Function
+			
+	Public Shared Function GetShipUserIniPath(guid As String) As String
+	
+		Dim basename As String = "wstdSHIPUSER.INI"
+		Dim path As String = System.IO.Path.Combine(UPSLibrary.GetUPSPath(guid), basename)
+	
+		If Not File.Exists(path) Then
+			
+			basename = "SHIPUSER.INI"
+			path = System.IO.Path.Combine(UPSLibrary.GetUPSPath(guid), basename)
+			If Not File.Exists(path) Then
+				Throw New CarrierException(guid, "UPS WorldShip® must be installed before you can enable the interface. [SHIPUSER.INI and wstdSHIPUSER.INI do not exist.]")
+			End If
+			
+		End If
+		
+		Return path
+		
+	End Function
+	
+	Public Shared Function GetUpsWorldShipIniPath(guid As String) As String
+	
+		Dim basename As String = "wstdUPSWSHIP.INI"
+		Dim path As String = System.IO.Path.Combine( _
+			System.Environment.GetEnvironmentVariable("WINDIR"), basename _
+		)
+		
+		If Not File.Exists(path) Then
+			
+			basename = "UPSWSHIP.INI"
+			path = System.IO.Path.Combine( _
+				System.Environment.GetEnvironmentVariable("WINDIR"), basename _
+			)
+			If Not File.Exists(path) Then
+				Throw New CarrierException(guid, "UPS WorldShip® must be installed before you can enable the interface. [UPSWSHIP.INI and wstdUPSWSHIP.INI do not exist.]")
+			End If
+			
+		End If
+			
+		' Only the file name is returned. The profile API resolves a bare file name in the Windows
+		' directory, which is where both names were checked.
+		Return basename
+		
+	End Function
+
+	''' <summary>
+	''' Deletes the current and the old mapping files, skipping any that are missing. The first
+	''' failure stops the loop and names that file.
+	''' </summary>
+	Public Shared Sub UninstallMappingFiles(guid As String)
+		
+		Dim mdir As String = System.IO.Path.Combine( _
+			System.IO.Path.Combine( _
+				UPSLibrary.GetUPSNetPath(guid), _
+				"ImpExp" _
+			), _
+			"Shipment" _
+		)
+		
+		Dim mappingFile As String = String.Empty
+		
+		Try
+			Dim o As String
+			Dim p As String
+			For Each o In MappingFiles
+				mappingFile = System.IO.Path.Combine(mdir, o)
+				If File.Exists(mappingFile) Then
+					System.IO.File.Delete(mappingFile)
+				End If
+			Next
+			For Each p In OldMappingFiles
+				mappingFile = System.IO.Path.Combine(mdir, p)
+				If File.Exists(mappingFile) Then
+					System.IO.File.Delete(mappingFile)
+				End If
+			Next
+		Catch ex As Exception
+			Throw New CarrierException(guid, String.Format( _
+				"An error occurred while removing the mapping file '{0}'. [{1}]", _
+				mappingFile, _
+				ex.Message _
+			), ex)
+		End Try
+		
+	End Sub
+		
+#End Region
+	
+End Class

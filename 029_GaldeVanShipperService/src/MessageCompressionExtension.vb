@@ -1,0 +1,155 @@
+Imports System.Web.Services.Protocols
+Imports System.IO
+Imports System.Text
+Imports System.Xml
+Imports System.Configuration
+Imports Xceed.Compression
+
+'SoapExtension to compress/decompress messages (compress, then Base64)
+Public Class MessageCompressionExtension
+    Inherits XmlSoapExtension
+
+    ''' <summary>
+    ''' Element names come from the setting as a comma-separated list. The returned string is handed
+    ''' to Initialize.
+    ''' </summary>
+    Public Overrides Function GetInitializer(ByVal serviceType As Type) As Object
+
+        Dim messages As String = ConfigurationSettings.AppSettings("MessageCompressionExtension.Messages")
+        Return messages
+
+    End Function
+
+    Public Overrides Sub Initialize(ByVal initializer As Object)
+
+        ' A missing setting reaches here as Nothing and throws, so the key must exist. An empty
+        ' value is allowed and leaves _messages unchanged.
+        If initializer Is Nothing Then Throw New ArgumentNullException("initializer")
+        If CType(initializer,String) <> String.Empty Then
+            ' Names are not trimmed: "A, B" yields " B", which never matches an element named B.
+            _messages = CType(initializer,String).Split(","c)
+        End If
+
+        Xceed.Compression.Licenser.LicenseKey = "XXXXX-XXXXX-XXXXX-XXXX"
+
+    End Sub
+
+    Public Overrides Sub ProcessMessage(ByVal message As SoapMessage)
+
+        ' Only BeforeDeserialize and AfterDeserialize do work. The two serialize stages pass
+        ' through, and any other stage throws.
+        Select Case message.Stage
+
+            Case SoapMessageStage.AfterDeserialize
+
+                DecompressMessage(message)
+
+            Case SoapMessageStage.AfterSerialize
+
+            Case SoapMessageStage.BeforeDeserialize
+
+                CompressMessage(message)
+
+            Case SoapMessageStage.BeforeSerialize
+
+            Case Else
+
+                Throw New ArgumentException("Invalid stage in ProcessMessage.","message")
+
+        End Select
+
+    End Sub
+
+    Private Sub CompressMessage(ByVal message As SoapMessage)
+
+        ' Both streams are rewound before use, but only when they can seek.
+        If _oldstream.CanSeek Then _oldstream.Seek(0,SeekOrigin.Begin)
+        If _newstream.CanSeek Then _newstream.Seek(0,SeekOrigin.Begin)
+
+        Dim reader As XmlTextReader = New XmlTextReader(_newstream)
+        ' Only significant whitespace is kept, so formatting between elements is dropped. A
+        ' Nothing resolver stops external DTDs and entities from being fetched.
+        reader.WhitespaceHandling = WhitespaceHandling.Significant
+        reader.XmlResolver = Nothing
+        Dim writer As XmlTextWriter = New XmlTextWriter(_oldstream, GetResponseEncoding())
+        writer.Formatting = Formatting.None
+
+        Do While reader.Read()
+
+            ' Elements match by local name alone, in any namespace.
+            If reader.NodeType = XmlNodeType.Element AndAlso _
+               Array.IndexOf(_messages,reader.LocalName) > -1 Then
+
+                writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+
+                ' ReadInnerXml leaves the reader on the node after the end tag. That node is
+                ' copied at once, because the loop's Read would otherwise skip it.
+                Dim innerxml As String = reader.ReadInnerXml()
+                Dim bytearray As Byte() = Encoding.UTF8.GetBytes(innerxml)
+                ' The bytes are UTF-8 inner XML, Deflated64 compressed and then Base64 encoded.
+                ' DecompressMessage must use the same method.
+                Dim bytearray2 As Byte() = Xceed.Compression.QuickCompression.Compress(bytearray, Xceed.Compression.CompressionMethod.Deflated64, Xceed.Compression.CompressionLevel.Normal)
+                Dim stringrep As String = Convert.ToBase64String(bytearray2)
+
+                writer.WriteString(stringrep)
+                writer.WriteFullEndElement()
+
+                WriteShallowNode(reader,writer)
+
+            Else
+                WriteShallowNode(reader,writer)
+            End If
+
+        Loop
+
+        writer.Flush()
+
+        ' The output is rewound so the next reader starts at its beginning.
+        If _oldstream.CanSeek Then _oldstream.Seek(0,SeekOrigin.Begin)
+
+    End Sub
+
+    Private Sub DecompressMessage(ByVal message As SoapMessage)
+
+        If _oldstream.CanSeek Then _oldstream.Seek(0, SeekOrigin.Begin)
+        If _newstream.CanSeek Then _newstream.Seek(0, SeekOrigin.Begin)
+
+        Dim reader As XmlTextReader = New XmlTextReader(_oldstream)
+        reader.WhitespaceHandling = WhitespaceHandling.Significant
+        reader.XmlResolver = Nothing
+        Dim writer As XmlTextWriter = New XmlTextWriter(_newstream, GetRequestEncoding())
+        writer.Formatting = Formatting.None
+
+        Do While reader.Read()
+
+            If reader.NodeType = XmlNodeType.Element AndAlso _
+               Array.IndexOf(_messages, reader.LocalName) > -1 Then
+
+                writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+
+                ' ReadString leaves the reader on the end tag, so the WriteShallowNode call below
+                ' writes the closing element.
+                Dim innertext As String = reader.ReadString()
+                Dim bytearray As Byte() = Convert.FromBase64String(innertext)
+                Dim bytearray2 As Byte() = Xceed.Compression.QuickCompression.Decompress(bytearray, Xceed.Compression.CompressionMethod.Deflated64)
+                Dim stringrep As String = Encoding.UTF8.GetString(bytearray2)
+                
+                ' WriteRaw puts the decompressed XML in without escaping, which restores the child
+                ' markup.
+                writer.WriteRaw(stringrep)
+
+                WriteShallowNode(reader,writer)
+
+            Else
+                WriteShallowNode(reader,writer)
+            End If
+
+        Loop
+
+        writer.Flush()
+
+        If _newstream.CanSeek Then _newstream.Seek(0, SeekOrigin.Begin)
+
+    End Sub
+
+End Class
