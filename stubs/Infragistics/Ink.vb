@@ -1,8 +1,13 @@
-' Stand-in for Infragistics.Win.Ink: the tablet ink provider. This machine has no ink recognition.
+' Stand-in for Infragistics.Win.Ink: the tablet ink provider. This machine has no ink recognition, so no ink button
+' is ever shown; the settings are kept as given.
 Namespace Infragistics.Win.Ink
 
     Public Class UltraInkProvider
         Inherits System.ComponentModel.Component
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public ContainingControl As ContainerControl
+        Public ShowInkButton As Infragistics.Win.ShowInkButton
 
         Public Sub New()
         End Sub
@@ -16,6 +21,12 @@ Namespace Infragistics.Win.Ink
                 Return False
             End Get
         End Property
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
     End Class
 
