@@ -36,6 +36,19 @@ Public Interface IStringList
     Sub Insert(ByVal index As Integer, ByVal value As String)
     Sub Remove(ByVal value As String)
     Sub RemoveAt(ByVal index As Integer)
+    ReadOnly Property IsUnique() As Boolean
+    Default Property Item(ByVal index As Integer) As String
+    Function BinarySearch(ByVal value As String) As Integer
+    Function Clone() As Object
+    ReadOnly Property GetEnumerator() As IStringEnumerator
+    Sub RemoveRange(ByVal index As Integer, ByVal count As Integer)
+    Sub Reverse()
+    Sub Reverse(ByVal index As Integer, ByVal count As Integer)
+    Sub Sort()
+    Sub Sort(ByVal comparer As System.Collections.IComparer)
+    Sub Sort(ByVal index As Integer, ByVal count As Integer, ByVal comparer As System.Collections.IComparer)
+    Function ToArray() As String()
+    Sub TrimToSize()
 End Interface
 Public Interface IShipmentMethodTranslationList
     Inherits IShipmentMethodTranslationInterface

@@ -7,4 +7,15 @@ Public Enum ShipmentStages As Integer
     ShipmentPending = 1
     ShipmentReady = 2
     ShipmentShipped = 4
+    ''' <summary>
+    ''' Sent to the store, awaiting its answer.
+    ''' </summary>
+    Confirming = 8
+    ' The names the desktop and the data layer use for the same stages: the store's Inbox,
+    ' a carrier's folder (ready to ship) and the Outbox.
+    Inbox = ShipmentPending
+    ReadyToShip = ShipmentReady
+    Carrier = ShipmentReady
+    Outbox = ShipmentShipped
+    ShipmentOutbox = ShipmentShipped
 End Enum

@@ -1,0 +1,117 @@
+''' <summary>
+''' Reads and writes configuration sections kept in their own XML file. The application's
+''' config file names them:
+''' <code>
+''' &lt;applicationConfigurationManagement defaultSection="name"&gt;
+'''   &lt;configSection name="name"&gt;
+'''     &lt;configProvider path="%APPDATA%\Company\Product\File.config" refreshOnChange="true" encrypted="false" /&gt;
+'''   &lt;/configSection&gt;
+''' &lt;/applicationConfigurationManagement&gt;
+''' </code>
+''' and configSections gives the handler type of each section. The file holds
+''' &lt;configuration&gt;&lt;name&gt;serialized object&lt;/name&gt;&lt;/configuration&gt;. A relative path is
+''' taken from the application's folder.
+''' </summary>
+Public NotInheritable Class ConfigurationManager
+
+    Private Const SECTIONNAME As String = "applicationConfigurationManagement"
+
+    Private Sub New()
+    End Sub
+
+    Public Shared Function Read() As Object
+        Return Read(DefaultSection)
+    End Function
+
+    ''' <summary>
+    ''' Nothing when the file or the section in it does not exist yet.
+    ''' </summary>
+    Public Shared Function Read(ByVal sectionName As String) As Object
+        Dim file As String = StoragePath(sectionName)
+        If Not IO.File.Exists(file) Then Return Nothing
+
+        Dim doc As New XmlDocument
+        doc.Load(file)
+        Dim section As XmlNode = doc.DocumentElement.SelectSingleNode(sectionName)
+        If section Is Nothing OrElse section.FirstChild Is Nothing Then Return Nothing
+
+        Return GetHandler(sectionName).Create(Nothing, Nothing, section.FirstChild)
+    End Function
+
+    Public Shared Sub Write(ByVal value As Object)
+        Write(DefaultSection, value)
+    End Sub
+
+    Public Shared Sub Write(ByVal sectionName As String, ByVal value As Object)
+        Dim file As String = StoragePath(sectionName)
+        Dim doc As New XmlDocument
+        If IO.File.Exists(file) Then
+            doc.Load(file)
+        Else
+            doc.AppendChild(doc.CreateXmlDeclaration("1.0", "utf-8", Nothing))
+            doc.AppendChild(doc.CreateElement("configuration"))
+        End If
+
+        Dim section As XmlNode = doc.DocumentElement.SelectSingleNode(sectionName)
+        If section Is Nothing Then
+            section = doc.DocumentElement.AppendChild(doc.CreateElement(sectionName))
+        End If
+        section.RemoveAll()
+        section.AppendChild(doc.ImportNode(GetHandler(sectionName).Serialize(value), True))
+
+        If Not IO.Directory.Exists(IO.Path.GetDirectoryName(file)) Then
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
+        End If
+        doc.Save(file)
+    End Sub
+
+    Private Shared Function Settings() As XmlNode
+        Dim node As XmlNode = CType(System.Configuration.ConfigurationManager.GetSection(SECTIONNAME), XmlNode)
+        If node Is Nothing Then
+            Throw New System.Configuration.ConfigurationErrorsException("The " & SECTIONNAME & " section is missing from the application's configuration file.")
+        End If
+        Return node
+    End Function
+
+    Private Shared Function DefaultSection() As String
+        Return Settings.Attributes("defaultSection").Value
+    End Function
+
+    Private Shared Function StoragePath(ByVal sectionName As String) As String
+        Dim provider As XmlNode = Settings.SelectSingleNode(String.Format("configSection[@name='{0}']/configProvider", sectionName))
+        If provider Is Nothing Then
+            Throw New System.Configuration.ConfigurationErrorsException("No configProvider is given for the section " & sectionName & ".")
+        End If
+
+        ' %APPDATA% is the user's application data folder, also where no such variable is set.
+        Dim path As String = provider.Attributes("path").Value.Replace("%APPDATA%", Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData))
+        path = Environment.ExpandEnvironmentVariables(path).Replace("\"c, IO.Path.DirectorySeparatorChar)
+        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, path)
+    End Function
+
+    ''' <summary>
+    ''' The handler named for the section in the configSections of the application's config file.
+    ''' </summary>
+    Private Shared Function GetHandler(ByVal sectionName As String) As IConfigurationSectionHandlerWriter
+        Dim doc As New XmlDocument
+        doc.Load(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
+        Dim declaration As XmlNode = doc.SelectSingleNode(String.Format("/configuration/configSections//section[@name='{0}']/@type", sectionName))
+        If declaration Is Nothing Then
+            Throw New System.Configuration.ConfigurationErrorsException("The section " & sectionName & " is not declared in configSections.")
+        End If
+        Return CType(Activator.CreateInstance(Type.GetType(declaration.Value, True)), IConfigurationSectionHandlerWriter)
+    End Function
+
+End Class
+
+''' <summary>
+''' Hands the applicationConfigurationManagement element to ConfigurationManager as it stands.
+''' </summary>
+Public Class ConfigurationManagerSectionHandler
+    Implements System.Configuration.IConfigurationSectionHandler
+
+    Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal section As XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
+        Return section
+    End Function
+
+End Class
