@@ -7,10 +7,6 @@ Partial Public Class UserEditor
 
     Public Event ErrorMessage As ErrorEventHandler
 
-    Public Sub New()
-        AddHandler SaveValues.Click, AddressOf SaveValues_Click
-    End Sub
-
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
 
@@ -193,6 +189,59 @@ Partial Public Class UserEditor
             Next
         End If
     End Sub
+
+    ''' <summary>
+    ''' Stores the edited settings of the user being edited and saves the configuration.
+    ''' </summary>
+    Private Sub SaveValues_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveValues.Click
+        Try
+            Dim config As ServiceConfiguration = ServiceConfiguration.Instance()
+            Dim user As User = config.Users.GetByKey(Me.Username)
+            If user Is Nothing Then Return
+
+            If StyleSheetDecision.Checked OrElse StyleSheetTransformation.Text.Trim = String.Empty Then
+                user.Style = DefaultableString.Default
+            Else
+                user.Style = New DefaultableString(StyleSheetTransformation.Text.Trim)
+            End If
+            user.SendCustomerEmail = DefaultableBoolean.Parse(SendCustomerEmail.SelectedValue)
+            user.UpdateCustomerAddress = DefaultableBoolean.Parse(UpdateCustomerAddress.SelectedValue)
+            user.UpdatePaymentStatus = DefaultableBoolean.Parse(UpdatePaymentStatus.SelectedValue)
+            user.Filters = GetFilters()
+
+            config.Commit()
+            Message.Text = "The settings were saved."
+        Catch ex As Exception
+            OnErrorMessage(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The filters that BindShippers reads back to the same check boxes: nothing when the drop
+    ''' shipper settings are left to the defaults.
+    ''' </summary>
+    Private Function GetFilters() As String()
+        If DropShipperOverride.Checked Then Return Nothing
+
+        Dim filters As New List(Of String)
+        If DropShipperIncludes1.Items.FindByValue("IncludeDirect").Selected Then
+            filters.Add("+")
+        Else
+            filters.Add("-")
+        End If
+        If Not DropShipperIncludes1.Items.FindByValue("IncludeDrop").Selected Then
+            filters.Add("-*")
+        ElseIf DropShipperIncludes2.Items.FindByValue("IncludeAll").Selected Then
+            filters.Add("+*")
+        Else
+            ' Only the checked drop shippers.
+            filters.Add("-*")
+            For Each item As ListItem In DropShipperList.Items
+                If item.Selected Then filters.Add("+" & item.Value)
+            Next
+        End If
+        Return filters.ToArray()
+    End Function
 
     Private Sub ShowHideRegions()
         ' This runs at prerender, so visibility follows the check box states after binding or
