@@ -365,7 +365,7 @@ Partial Public Class WebServices3
     '''<remarks/>
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3/Catalog_Product_CopyValue" & _
         "ToChildrenDecimal", RequestElementName:="Catalog_Product_CopyValueToChildrenDecimal", RequestNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", ResponseElementName:="Catalog_Product_CopyValueToChildrenDecimalResponse", ResponseNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-    Public Function Catalog_Product_CopyValueToChildren(ByRef token As AuthenticationToken, ByVal instance As Product, ByVal value As Decimal, ByVal ProductProperty As CopyableProductProperties) As <System.Xml.Serialization.XmlElementAttribute("Catalog_Product_CopyValueToChildrenDecimalResult")> Boolean
+    Public Overloads Function Catalog_Product_CopyValueToChildren(ByRef token As AuthenticationToken, ByVal instance As Product, ByVal value As Decimal, ByVal ProductProperty As CopyableProductProperties) As <System.Xml.Serialization.XmlElementAttribute("Catalog_Product_CopyValueToChildrenDecimalResult")> Boolean
         ' Invoke takes the CLR method name, while the attribute maps it to the wire names that
         ' end in Decimal. Renaming this method means changing this string as well.
         Dim results() As Object = Me.Invoke("Catalog_Product_CopyValueToChildren", New Object() {token, instance, value, ProductProperty})

@@ -426,4 +426,18 @@ Public Overloads Sub WebAppSettings_ConnectionStringAsync(ByVal token As Authent
 Me.WebAppSettings_ConnectionStringAsync(token, Nothing)
 End Sub
 
+Public Overloads Sub WebAppSettings_ConnectionStringAsync(ByVal token As AuthenticationToken, ByVal userState As Object)
+If (Me.WebAppSettings_ConnectionStringOperationCompleted Is Nothing) Then
+Me.WebAppSettings_ConnectionStringOperationCompleted = AddressOf Me.OnWebAppSettings_ConnectionStringOperationCompleted
+End If
+Me.InvokeAsync("WebAppSettings_ConnectionString", New Object() {token}, Me.WebAppSettings_ConnectionStringOperationCompleted, userState)
+End Sub
+
+Private Sub OnWebAppSettings_ConnectionStringOperationCompleted(ByVal arg As Object)
+If (Not (Me.WebAppSettings_ConnectionStringCompletedEvent) Is Nothing) Then
+Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
+RaiseEvent WebAppSettings_ConnectionStringCompleted(Me, New WebAppSettings_ConnectionStringCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+End If
+End Sub
+
 End Class

@@ -7,41 +7,6 @@ Imports System.Xml.Serialization
 Imports System.Threading
 #Region "Web Services"
 
-<System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase9)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase11)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase12)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase13)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(System.Xml.XmlWriter)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase14)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase15)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase16)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase10)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase18)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase19)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase20)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase21)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase22)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase23)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(System.EventArgs)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase24)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(System.MarshalByRefObject)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase25)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase26)), _
- System.Web.Services.WebServiceBindingAttribute(Name:="WebServices3Soap", [Namespace]:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3"), _
- System.ComponentModel.DesignerCategoryAttribute("code"), _
- System.Diagnostics.DebuggerStepThroughAttribute(), _
- System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1378"), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase17)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase1)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase2)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase3)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase4)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase5)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase6)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase7)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(System.Reflection.MemberInfo)), _
- System.Xml.Serialization.XmlIncludeAttribute(GetType(BusinessEntityBase8))> _
 Partial Public Class WebServices3
     Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
 

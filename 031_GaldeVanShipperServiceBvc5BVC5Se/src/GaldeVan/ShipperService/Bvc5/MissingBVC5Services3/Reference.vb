@@ -273,6 +273,76 @@ Namespace Global.GaldeVan.ShipperService.Bvc5.MissingBVC5Services3
         End Property
     End Class
     
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.1378"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://galdevan.net/bvc5/")>  _
+    Partial Public Class AuthenticationToken
+        Inherits BusinessEntityBase
+        
+        Private userBvinField As String
+        
+        Private expirationDateField As Date
+        
+        Private expirationDateUTCField As Date
+        
+        Private isExpiredField As Boolean
+        
+        Private tokenRejectedField As Boolean
+        
+        '''<remarks/>
+        Public Property UserBvin() As String
+            Get
+                Return Me.userBvinField
+            End Get
+            Set
+                Me.userBvinField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property ExpirationDate() As Date
+            Get
+                Return Me.expirationDateField
+            End Get
+            Set
+                Me.expirationDateField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property ExpirationDateUTC() As Date
+            Get
+                Return Me.expirationDateUTCField
+            End Get
+            Set
+                Me.expirationDateUTCField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property IsExpired() As Boolean
+            Get
+                Return Me.isExpiredField
+            End Get
+            Set
+                Me.isExpiredField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property TokenRejected() As Boolean
+            Get
+                Return Me.tokenRejectedField
+            End Get
+            Set
+                Me.tokenRejectedField = value
+            End Set
+        End Property
+    End Class
+    
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.1378"),  _
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
