@@ -3,6 +3,7 @@ Imports System.Reflection
 Imports System.IO
 
 Public MustInherit Class EmailHelperBase
+    Implements IEmailHelper
 
     ''' <summary>
     ''' The single Object parameter fits WaitCallback. The state must be an array holding the
@@ -52,6 +53,6 @@ Public MustInherit Class EmailHelperBase
     End Sub
 
     Public MustOverride Sub SendEmail(ByVal shipmentID As String, _
- ByVal [void] As Boolean)
+ ByVal [void] As Boolean) Implements IEmailHelper.SendEmail
 
 End Class
