@@ -33,6 +33,16 @@ Namespace Infragistics.Win.Misc
             End Set
         End Property
 
+        ''' <summary>Space around the text: the width on the left and right, the height above and below.</summary>
+        Public Shadows Property Padding() As Size
+            Get
+                Return New Size(MyBase.Padding.Left, MyBase.Padding.Top)
+            End Get
+            Set(ByVal value As Size)
+                MyBase.Padding = New Padding(value.Width, value.Height, value.Width, value.Height)
+            End Set
+        End Property
+
         Public Property ImageSize() As Size
             Get
                 Return _imageSize
@@ -84,7 +94,8 @@ Namespace Infragistics.Win.Misc
                 MyBase.OnPaint(e)
                 Return
             End If
-            Dim area As Rectangle = New Rectangle(Padding.Left, Padding.Top, ClientSize.Width - Padding.Horizontal, ClientSize.Height - Padding.Vertical)
+            Dim p As Padding = MyBase.Padding
+            Dim area As Rectangle = New Rectangle(p.Left, p.Top, ClientSize.Width - p.Horizontal, ClientSize.Height - p.Vertical)
             Dim textArea As Rectangle = area
             If img IsNot Nothing Then
                 Dim s As Size = ShownImageSize
