@@ -39,13 +39,93 @@ Public Interface ICarrierInterface
     Function RemoveShipmentFromInbox(ByVal row As DataRow) As Integer
     Function RemoveShipmentFromOutbox(ByVal row As DataRow) As Integer
     Function RemoveShipments(ByVal storename As String) As Integer
+    ''' <summary>
+    ''' The carrier's services: each display name with the code its software uses.
+    ''' </summary>
+    Function Services() As CarrierServiceCollection
     Function UpdateShipmentInInbox(ByVal shipment As ShipperDataSet.ShipmentsRow, ByVal extraFields As System.Collections.Specialized.NameValueCollection) As Integer
 
 End Interface
-Public Class CarrierInterfaceBase
+''' <summary>
+''' Base of the carrier plug-ins. It implements ICarrierInterface, so a carrier may override the
+''' lifecycle members below instead of implementing them. The other members have no meaning
+''' without a carrier: each carrier implements them itself.
+''' </summary>
+Public MustInherit Class CarrierInterfaceBase
+    Implements ICarrierInterface
 
 #Region " Properties "
     Protected _isActive As Boolean
 
 #End Region ' Properties
+
+#Region " Lifecycle "
+
+    Public Overridable Sub BeginUpdate() Implements ICarrierInterface.BeginUpdate
+    End Sub
+
+    Public Overridable Sub EndUpdate() Implements ICarrierInterface.EndUpdate
+    End Sub
+
+    Public Overridable Sub CleanUp() Implements ICarrierInterface.CleanUp
+        CleanUp(True)
+    End Sub
+
+    Public Overridable Sub CleanUp(ByVal throwException As Boolean) Implements ICarrierInterface.CleanUp
+        _isActive = False
+    End Sub
+
+    Public Overridable Sub Initialize() Implements ICarrierInterface.Initialize
+        _isActive = True
+    End Sub
+
+#End Region ' Lifecycle
+
+#Region " Carrier members "
+
+    Private ReadOnly Property BaseIsActive() As Boolean Implements ICarrierInterface.IsActive
+        Get
+            Return _isActive
+        End Get
+    End Property
+
+    Private ReadOnly Property BaseCode() As String Implements ICarrierInterface.Code, ICarrierInterface.Guid, ICarrierInterface.Name
+        Get
+            Throw New NotSupportedException()
+        End Get
+    End Property
+
+    Private ReadOnly Property BaseExtraFields() As ExtraFieldCollection Implements ICarrierInterface.ExtraFields
+        Get
+            Throw New NotSupportedException()
+        End Get
+    End Property
+
+    Private ReadOnly Property BaseIcon() As System.Drawing.Bitmap Implements ICarrierInterface.FolderIcon, ICarrierInterface.LargeIcon, ICarrierInterface.SmallIcon
+        Get
+            Throw New NotSupportedException()
+        End Get
+    End Property
+
+    Private Function BaseGetShipments(ByVal storename As String) As ShipperDataset.ShipmentsDataTable Implements ICarrierInterface.GetInboxShipments, ICarrierInterface.GetOutboxShipments
+        Throw New NotSupportedException()
+    End Function
+
+    Private Function BaseRemoveShipment(ByVal row As DataRow) As Integer Implements ICarrierInterface.RemoveShipmentFromInbox, ICarrierInterface.RemoveShipmentFromOutbox
+        Throw New NotSupportedException()
+    End Function
+
+    Private Function BaseRemoveShipments(ByVal storename As String) As Integer Implements ICarrierInterface.RemoveShipments
+        Throw New NotSupportedException()
+    End Function
+
+    Private Function BaseServices() As CarrierServiceCollection Implements ICarrierInterface.Services
+        Throw New NotSupportedException()
+    End Function
+
+    Private Function BaseUpdateShipmentInInbox(ByVal shipment As ShipperDataset.ShipmentsRow, ByVal extraFields As System.Collections.Specialized.NameValueCollection) As Integer Implements ICarrierInterface.UpdateShipmentInInbox
+        Throw New NotSupportedException()
+    End Function
+
+#End Region ' Carrier members
 End Class

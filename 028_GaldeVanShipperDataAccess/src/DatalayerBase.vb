@@ -270,6 +270,37 @@ Public Class DatalayerBase
     End Sub
 
     ''' <summary>
+    ''' Runs the Inbox select once (with null parameters, so no rows are read) to prove that the
+    ''' data source, the table and its columns can be reached. A failure throws a DataException.
+    ''' </summary>
+    Public Overridable Sub TestInbox()
+        TestSelectCommand(InboxSelectCommand)
+    End Sub
+
+    Public Overridable Sub TestOutbox()
+        TestSelectCommand(OutboxSelectCommand)
+    End Sub
+
+    Private Sub TestSelectCommand(ByVal command As OdbcCommand)
+        SyncLock Connection
+            Dim state As ConnectionState = Connection.State
+            Dim reader As OdbcDataReader = Nothing
+            Try
+                If state = ConnectionState.Closed Then Connection.Open()
+                For Each parameter As OdbcParameter In command.Parameters
+                    parameter.Value = DBNull.Value
+                Next
+                reader = command.ExecuteReader()
+            Catch ex As Exception
+                HandleException(ex)
+            Finally
+                If Not reader Is Nothing Then reader.Close()
+                If state = ConnectionState.Closed Then Connection.Close()
+            End Try
+        End SyncLock
+    End Sub
+
+    ''' <summary>
     ''' Returns the Inbox rows for one shipment, chosen by store, store shipment ID and
     ''' backorder flag, with invalid rows removed. Any failure disposes the table and throws a
     ''' DataException.
@@ -1036,8 +1067,9 @@ Public Class DatalayerBase
                 ' Limits come from the UpdateCommand parameters even when the row will be
                 ' inserted, and only columns bound to one of them are checked. Strings are cut
                 ' to the parameter's Precision: with Precision 50, a 60-character value keeps
-                ' its first 50 characters, and Precision 0 empties it. Dates and decimals are
-                ' clamped into the bounds below rather than rejected.
+                ' its first 50 characters. A driver that reports no Precision (0) for text
+                ' leaves the value whole. Dates and decimals are clamped into the bounds below
+                ' rather than rejected.
                 For Each parameter As Odbc.OdbcParameter In InboxShipmentAdapter.UpdateCommand.Parameters
                     If shipmentRow.Table.Columns.Contains(parameter.SourceColumn) Then
                         column = shipmentRow.Table.Columns(parameter.SourceColumn)
@@ -1045,7 +1077,7 @@ Public Class DatalayerBase
                             ' Types are compared by full name, such as "System.String".
                             Select Case column.DataType.ToString
                                 Case GetType(String).ToString
-                                    If shipmentRow.Item(column).ToString.Length > parameter.Precision Then
+                                    If parameter.Precision > 0 AndAlso shipmentRow.Item(column).ToString.Length > parameter.Precision Then
                                         shipmentRow.Item(column) = shipmentRow.Item(column).ToString.Substring(0, parameter.Precision)
                                     End If
                                 Case GetType(DateTime).ToString

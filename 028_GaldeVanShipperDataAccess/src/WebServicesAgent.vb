@@ -454,6 +454,24 @@ Public Class WebServicesAgent
 
     End Function
 
+    ''' <summary>
+    ''' Requests the service address once with the given credentials. A failure is reported
+    ''' through SendReceiveError and gives False.
+    ''' </summary>
+    Public Overloads Function TestConnectivity(ByVal basepath As String, ByVal credentials As System.Net.ICredentials, ByVal httpProxyCredentials As System.Net.ICredentials) As Boolean
+
+        If basepath = String.Empty Then Throw New ArgumentNullException("basepath")
+
+        Try
+            TestConnectivity(New MyShipperService(), basepath, credentials, httpProxyCredentials)
+            Return True
+        Catch ex As Exception
+            HandleException(ex, basepath, credentials, String.Empty)
+            Return False
+        End Try
+
+    End Function
+
     Function GetVersionInformation(ByVal storename As String) As VersionInformation
 
         If storename = String.Empty Then Throw New ArgumentNullException("storename")

@@ -376,6 +376,38 @@ Partial Public MustInherit Class WebServicesAgentBase
         Return p
     End Function
 
+    ''' <summary>
+    ''' A proxy for a configured store: its service path and HTTP credentials, the service login
+    ''' and a service token obtained with the store's serial number.
+    ''' </summary>
+    Protected Shared Function GetProxy(ByVal storename As String) As ShipperService.ShipperService
+        Dim config As StoreConfig = ShipperConfiguration.Instance.Stores(storename)
+        If config Is Nothing Then
+            Throw New ApplicationException(String.Format("Can not get the configuration for store '{0}'", storename))
+        End If
+        Dim serviceToken As String = GetServiceToken(storename, config.ServiceUsername)
+        Dim credentials As ICredentials = Nothing
+        Dim httpProxyCredentials As ICredentials = Nothing
+        If config.HttpUseCredentials Then
+            credentials = Net.CredentialCache.DefaultCredentials
+        ElseIf config.HttpUsername <> String.Empty Then
+            credentials = New MyNetworkCredential(config.HttpUsername, config.HttpPassword)
+        End If
+        If config.HttpProxyUseCredentials Then
+            httpProxyCredentials = Net.CredentialCache.DefaultCredentials
+        ElseIf config.HttpProxyUsername <> String.Empty Then
+            httpProxyCredentials = New MyNetworkCredential(config.HttpProxyUsername, config.HttpProxyPassword)
+        End If
+
+        Dim p As ShipperService.ShipperService = GetProxy(config.ServicePath, credentials, httpProxyCredentials)
+        p.UsernameTokenValue = New UsernameToken
+        p.UsernameTokenValue.Username = config.ServiceUsername
+        p.UsernameTokenValue.Password = config.ServicePassword
+        p.RequestTokenValue = New RequestToken
+        p.RequestTokenValue.Value = serviceToken
+        Return p
+    End Function
+
     Private Shared Function GetProxyUrl(ByVal proxy As MyShipperService, ByVal basepath As String) As String
         ' Treat proxy.Url as absolute unless path override was specified.
         If basepath = String.Empty Then
@@ -426,6 +458,37 @@ Partial Public MustInherit Class WebServicesAgentBase
         Else
             HandleException(thrown, url, CType(credentials, NetworkCredential).UserName, serviceUsername)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Reports a failed call on the store (or service address) as a SendReceiveError, naming the
+    ''' web user and service user it was made for, and publishes the exception.
+    ''' </summary>
+    Protected Sub HandleException(ByVal thrown As Exception, ByVal storename As String, ByVal userIdentity As String, ByVal serviceUsername As String)
+        MyExceptionManager.Publish(thrown)
+        Dim message As String
+        Dim response As HttpWebResponse = Nothing
+        If TypeOf thrown Is WebException Then
+            response = TryCast(CType(thrown, WebException).Response, HttpWebResponse)
+        End If
+        If TypeOf thrown Is SendReceiveTimeoutException Then
+            message = "The stores did not answer in time."
+        ElseIf Not response Is Nothing AndAlso (response.StatusCode = HttpStatusCode.Unauthorized OrElse response.StatusCode = HttpStatusCode.Forbidden) Then
+            message = String.Format("The web server of '{0}' refused access to {1}.", storename, userIdentity)
+        ElseIf TypeOf thrown Is System.Web.Services.Protocols.SoapHeaderException Then
+            message = String.Format("The Shipper Service of '{0}' did not accept the service user {1}.", storename, serviceUsername)
+        ElseIf TypeOf thrown Is System.Web.Services.Protocols.SoapException Then
+            message = String.Format("The Shipper Service of '{0}' reported an error.", storename)
+        ElseIf TypeOf thrown Is WebException Then
+            message = String.Format("The Shipper Service of '{0}' can not be reached.", storename)
+        Else
+            message = String.Format("The exchange with '{0}' failed.", storename)
+        End If
+        Dim detail As String = thrown.Message
+        If Not thrown.InnerException Is Nothing Then
+            detail &= " " & thrown.InnerException.Message
+        End If
+        OnSendReceiveError(storename, message & FormatErrorMessage(detail))
     End Sub
 
     Private Shared Function Decrypt(ByVal value As String, ByVal password As String) As String

@@ -29,5 +29,17 @@ Namespace ShipperService
         MissingShipmentInfo = 5
         
         ShipmentChanged = 6
+
+        ' The names the desktop uses for the same values. XmlIgnore keeps them off the wire,
+        ' where each value goes by its name above.
+        <System.Xml.Serialization.XmlIgnore()> NoConflict = None
+        <System.Xml.Serialization.XmlIgnore()> ConflictNoError = None
+        <System.Xml.Serialization.XmlIgnore()> StoreConflict = Unknown
+        <System.Xml.Serialization.XmlIgnore()> ShipFromFields = NoMatchingShipment
+        <System.Xml.Serialization.XmlIgnore()> ShipmentRefundedInFull = OrderCancelled
+        <System.Xml.Serialization.XmlIgnore()> NewShipment = ShipmentStatusChanged
+        <System.Xml.Serialization.XmlIgnore()> MissingFields = MissingShipmentInfo
+        <System.Xml.Serialization.XmlIgnore()> MissingOrChangedData = ShipmentChanged
+        <System.Xml.Serialization.XmlIgnore()> OtherStoreConflict = ShipmentChanged
     End Enum
 End Namespace
