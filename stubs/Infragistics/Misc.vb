@@ -295,6 +295,7 @@ Namespace Infragistics.Win.Misc
         Private ReadOnly _preferred As New Dictionary(Of Control, Size)
         Private ReadOnly _minimum As New Dictionary(Of Control, Size)
         Private ReadOnly _natural As New Dictionary(Of Control, Size)
+        Private ReadOnly _assigned As New Dictionary(Of Control, Size)
         Public ExpandToFitWidth, ExpandToFitHeight As Boolean
 
         Public Sub New(ByVal container As IContainer)
@@ -334,6 +335,8 @@ Namespace Infragistics.Win.Misc
             Dim cols As Integer = 0, rows As Integer = 0
             For Each c As Control In _order
                 If c.Parent IsNot ContainerControl OrElse Not IsShown(c) Then Continue For
+                ' A control the program collapsed to no width or height takes no space.
+                If (c.Width = 0 OrElse c.Height = 0) AndAlso Not (_assigned.ContainsKey(c) AndAlso _assigned(c) = c.Size) Then Continue For
                 Dim gc As GridBagConstraint = _constraints(c)
                 Dim w As Integer = Math.Max(1, gc.SpanX), h As Integer = Math.Max(1, gc.SpanY)
                 Dim x As Integer = gc.OriginX, y As Integer = gc.OriginY
@@ -398,6 +401,7 @@ Namespace Infragistics.Win.Misc
                     Case AnchorType.NorthWest : row = 0 : col = 0
                 End Select
                 c.Bounds = New Rectangle(r.Left + (r.Width - w) * col \ 2, r.Top + (r.Height - h) * row \ 2, w, h)
+                _assigned(c) = c.Size
             Next
         End Sub
 
