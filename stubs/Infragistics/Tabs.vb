@@ -64,7 +64,7 @@ Namespace Infragistics.Win.UltraWinTabControl
         Inherits TabControl
         Implements ISupportInitialize
         Private ReadOnly _tabs As UltraTabsCollection
-        Private _initializing As Boolean
+        Private _initializing, _showing As Boolean
         Public SharedControlsPage As UltraTabSharedControlsPage
         Public Event SelectedTabChanged As EventHandler(Of SelectedTabChangedEventArgs)
 
@@ -100,6 +100,7 @@ Namespace Infragistics.Win.UltraWinTabControl
         ''' <summary>Makes the tab pages those of Tabs, in their order and with their texts.</summary>
         Friend Sub ShowTabs()
             If _initializing Then Return
+            _showing = True
             SuspendLayout()
             TabPages.Clear()
             For Each t As UltraTab In _tabs
@@ -108,10 +109,12 @@ Namespace Infragistics.Win.UltraWinTabControl
                 TabPages.Add(t.TabPage)
             Next
             ResumeLayout()
+            _showing = False
         End Sub
 
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
+            If _showing OrElse SelectedTab Is Nothing Then Return
             RaiseEvent SelectedTabChanged(Me, New SelectedTabChangedEventArgs(SelectedTab))
         End Sub
 
