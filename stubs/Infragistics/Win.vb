@@ -455,7 +455,11 @@ Namespace Infragistics.Win
         ''' <summary>The first item holding the value, or Nothing.</summary>
         Friend Function FindByDataValue(ByVal value As Object) As ValueListItem
             For Each item As ValueListItem In Items
-                If Object.Equals(item.DataValue, value) OrElse (item.DataValue IsNot Nothing AndAlso value IsNot Nothing AndAlso item.DataValue.ToString() = value.ToString()) Then Return item
+                If Object.Equals(item.DataValue, value) Then Return item
+            Next
+            ' A simple value of another type (True and "True", 5 and 5D) matches by its text.
+            For Each item As ValueListItem In Items
+                If TypeOf item.DataValue Is IConvertible AndAlso TypeOf value Is IConvertible AndAlso String.Equals(item.DataValue.ToString(), value.ToString(), StringComparison.OrdinalIgnoreCase) Then Return item
             Next
             Return Nothing
         End Function
