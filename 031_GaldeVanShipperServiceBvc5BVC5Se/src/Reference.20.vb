@@ -333,11 +333,11 @@ Public Class BusinessRules_AvailableProcessors_GetOrderTaskProcessorTypeComplete
         Me.results = results
     End Sub
     
-    Public ReadOnly Property Result() As System.Type
+    Public ReadOnly Property Result() As Type
         Get
             Me.RaiseExceptionIfNecessary
             ' A Nothing in slot 0 comes back as Nothing, so check it before use.
-            Return CType(Me.results(0),System.Type)
+            Return CType(Me.results(0),Type)
         End Get
     End Property
     

@@ -156,22 +156,22 @@ Partial Public Class WebServices3
     ''' </summary>
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3/Catalog_ProductFile_" &
         "GetPhysicalFile", RequestNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", ResponseNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>
-    Public Function Catalog_ProductFile_GetPhysicalFile(ByRef token As AuthenticationToken, ByVal bvin As String, ByVal path As String) As System.IO.FileStream
+    Public Function Catalog_ProductFile_GetPhysicalFile(ByRef token As AuthenticationToken, ByVal bvin As String, ByVal path As String) As FileStream
         Dim results() As Object = Me.Invoke("Catalog_ProductFile_GetPhysicalFile", New Object() {token, bvin, path})
         token = CType(results(1), AuthenticationToken)
         ' If the reply carries no file, CType turns the Nothing into Nothing without an error.
         ' Callers must check for it and must close the stream they receive.
-        Return CType(results(0), System.IO.FileStream)
+        Return CType(results(0), FileStream)
     End Function
 
     Public Function BeginCatalog_ProductFile_GetPhysicalFile(ByVal token As AuthenticationToken, ByVal bvin As String, ByVal path As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
         Return Me.BeginInvoke("Catalog_ProductFile_GetPhysicalFile", New Object() {token, bvin, path}, callback, asyncState)
     End Function
 
-    Public Overloads Function EndCatalog_ProductFile_GetPhysicalFile(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As System.IO.FileStream
+    Public Overloads Function EndCatalog_ProductFile_GetPhysicalFile(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As FileStream
         Dim results() As Object = Me.EndInvoke(asyncResult)
         token = CType(results(1), AuthenticationToken)
-        Return CType(results(0), System.IO.FileStream)
+        Return CType(results(0), FileStream)
     End Function
 
     Public Overloads Sub Catalog_ProductFile_GetPhysicalFileAsync(ByVal token As AuthenticationToken, ByVal bvin As String, ByVal path As String)

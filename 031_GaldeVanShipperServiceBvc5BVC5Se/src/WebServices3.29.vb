@@ -116,7 +116,7 @@ Partial Public Class WebServices3
     
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3/Utilities_Serializ"& _ 
         "ation_DeserializeFromXml", RequestNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", ResponseNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-    Public Function Utilities_Serialization_DeserializeFromXml(ByRef token As AuthenticationToken, ByVal item As String, ByVal type As System.Type) As Object
+    Public Function Utilities_Serialization_DeserializeFromXml(ByRef token As AuthenticationToken, ByVal item As String, ByVal type As Type) As Object
         Dim results() As Object = Me.Invoke("Utilities_Serialization_DeserializeFromXml", New Object() {token, item, type})
         token = CType(results(1),AuthenticationToken)
         ' The result is passed through without a cast. Its runtime type is whatever the XML
@@ -125,7 +125,7 @@ Partial Public Class WebServices3
         Return results(0)
     End Function
     
-    Public Function BeginUtilities_Serialization_DeserializeFromXml(ByVal token As AuthenticationToken, ByVal item As String, ByVal type As System.Type, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
+    Public Function BeginUtilities_Serialization_DeserializeFromXml(ByVal token As AuthenticationToken, ByVal item As String, ByVal type As Type, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
         Return Me.BeginInvoke("Utilities_Serialization_DeserializeFromXml", New Object() {token, item, type}, callback, asyncState)
     End Function
     
@@ -136,11 +136,11 @@ Partial Public Class WebServices3
         Return results(0)
     End Function
     
-    Public Overloads Sub Utilities_Serialization_DeserializeFromXmlAsync(ByVal token As AuthenticationToken, ByVal item As String, ByVal type As System.Type)
+    Public Overloads Sub Utilities_Serialization_DeserializeFromXmlAsync(ByVal token As AuthenticationToken, ByVal item As String, ByVal type As Type)
         Me.Utilities_Serialization_DeserializeFromXmlAsync(token, item, type, Nothing)
     End Sub
     
-    Public Overloads Sub Utilities_Serialization_DeserializeFromXmlAsync(ByVal token As AuthenticationToken, ByVal item As String, ByVal type As System.Type, ByVal userState As Object)
+    Public Overloads Sub Utilities_Serialization_DeserializeFromXmlAsync(ByVal token As AuthenticationToken, ByVal item As String, ByVal type As Type, ByVal userState As Object)
         If (Me.Utilities_Serialization_DeserializeFromXmlOperationCompleted Is Nothing) Then
             Me.Utilities_Serialization_DeserializeFromXmlOperationCompleted = AddressOf Me.OnUtilities_Serialization_DeserializeFromXmlOperationCompleted
         End If

@@ -145,24 +145,24 @@ Partial Public Class WebServices3
     
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3/BusinessRules_AvailableProcess"& _ 
         "ors_GetOrderTaskProcessorType", RequestNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", ResponseNamespace:="http://www.bvsoftware.com/Schemas/Bvc5/2006/01/WebServices3", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-    Public Overloads Function BusinessRules_AvailableProcessors_GetOrderTaskProcessorType(ByRef token As AuthenticationToken, ByVal ComponentName As String) As System.Type
+    Public Overloads Function BusinessRules_AvailableProcessors_GetOrderTaskProcessorType(ByRef token As AuthenticationToken, ByVal ComponentName As String) As Type
         Dim results() As Object = Me.Invoke("BusinessRules_AvailableProcessors_GetOrderTaskProcessorType", New Object() {token, ComponentName})
         token = CType(results(1),AuthenticationToken)
         ' The token is replaced before the cast, so a failed conversion here still updates the
         ' caller's token.
-        Return CType(results(0),System.Type)
+        Return CType(results(0),Type)
     End Function
     
     Public Function BeginBusinessRules_AvailableProcessors_GetOrderTaskProcessorType(ByVal token As AuthenticationToken, ByVal ComponentName As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
         Return Me.BeginInvoke("BusinessRules_AvailableProcessors_GetOrderTaskProcessorType", New Object() {token, ComponentName}, callback, asyncState)
     End Function
     
-    Public Function EndBusinessRules_AvailableProcessors_GetOrderTaskProcessorType(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As System.Type
+    Public Function EndBusinessRules_AvailableProcessors_GetOrderTaskProcessorType(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As Type
         Dim results() As Object = Me.EndInvoke(asyncResult)
         token = CType(results(1),AuthenticationToken)
         ' The converted Type is returned after the token has already been replaced, so a
         ' failed cast here still leaves the caller holding the new token.
-        Return CType(results(0),System.Type)
+        Return CType(results(0),Type)
     End Function
     
     Public Overloads Sub BusinessRules_AvailableProcessors_GetOrderTaskProcessorTypeAsync(ByVal token As AuthenticationToken, ByVal ComponentName As String)
