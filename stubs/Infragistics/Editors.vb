@@ -314,9 +314,10 @@ Namespace Infragistics.Win.UltraWinEditors
         Protected Overrides Sub ValidateEditText()
             Dim n As Decimal
             If UserEdit AndAlso (Not Decimal.TryParse(Text, n) OrElse n < Minimum OrElse n > Maximum) Then
-                RaiseEvent ValidationError(Me, New ValidationErrorEventArgs(Value))
                 UserEdit = False
+                Dim last As Object = Value
                 UpdateEditText()
+                RaiseEvent ValidationError(Me, New ValidationErrorEventArgs(last))
                 Return
             End If
             MyBase.ValidateEditText()
