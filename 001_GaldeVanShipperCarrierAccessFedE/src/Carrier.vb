@@ -306,7 +306,7 @@ Public Class Carrier
         End Try
 
         ' Test the DSN
-        Dim dsnName As String = Configuration.ConfigurationSettings.AppSettings("DSN.ShipManager")
+        Dim dsnName As String = System.Configuration.ConfigurationSettings.AppSettings("DSN.ShipManager")
         Try
             Dim driverName As String = "Microsoft Access Driver (*.mdb)"
             Dim installedDrivers As New System.Collections.Specialized.StringCollection

@@ -179,16 +179,36 @@ Public Class DHLLibrary
 
         ' Passing False makes an unregistered ProgID return Nothing instead of throwing, which
         ' leads to the message below.
-        dbConnectType = Type.GetTypeFromProgID("DHL.OdbcAccess.OdbcAdapter", False)
+        Try
+            dbConnectType = Type.GetTypeFromProgID("DHL.OdbcAccess.OdbcAdapter", False)
+        Catch ex As NotImplementedException
+            ' Mono has no COM: the folder comes from the class registration of the ProgID instead.
+            dbConnectType = Nothing
+            integrationPath = GetRegisteredCodeBaseFolder("DHL.OdbcAccess.OdbcAdapter")
+        End Try
 
-        If dbConnectType Is Nothing Then Throw New CarrierException(guid, "DHL EasyShip and DB Connect must be installed before you can enable the integration. [DHL DB Connect not found.]")
+        If dbConnectType Is Nothing AndAlso integrationPath Is Nothing Then Throw New CarrierException(guid, "DHL EasyShip and DB Connect must be installed before you can enable the integration. [DHL DB Connect not found.]")
 
-        integrationPath = Path.GetDirectoryName(dbConnectType.Assembly.Location)
+        If dbConnectType IsNot Nothing Then integrationPath = Path.GetDirectoryName(dbConnectType.Assembly.Location)
         If integrationPath = String.Empty Then Throw New CarrierException(guid, "DHL EasyShip Connect must be installed before you can enable the integration between Shipper and EasyShip. [DHL DB Connect install location is empty.]")
         If Not Directory.Exists(integrationPath) Then Throw New CarrierException(guid, "DHL EasyShip Connect must be installed before you can enable the integration between Shipper and EasyShip. [DHL DB Connect install location is missing.]")
 
         Return integrationPath
 
+    End Function
+
+    ''' <summary>
+    ''' The folder of the assembly registered for a ProgID's class, read the way COM finds it
+    ''' (HKCR\ProgID\CLSID, then the CodeBase of HKCR\CLSID\{clsid}\InprocServer32), or Nothing.
+    ''' </summary>
+    Private Shared Function GetRegisteredCodeBaseFolder(ByVal progID As String) As String
+        Using progIDKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(progID & "\CLSID", False)
+            If progIDKey Is Nothing Then Return Nothing
+            Using serverKey As RegistryKey = Registry.ClassesRoot.OpenSubKey("CLSID\" & progIDKey.GetValue(String.Empty, String.Empty).ToString() & "\InprocServer32", False)
+                If serverKey Is Nothing OrElse serverKey.GetValue("CodeBase") Is Nothing Then Return Nothing
+                Return Path.GetDirectoryName(New Uri(serverKey.GetValue("CodeBase").ToString()).LocalPath)
+            End Using
+        End Using
     End Function
 
     Public Shared Sub InstallMappingFiles(ByVal guid As String)
@@ -209,7 +229,7 @@ Public Class DHLLibrary
             ' entry had a folder, mappingFilesDir would stay empty and the placeholder would be
             ' replaced with an empty string.
             For Each mappingFile As String In MappingFiles
-                mappingDir = Path.GetDirectoryName(mappingFile)
+                mappingDir = Path.GetDirectoryName(mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
                 If mappingDir <> String.Empty Then
                     mappingFilesDir = Path.Combine(integrationPath, mappingDir)
                     If Directory.Exists(mappingFilesDir) Then Exit For
@@ -230,7 +250,7 @@ Public Class DHLLibrary
 
             Dim existingText As String
             For Each mappingFile As String In MappingFiles
-                mappingFilePath = Path.Combine(integrationPath, mappingFile)
+                mappingFilePath = Path.Combine(integrationPath, mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
 
                 ' An empty existing text means the file is missing, and then the resource is
                 ' always written unless it is empty too. Matching content is not rewritten, so a
@@ -254,7 +274,7 @@ Public Class DHLLibrary
                 newText = String.Empty
                 ' The resource name uses only the file name and drops the Utilities\ folder, so
                 ' file names in MappingFiles must be unique across folders.
-                Dim resourceFile As IO.Stream = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("GaldeVan.Shipper.CarrierAccess.DHLEasyShip." & Path.GetFileName(mappingFile))
+                Dim resourceFile As IO.Stream = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("GaldeVan.Shipper.CarrierAccess.DHLEasyShip." & Path.GetFileName(mappingFile.Replace("\"c, Path.DirectorySeparatorChar)))
                 Dim resourceReader As IO.StreamReader = Nothing
                 Try
                     If resourceFile IsNot Nothing Then resourceReader = New IO.StreamReader(resourceFile)
@@ -297,9 +317,9 @@ Public Class DHLLibrary
         Try
             Dim mappingDir As String
             For Each mappingFile As String In MappingFiles
-                mappingDir = Path.GetDirectoryName(mappingFile)
+                mappingDir = Path.GetDirectoryName(mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
 
-                mappingFilePath = Path.Combine(integrationPath, mappingFile)
+                mappingFilePath = Path.Combine(integrationPath, mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
                 ' Missing files are skipped, so uninstalling again after a partial removal does
                 ' not fail.
                 If File.Exists(mappingFilePath) Then File.Delete(mappingFilePath)

@@ -104,7 +104,7 @@ Public Class EndiciaLibrary
     ''' </summary>
     Private Shared Function CarrierDsn() As String
         If _carrierDsn = String.Empty Then
-            _carrierDsn = Configuration.ConfigurationSettings.AppSettings( _
+            _carrierDsn = System.Configuration.ConfigurationSettings.AppSettings( _
                 "DSN.Galaxy")
         End If
         Return _carrierDsn
@@ -231,13 +231,13 @@ Public Class EndiciaLibrary
         If profilepath = String.Empty Then
             profilepath = GetNextProfileDirectory(basepath)
             ' The new folder name, e.g. "Profile 003", becomes the profile's ProfileSafeName.
-            Dim profile As String = profilepath.Substring(profilepath.LastIndexOf("\") + 1)
+            Dim profile As String = System.IO.Path.GetFileName(profilepath)
             Try
                 Dim fileName As String
                 Dim fileResource As String
                 Dim fileContent As String
                 For Each file As String In ProfileFiles
-                    fileName = System.IO.Path.Combine(profilepath, file)
+                    fileName = System.IO.Path.Combine(profilepath, file.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
                     ' E.g. "Customs Options\Settings.xml" is read from the resource
                     ' "Profile.Customs Options.Settings.xml".
                     fileResource = ("Profile." + file.Replace("\"c, "."c))
@@ -347,7 +347,7 @@ Public Class EndiciaLibrary
     Private Shared Function GetShipperProfileDirectory(ByVal basepath As String) As String
         Dim profile As Xml.XmlDocument = GetShipperProfile(basepath)
         If profile Is Nothing Then Return String.Empty
-        Return System.IO.Path.GetDirectoryName(profile.BaseURI.Substring(8))
+        Return System.IO.Path.GetDirectoryName(New Uri(profile.BaseURI).LocalPath)
     End Function
 
     Private Shared Function GetPostBackDataMapPath(ByVal basepath As String, ByVal dsn As String) As String
@@ -436,7 +436,7 @@ Public Class EndiciaLibrary
             "gs:GalaxyProfile/gs:Fields/gs:PostBackDSN", ns)
         If pbdsn.InnerText <> dsn Then
             pbdsn.InnerText = dsn
-            settings.Save(settings.BaseURI.Substring(8))
+            settings.Save(New Uri(settings.BaseURI).LocalPath)
         End If
     End Function
 
@@ -450,8 +450,8 @@ Public Class EndiciaLibrary
             "gs:GalaxyProfile/gs:Fields/gs:SourceDSN", ns)
         If sdsn.InnerText <> dsn Then
             sdsn.InnerText = dsn
-            ' Same URI-to-path strip as SetPostBackDSN; unchanged files are not rewritten.
-            settings.Save(settings.BaseURI.Substring(8))
+            ' Same URI-to-path conversion as SetPostBackDSN; unchanged files are not rewritten.
+            settings.Save(New Uri(settings.BaseURI).LocalPath)
         End If
     End Function
 

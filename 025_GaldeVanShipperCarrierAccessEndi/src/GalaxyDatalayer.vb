@@ -146,12 +146,12 @@ Public Class GalaxyDatalayer
 
 #Region " Public Methods "
 
-	Public Overrides Function GetInboxShipment(ByVal storename As String, ByVal storeShipmentID As String, ByVal shipmentIsBackorder As Boolean) As ShipperService.ShipperDataset.ShipmentsDataTable
-		Dim shipments As ShipperService.ShipperDataset.ShipmentsDataTable
+	Public Overrides Function GetInboxShipment(ByVal storename As String, ByVal storeShipmentID As String, ByVal shipmentIsBackorder As Boolean) As ShipperDataset.ShipmentsDataTable
+		Dim shipments As ShipperDataset.ShipmentsDataTable
 		shipments = MyBase.GetInboxShipment(storename, storeShipmentID, shipmentIsBackorder)
 
 		If Not shipments Is Nothing Then
-			Using ds As New ShipperService.ShipperDataset
+			Using ds As New ShipperDataset
 				' The columns are copied to an array first, because removing from Columns
 				' while iterating it would throw. The new dataset serves only as the reference
 				' schema.
@@ -169,12 +169,12 @@ Public Class GalaxyDatalayer
 		Return shipments
 	End Function
 
-	Public Overrides Function GetInboxShipments(ByVal storename As String) As ShipperService.ShipperDataset.ShipmentsDataTable
-		Dim shipments As ShipperService.ShipperDataset.ShipmentsDataTable
+	Public Overrides Function GetInboxShipments(ByVal storename As String) As ShipperDataset.ShipmentsDataTable
+		Dim shipments As ShipperDataset.ShipmentsDataTable
 		shipments = MyBase.GetInboxShipments(storename)
 
 		If Not shipments Is Nothing Then
-			Using ds As New ShipperService.ShipperDataset
+			Using ds As New ShipperDataset
 				Dim columns(shipments.Columns.Count - 1) As DataColumn
 				Dim col As DataColumn
 				shipments.Columns.CopyTo(columns, 0)
@@ -189,11 +189,11 @@ Public Class GalaxyDatalayer
 		Return shipments
 	End Function
 
-       Public Overrides Function GetOutboxShipments(ByVal storename As String) As ShipperService.ShipperDataset.ShipmentsDataTable
-           Dim shipments As ShipperService.ShipperDataset.ShipmentsDataTable
+       Public Overrides Function GetOutboxShipments(ByVal storename As String) As ShipperDataset.ShipmentsDataTable
+           Dim shipments As ShipperDataset.ShipmentsDataTable
            shipments = MyBase.GetOutboxShipments(storename)
            If shipments.Count > 0 Then
-               Dim shipmentRow As ShipperService.ShipperDataset.ShipmentsRow
+               Dim shipmentRow As ShipperDataset.ShipmentsRow
                For Each shipmentRow In shipments
 				' RemoveShipmentFromOutbox must run before Delete, because a deleted row's
 				' values can no longer be read. Delete only marks the row, so this loop keeps
@@ -206,7 +206,7 @@ Public Class GalaxyDatalayer
 			Next
                shipments.AcceptChanges()
 		End If
-           Dim row As ShipperService.ShipperDataset.ShipmentsRow
+           Dim row As ShipperDataset.ShipmentsRow
            If shipments.Count > 0 Then
                For Each row In shipments
                    Try
@@ -279,7 +279,7 @@ Public Class GalaxyDatalayer
                shipments.AcceptChanges()
            End If
            If shipments.Count > 0 Then
-               Dim carrier As New GaldeVan.Shipper.CarrierAccess.Carrier
+               Dim carrier As New GaldeVan.Shipper.CarrierAccess.EndiciaGalaxy.Carrier
                For Each row In shipments
                    ' Every row that survives is tagged with the Carrier Guid as its processor.
                    row.ShipmentProcessor = carrier.Guid
@@ -288,8 +288,8 @@ Public Class GalaxyDatalayer
            If shipments.Count > 0 Then
                ' This is the trimmed override, so the inbox carries only standard columns. The
                ' IndexOf test skips any other column.
-               Dim inbox As ShipperService.ShipperDataset.ShipmentsDataTable = GetInboxShipments(storename)
-               Dim inboxRow As ShipperService.ShipperDataset.ShipmentsRow
+               Dim inbox As ShipperDataset.ShipmentsDataTable = GetInboxShipments(storename)
+               Dim inboxRow As ShipperDataset.ShipmentsRow
                Dim col As DataColumn
                Try
                    If (inbox.Rows.Count > 0) Then
@@ -322,7 +322,7 @@ Public Class GalaxyDatalayer
 
            ' This trim must come after the address mapping, since it removes the Endicia columns
            ' that the mapping reads.
-           Using ds As New ShipperService.ShipperDataset
+           Using ds As New ShipperDataset
                Dim columns(shipments.Columns.Count - 1) As DataColumn
                Dim col As DataColumn
                shipments.Columns.CopyTo(columns, 0)
@@ -336,7 +336,7 @@ Public Class GalaxyDatalayer
            Return shipments
        End Function
 
-       Public Function UpdateShipmentInInbox(ByVal shipment As ShipperService.ShipperDataset.ShipmentsRow, ByVal carrierReference As String) As Integer
+       Public Function UpdateShipmentInInbox(ByVal shipment As ShipperDataset.ShipmentsRow, ByVal carrierReference As String) As Integer
            Return MyBase.UpdateShipmentInInbox(shipment, carrierReference)
        End Function
 #End Region

@@ -255,7 +255,7 @@ Public Class Carrier
 	''' With throwException False, mapping file removal is best effort. In both cases the carrier
 	''' ends up inactive, even when removal fails.
 	''' </summary>
-	Public Sub CleanUp(throwException As Boolean)
+	Public Sub CleanUp(throwException As Boolean) Implements ICarrierInterface.CleanUp
 				
 		Try
 			UPSLibrary.UninstallMappingFiles(Me.Guid)

@@ -26,7 +26,37 @@ Public Class UPSLibrary
 	''' is missing. Values longer than nSize are truncated.
 	''' </summary>
 	<DllImport("kernel32.dll", EntryPoint:="GetPrivateProfileString", SetLastError:=True)> _
+	Private Shared Function Kernel32GetPrivateProfileString(lpAppName As String, lpKeyName As String, lpDefault As String, lpReturnedString As StringBuilder, nSize As Integer, lpFileName As String) As Integer
+	End Function
+
+	''' <summary>
+	''' The profile API on Windows. Elsewhere (no kernel32) the INI file is read here the same way:
+	''' a bare file name is looked up in %WINDIR%, section and key names match in any case, and
+	''' lpDefault is returned when the key is missing.
+	''' </summary>
 	Private Shared Function GetPrivateProfileString(lpAppName As String, lpKeyName As String, lpDefault As String, lpReturnedString As StringBuilder, nSize As Integer, lpFileName As String) As Integer
+		If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+			Return Kernel32GetPrivateProfileString(lpAppName, lpKeyName, lpDefault, lpReturnedString, nSize, lpFileName)
+		End If
+		Dim value As String = lpDefault
+		If System.IO.Path.GetFileName(lpFileName) = lpFileName Then lpFileName = System.IO.Path.Combine(Environment.GetEnvironmentVariable("WINDIR"), lpFileName)
+		If File.Exists(lpFileName) Then
+			Dim section As String = String.Empty
+			For Each line As String In File.ReadAllLines(lpFileName)
+				line = line.Trim()
+				Dim equals As Integer = line.IndexOf("="c)
+				If line.StartsWith("[") AndAlso line.EndsWith("]") Then
+					section = line.Substring(1, line.Length - 2).Trim()
+				ElseIf equals > 0 AndAlso String.Compare(section, lpAppName, True) = 0 AndAlso String.Compare(line.Substring(0, equals).Trim(), lpKeyName, True) = 0 Then
+					value = line.Substring(equals + 1).Trim()
+					Exit For
+				End If
+			Next
+		End If
+		If value.Length > nSize - 1 Then value = value.Substring(0, nSize - 1)
+		lpReturnedString.Length = 0
+		lpReturnedString.Append(value)
+		Return value.Length
 	End Function
 
 	''' <summary>

@@ -181,7 +181,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
             End If
         Next
 
-        Dim temp As New ShipperService.ShipperDataset
+        Dim temp As New ShipperDataset
         Using temp
             ' Columns are copied to an array first because removing from Columns while enumerating
             ' it would throw. Any column absent from the ShipperDataset Shipments schema is
@@ -201,7 +201,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
         Return inboxTable
     End Function
 
-    Public Overrides Function GetInboxShipments(ByVal storename As String) As ShipperService.ShipperDataset.ShipmentsDataTable
+    Public Overrides Function GetInboxShipments(ByVal storename As String) As ShipperDataset.ShipmentsDataTable
         Dim inboxTable As ShipperDataset.ShipmentsDataTable = MyBase.GetInboxShipments(storename)
 
         Dim shipment As ShipperDataset.ShipmentsRow
@@ -219,7 +219,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
             End If
         Next
 
-        Dim temp As New ShipperService.ShipperDataset
+        Dim temp As New ShipperDataset
         Using temp
             Dim columns As DataColumn() = New DataColumn(DirectCast(inboxTable, DataTable).Columns.Count - 1) {}
             DirectCast(inboxTable, DataTable).Columns.CopyTo(columns, 0)
@@ -343,7 +343,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
                 ' This calls the override in this class, so the inbox rows already have expanded
                 ' phones and zips and the Shipments column set. The table is disposed when the
                 ' Using block ends.
-                Dim inboxTable As ShipperService.ShipperDataset.ShipmentsDataTable = GetInboxShipments(storename)
+                Dim inboxTable As ShipperDataset.ShipmentsDataTable = GetInboxShipments(storename)
                 Using inboxTable
                     If inboxTable.Rows.Count > 0 Then
                         Dim locateMatchingInboxShipment As ShipperDataset.ShipmentsRow
@@ -373,7 +373,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
 
         End If
 
-        Dim temp As New ShipperService.ShipperDataset
+        Dim temp As New ShipperDataset
         Using temp
             Dim columns As DataColumn() = New DataColumn(DirectCast(outboxTable, DataTable).Columns.Count - 1) {}
             DirectCast(outboxTable, DataTable).Columns.CopyTo(columns, 0)
@@ -400,7 +400,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
         Dim ShipFromPhone As New OdbcParameter("ShipFromPhone", DatabaseUtilities.CompressPhoneFieldValue(shipment.Item("ShipFromPhone")))
         Dim ShipFromFax As New OdbcParameter("ShipFromFax", DatabaseUtilities.CompressPhoneFieldValue(shipment.Item("ShipFromFax")))
         Dim ShipmentInstructions As New OdbcParameter("ShipmentInstructions", DatabaseUtilities.CleanUpTextValue(shipment.Item("ShipmentInstructions")))
-        Return UpdateShipmentInInbox(shipment, carrierReference, _
+        Return MyBase.UpdateShipmentInInbox(shipment, carrierReference, _
                                      UPSBillingOption, UPSPackageType, _
                                      ShipToPhone, ShipToFax, ShipFromPhone, ShipFromFax, _
                                      ShipmentInstructions)

@@ -5,10 +5,13 @@
 # drivers and DSNs, the Windows registry keys (Mono's registry under MONO_REGISTRY_PATH), the Mono
 # dllmap of the ODBC installer library, and the files each carrier's Initialize reads.
 #
-# Idempotent. Run it (or source it) before the desktop program or the tests:
-#   eval "$(stubs/carriers/setup.sh)"      # prints the export lines it also writes to $CARRIERS_RUN/env.sh
-# Stop the database with: stubs/carriers/setup.sh stop
-set -e
+# Idempotent. Source it, or run it and eval what it prints, before the desktop program or the tests:
+#   . stubs/carriers/setup.sh      or      eval "$(stubs/carriers/setup.sh)"
+# It exports (and prints) ODBCSYSINI, ODBCINI, MONO_CONFIG, MONO_REGISTRY_PATH and WINDIR; the files
+# live under $CARRIERS_RUN (default: run/carriers in the repository). Stop the database with:
+#   stubs/carriers/setup.sh stop
+carriers_setup() {
+local HERE RUN SOCK PIDFILE DRIVER
 HERE="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 RUN="${CARRIERS_RUN:-$(cd "$HERE/../.." && pwd)/run/carriers}"
 SOCK="$RUN/mysqld.sock"
@@ -18,9 +21,9 @@ DRIVER=/usr/lib/x86_64-linux-gnu/odbc/libmaodbc.so
 
 db_running() { [ -S "$SOCK" ] && [ -f "$PIDFILE" ] && kill -0 "$(cat "$PIDFILE")" 2>/dev/null; }
 
-if [ "$1" = "stop" ]; then
+if [ "${1:-}" = "stop" ]; then
   if db_running; then kill "$(cat "$PIDFILE")"; fi
-  exit 0
+  return 0
 fi
 
 mkdir -p "$RUN"
@@ -29,17 +32,17 @@ mkdir -p "$RUN"
 if ! db_running; then
   if [ ! -d "$RUN/data/mysql" ]; then
     mariadb-install-db --user=root --datadir="$RUN/data" --auth-root-authentication-method=socket \
-      --skip-test-db >"$RUN/install-db.log" 2>&1
+      --skip-test-db >"$RUN/install-db.log" 2>&1 || { echo "see $RUN/install-db.log" >&2; return 1; }
   fi
   rm -f "$SOCK"
   mariadbd --no-defaults --user=root --datadir="$RUN/data" --socket="$SOCK" --pid-file="$PIDFILE" \
     --skip-networking --log-error="$RUN/mysqld.err" >/dev/null 2>&1 &
   for i in $(seq 1 60); do db_running && break; sleep 0.5; done
-  db_running || { echo "MariaDB did not start, see $RUN/mysqld.err" >&2; exit 1; }
+  db_running || { echo "MariaDB did not start, see $RUN/mysqld.err" >&2; return 1; }
 fi
 for c in fedex dhl endicia ups; do
-  mariadb --no-defaults -uroot --socket="$SOCK" -e "CREATE DATABASE IF NOT EXISTS shipper_$c"
-  mariadb --no-defaults -uroot --socket="$SOCK" "shipper_$c" <"$HERE/sql/$c.sql"
+  mariadb --no-defaults -uroot --socket="$SOCK" -e "CREATE DATABASE IF NOT EXISTS shipper_$c" || return 1
+  mariadb --no-defaults -uroot --socket="$SOCK" "shipper_$c" <"$HERE/sql/$c.sql" || return 1
 done
 
 # --- unixODBC: drivers (also as the Access driver name the carriers check for) and DSNs ---------
@@ -107,7 +110,7 @@ printf '[Config]\r\nNetPath=%s\r\nPath=%s\r\n' "$RUN/ups/net" "$RUN/ups/program"
 [ -f "$RUN/ups/program/SHIPUSER.INI" ] || printf '[Configuration]\r\nApplicationType=Standalone PC\r\n[Database]\r\nenableKeyedImport=0\r\n' >"$RUN/ups/program/SHIPUSER.INI"
 if [ ! -f "$RUN/ups/program/WORLDSHIPTD.EXE" ]; then
   dotnet build "$HERE/WorldShip/WorldShip.vbproj" -nologo -v q -o "$RUN/ups/build" >"$RUN/ups/build.log" 2>&1 \
-    || { echo "WorldShip stand-in did not build, see $RUN/ups/build.log" >&2; exit 1; }
+    || { echo "WorldShip stand-in did not build, see $RUN/ups/build.log" >&2; return 1; }
   cp "$RUN/ups/build/WORLDSHIPTD.exe" "$RUN/ups/program/WORLDSHIPTD.EXE"
 fi
 
@@ -119,4 +122,7 @@ export MONO_CONFIG='$RUN/mono-config'
 export MONO_REGISTRY_PATH='$RUN/registry'
 export WINDIR='$RUN/windows'
 EOF
+. "$RUN/env.sh"
 cat "$RUN/env.sh"
+}
+if (return 0 2>/dev/null); then carriers_setup "$@"; else carriers_setup "$@" || exit 1; fi

@@ -1,0 +1,1 @@
+// Functions of your own for the Shipper mapping scripts go here.

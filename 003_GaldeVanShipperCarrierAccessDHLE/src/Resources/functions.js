@@ -1,0 +1,4 @@
+// Helpers for the Shipper mapping scripts.
+function blankToNull(value) {
+    return (value === undefined || value === '') ? null : value;
+}
