@@ -25,8 +25,8 @@ Public Class MyExceptionManager
 			If Not owner Is Nothing Then
 				values.Add("IWin32Window", owner.Handle.ToString)
 			End If
-			If Not Shipper.License Is Nothing Then
-				values.Add(Shipper.License.Values)
+			If Not Product.Shipper.License Is Nothing Then
+				values.Add(Product.Shipper.License.Values)
 			End If
 			Dim mi As MethodInfo = typ.GetMethod("Publish", _
 				New Type() {GetType(System.Exception), GetType(System.Collections.Specialized.NameValueCollection)})

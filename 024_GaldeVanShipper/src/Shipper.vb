@@ -1,6 +1,9 @@
 Imports System.ComponentModel
 Imports GaldeVan.Licensing
 
+' The class sits in its own namespace so that it does not hide the namespace GaldeVan.Shipper in
+' the qualified names (Shipper.DataAccess, Shipper.AddressControl, ...) used in this project.
+Namespace Product
 <LicenseProvider(GetType(Licensing.ExtendedLicenseProvider))> _
 Public Class Shipper
 	Implements IDisposable
@@ -28,3 +31,4 @@ Public Class Shipper
 		End If
 	End Sub
 End Class
+End Namespace

@@ -130,7 +130,12 @@ Public Class Toast
         ' Raises Load, which starts the fade timer, because the window is shown through
         ' ShowWindow rather than Show.
         MyBase.OnLoad(EventArgs.Empty)
-        ShowWindow(Me.Handle, SW_SHOWNOACTIVATE)
+        Try
+            ShowWindow(Me.Handle, SW_SHOWNOACTIVATE)
+        Catch ex As Exception
+            ' Without user32 (Mono on Linux) the toast is shown the ordinary way.
+            Me.Visible = True
+        End Try
     End Sub
 
     Private Sub Message_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Message.Click
