@@ -1,0 +1,153 @@
+Imports System.Reflection
+Imports GaldeVan.Shipper.DataAccess
+Imports GaldeVan.Shipper.DataAccess.ShipperService
+Imports Svc = GaldeVan.ShipperService
+
+Public Class DataAccessTests
+
+    ' A store's ShipperService as far as GetServiceToken reaches it: licensed by a licence the
+    ' test builds itself, with a salt per user.
+    Private Class TokenService
+        Inherits Svc.ShipperServiceBase
+        Public Sub New(ByVal serialNumber As String)
+            _license = New GaldeVan.Licensing.ExtendedLicense(serialNumber)
+        End Sub
+        Protected Overrides Function GetSaltFromStore(ByVal username As String) As String
+            Return "salt of " & username
+        End Function
+        Protected Overrides Function AuthorizedInStore(ByVal username As String, ByVal password As String) As Boolean
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function ChangePasswordInStore(ByVal username As String, ByVal oldPassword As String, ByVal newPassword As String) As Boolean
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function GetIdentity() As System.Security.Principal.IIdentity
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function GetDropShippersFromStore() As String()
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function GetShipperAddressFromStore(ByVal name As String) As Svc.ShippingAddress
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function GetShippingMethodsFromStore() As Svc.ShippingMethod()
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function GetStoreInformationFromStore() As Svc.StoreInformation
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function GetUsernamesFromStore() As String()
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function GetVersionOfService() As Svc.VersionInformation
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function SendReceiveShipmentsFromStore(ByVal shipments As Svc.ShipperDataset, ByVal options As Svc.SendReceiveOptions) As Svc.ShipperDataset
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Function SendShipmentsToStore(ByVal shipments As Svc.ShipperDataset, ByVal options As Svc.SendReceiveOptions) As Svc.ShipperDataset
+            Throw New NotSupportedException()
+        End Function
+        Protected Overrides Sub UpdateShipperAddressInStore(ByVal address As Svc.ShippingAddress)
+            Throw New NotSupportedException()
+        End Sub
+    End Class
+
+    ' The agent's own (private) steps of GetServiceToken, called as it calls them.
+    Private Shared Function Agent(ByVal name As String, ByVal a As String, ByVal b As String) As String
+        Dim method As MethodInfo = GetType(WebServicesAgentBase).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static, Nothing, New Type() {GetType(String), GetType(String)}, Nothing)
+        Return CStr(method.Invoke(Nothing, New Object() {a, b}))
+    End Function
+
+    Private Shared Function AskToken(ByVal service As TokenService, ByVal serial As String, ByVal requestSerial As String) As String
+        service.Username = New Svc.ShipperServiceBase.UsernameToken()
+        service.Username.Username = "serviceAdmin"
+        service.Username.Password = Agent("GetPasswordHash", serial, "saltPassword")
+        Return service.GetServiceToken(Agent("GetEncryptedServiceRequest", "clerk", requestSerial))
+    End Function
+
+    <Fact>
+    Public Sub ServiceTokenIsSharedThroughTheSerialNumber()
+        Dim token As String = AskToken(New TokenService("SN-1234-5678"), "SN-1234-5678", "SN-1234-5678")
+        Assert.Equal("salt of clerk", Agent("GetSaltFromToken", token, "SN-1234-5678"))
+        Assert.ThrowsAny(Of Exception)(Function() Agent("GetSaltFromToken", token, "SN-0000-0000"))
+        ' A request encrypted with another serial number is refused, as is a wrong admin hash.
+        Assert.ThrowsAny(Of Exception)(Function() AskToken(New TokenService("SN-1234-5678"), "SN-1234-5678", "SN-0000-0000"))
+        Assert.ThrowsAny(Of Exception)(Function() AskToken(New TokenService("SN-1234-5678"), "SN-0000-0000", "SN-1234-5678"))
+    End Sub
+
+    <Fact>
+    Public Sub FailedCallIsReportedAsSendReceiveError()
+        Dim agent As New WebServicesAgent()
+        Dim reported As WebServicesAgentBase.SendReceiveErrorEventArgs = Nothing
+        AddHandler agent.SendReceiveError, Sub(sender As Object, e As WebServicesAgentBase.SendReceiveErrorEventArgs) reported = e
+        ' Nothing listens on port 1 of this machine.
+        Assert.Null(agent.GetVersionInformation("http://127.0.0.1:1/shipper/", New Net.NetworkCredential("web", "pw"), Nothing))
+        Assert.Equal("http://127.0.0.1:1/shipper/", reported.StoreName)
+        Assert.Contains("can not be reached", reported.Message)
+        Assert.Contains("refused", reported.Message.ToLower())
+        reported = Nothing
+        Assert.False(agent.TestConnectivity("http://127.0.0.1:1/shipper/", Nothing, Nothing))
+        Assert.NotNull(reported)
+    End Sub
+
+    Private Shared Function Shipment(ByVal ds As ShipperDataset, ByVal store As String, ByVal id As String) As ShipperDataset.ShipmentsRow
+        Dim s As ShipperDataset.ShipmentsRow = ds.Shipments.NewShipmentsRow()
+        s.StoreName = store
+        s.StoreShipmentID = id
+        s.ShipmentIsBackorder = False
+        ds.Shipments.AddShipmentsRow(s)
+        Return s
+    End Function
+
+    ' What SendReceiveStoreTask keeps of a store's answer.
+    <Fact>
+    Public Sub StoreAnswerRowsAreValidatedForTheStore()
+        Dim ds As New ShipperDataset()
+        Dim s As ShipperDataset.ShipmentsRow = Shipment(ds, "Shop", "1")
+        Assert.False(ShipperDatasetLibrary.ValidateShipmentsRow(s, "Shop"))
+        s.StageID = 4
+        Assert.True(ShipperDatasetLibrary.ValidateShipmentsRow(s, "SHOP"))
+        Assert.False(ShipperDatasetLibrary.ValidateShipmentsRow(s, "Other shop"))
+        s.StageID = 3
+        Assert.False(ShipperDatasetLibrary.ValidateShipmentsRow(s, "Shop"))
+
+        Dim c As ShipperDataset.ShipmentConflictsRow = ds.ShipmentConflicts.NewShipmentConflictsRow()
+        c.StoreName = "Shop" : c.StoreShipmentID = "1" : c.ShipmentIsBackorder = False
+        c.ConflictType = ConflictType.NoConflict
+        Assert.False(ShipperDatasetLibrary.ValidateShipmentConflictsRow(c, "Shop"))
+        c.ConflictType = 99
+        Assert.False(ShipperDatasetLibrary.ValidateShipmentConflictsRow(c, "Shop"))
+        c.ConflictType = ConflictType.ShipmentChanged
+        Assert.True(ShipperDatasetLibrary.ValidateShipmentConflictsRow(c, "Shop"))
+
+        Dim item As ShipperDataset.ItemsRow = ds.Items.NewItemsRow()
+        item.StoreName = "Shop" : item.ShipmentIsBackorder = False
+        Assert.False(ShipperDatasetLibrary.ValidateItemsRow(item, "Shop"))
+        item.StoreShipmentID = "1"
+        Assert.True(ShipperDatasetLibrary.ValidateItemsRow(item, "Shop"))
+    End Sub
+
+    <Fact>
+    Public Sub BackfillFillsNullsAndLeavesKeys()
+        Dim ds As New ShipperDataset()
+        Dim s As ShipperDataset.ShipmentsRow = Shipment(ds, "Shop", "1")
+        s.OrderNumber = "1001"
+        Dim filled As Integer = ShipperDatasetLibrary.BackfillShipmentsRow(s)
+        Assert.True(filled > 0)
+        Assert.Equal(1, s.StageID)
+        Assert.Equal("1001", s.OrderNumber)
+        Assert.Equal(String.Empty, s.ShipToCompany)
+        Assert.Equal(ConflictType.NoConflict, CType(s.ConflictType, ConflictType))
+        Assert.True(s.IsShipmentIDNull)
+        Assert.True(ShipperDatasetLibrary.ValidateShipmentsRow(s, "Shop"))
+        Assert.Equal(0, ShipperDatasetLibrary.BackfillShipmentsRow(s))
+
+        Dim c As ShipperDataset.ShipmentConflictsRow = ds.ShipmentConflicts.NewShipmentConflictsRow()
+        c.StoreName = "Shop" : c.StoreShipmentID = "1" : c.ShipmentIsBackorder = False
+        ShipperDatasetLibrary.BackfillShipmentConflictsRow(c)
+        Assert.Equal(ConflictType.Unknown, CType(c.ConflictType, ConflictType))
+        Assert.True(ShipperDatasetLibrary.ValidateShipmentConflictsRow(c, "Shop"))
+    End Sub
+
+End Class
