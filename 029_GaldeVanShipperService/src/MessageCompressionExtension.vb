@@ -36,19 +36,19 @@ Public Class MessageCompressionExtension
 
     Public Overrides Sub ProcessMessage(ByVal message As SoapMessage)
 
-        ' Only BeforeDeserialize and AfterDeserialize do work. The two serialize stages pass
-        ' through, and any other stage throws.
+        ' The request is decompressed before it is deserialized and the response compressed
+        ' after it is serialized. The other two stages pass through, and any other stage throws.
         Select Case message.Stage
 
             Case SoapMessageStage.AfterDeserialize
 
-                DecompressMessage(message)
-
             Case SoapMessageStage.AfterSerialize
+
+                CompressMessage(message)
 
             Case SoapMessageStage.BeforeDeserialize
 
-                CompressMessage(message)
+                DecompressMessage(message)
 
             Case SoapMessageStage.BeforeSerialize
 

@@ -50,14 +50,15 @@ Public Class RemoveTimezoneExtension
 
                 Case SoapMessageStage.AfterDeserialize
 
-                    ' This stage copies the stream through unchanged.
-                    CopyStream(_oldstream,_newstream)
-
                 Case SoapMessageStage.AfterSerialize
+
+                    ' The serialized response is rewritten into the outgoing stream.
+                    RemoveTimezone(message)
 
                 Case SoapMessageStage.BeforeDeserialize
 
-                    RemoveTimezone(message)
+                    ' The request is copied through unchanged for deserialization.
+                    CopyStream(_oldstream,_newstream)
 
                 Case SoapMessageStage.BeforeSerialize
 

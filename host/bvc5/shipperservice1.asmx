@@ -1,0 +1,1 @@
+<%@ WebService Class="GaldeVan.ShipperService.Bvc5.ShipperService, GaldeVan.ShipperService.BVC5" %>
