@@ -256,7 +256,8 @@ Namespace Infragistics.Win.Misc
         End Function
     End Class
 
-    ''' <summary>Places controls left to right in their order in the container, starting a new line when one is full.</summary>
+    ''' <summary>Places controls left to right in their order in the container, 5 pixels apart and from the edges,
+    ''' starting a new line when one is full.</summary>
     Public Class UltraFlowLayoutManager
         Inherits LayoutManagerBase
         Private Const Gap As Integer = 5
@@ -267,11 +268,11 @@ Namespace Infragistics.Win.Misc
         End Sub
 
         Protected Overrides Sub LayoutControls(ByVal area As Rectangle)
-            Dim x As Integer = area.Left, y As Integer = area.Top, lineHeight As Integer = 0
+            Dim x As Integer = area.Left + Gap, y As Integer = area.Top + Gap, lineHeight As Integer = 0
             For Each c As Control In ContainerControl.Controls
                 If Not IsShown(c) Then Continue For
-                If x > area.Left AndAlso x + c.Width > area.Right Then
-                    x = area.Left
+                If x > area.Left + Gap AndAlso x + c.Width > area.Right Then
+                    x = area.Left + Gap
                     y += lineHeight + Gap
                     lineHeight = 0
                 End If
