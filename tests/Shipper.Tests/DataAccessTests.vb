@@ -91,6 +91,23 @@ Public Class DataAccessTests
         Assert.NotNull(reported)
     End Sub
 
+    ' The carrier plug-ins this project builds lie beside the CarrierAccess library.
+    <Fact>
+    Public Sub FindCarriersLoadsEveryCarrierBesideTheLibrary()
+        Dim codes As New List(Of String)
+        For Each carrier As GaldeVan.Shipper.CarrierAccess.ICarrierInterface In GaldeVan.Shipper.CarrierAccess.Wrapper.FindCarriers()
+            codes.Add(carrier.Code)
+        Next
+        codes.Sort()
+        Assert.Equal(New String() {"DHL", "FEDEX", "UPS", "USPS"}, codes.ToArray())
+        Dim services As GaldeVan.Shipper.CarrierAccess.CarrierServiceCollection = GaldeVan.Shipper.CarrierAccess.Wrapper.Carrier("14e04115-637d-40b4-b31f-de6642d82f33").Services()
+        Assert.Equal("Ground", services("ground").Name)
+        Assert.Equal("92", services.GetCode("Ground"))
+        Assert.Equal("Ground Home Delivery", services.GetName("90"))
+        Assert.Equal(String.Empty, services.GetName("PRIORITY"))
+        Assert.Null(services("Priority Mail"))
+    End Sub
+
     Private Shared Function Shipment(ByVal ds As ShipperDataset, ByVal store As String, ByVal id As String) As ShipperDataset.ShipmentsRow
         Dim s As ShipperDataset.ShipmentsRow = ds.Shipments.NewShipmentsRow()
         s.StoreName = store
