@@ -408,7 +408,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private ReadOnly _key As String
         Private ReadOnly _columns As ColumnsCollection
         Private ReadOnly _override As New UltraGridOverride
-        Friend Layout As UltraGridLayout
+        Private _layout As UltraGridLayout
 
         Public Sub New(ByVal key As String, ByVal parentIndex As Integer)
             _key = key
@@ -425,6 +425,15 @@ Namespace Infragistics.Win.UltraWinGrid
             Get
                 Return _columns
             End Get
+        End Property
+
+        Public Property Layout() As UltraGridLayout
+            Get
+                Return _layout
+            End Get
+            Friend Set(ByVal value As UltraGridLayout)
+                _layout = value
+            End Set
         End Property
 
         Public ReadOnly Property Override() As UltraGridOverride

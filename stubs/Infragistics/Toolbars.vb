@@ -483,7 +483,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             If Exists(tool.Key) Then Throw New ArgumentException("A tool with the key '" & tool.Key & "' already exists.")
             tool.RootManager = _manager
             _items.Add(tool)
-            _manager.Rebuild()
+            _manager.RefreshItems()
         End Sub
 
         Public Sub AddRange(ByVal tools() As ToolBase)
@@ -501,7 +501,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             For Each t As ToolBase In _items
                 If TypeOf t Is PopupMenuTool Then DirectCast(t, PopupMenuTool).Tools.RemoveKey(tool.Key)
             Next
-            _manager.Rebuild()
+            _manager.RefreshItems()
         End Sub
 
         Public Sub CopyTo(ByVal array As Array, ByVal index As Integer)
