@@ -412,13 +412,37 @@ Namespace Infragistics.Win.UltraWinToolbars
             Changed()
         End Sub
 
-        ''' <summary>Places a new instance of the manager's tool of this key here.</summary>
+        ''' <summary>Places a new instance of the manager's tool of this key here (on a toolbar not yet given to a
+        ''' manager, the instance is made when the toolbar is added to one).</summary>
         Public Function AddTool(ByVal key As String) As ToolBase
-            Dim root As ToolBase = Manager.Tools(key)
-            Dim t As ToolBase = CType(Activator.CreateInstance(root.GetType(), New Object() {key}), ToolBase)
+            Dim t As ToolBase
+            If Manager Is Nothing Then t = New PendingTool(key) Else t = Instance(key)
             AddRange(New ToolBase() {t})
             Return t
         End Function
+
+        Private Function Instance(ByVal key As String) As ToolBase
+            Dim root As ToolBase = Manager.Tools(key)
+            Dim t As ToolBase = CType(Activator.CreateInstance(root.GetType(), New Object() {key}), ToolBase)
+            t.Collection = Me
+            Return t
+        End Function
+
+        ''' <summary>Makes the instances that AddTool could not make before there was a manager.</summary>
+        Friend Sub ResolvePending()
+            For i As Integer = 0 To _items.Count - 1
+                If TypeOf _items(i) Is PendingTool Then _items(i) = Instance(_items(i).Key)
+            Next
+        End Sub
+
+        ''' <summary>A tool added by key before its manager was known.</summary>
+        Private Class PendingTool
+            Inherits ToolBase
+
+            Friend Sub New(ByVal key As String)
+                MyBase.New(key)
+            End Sub
+        End Class
 
         Public Sub Remove(ByVal tool As ToolBase)
             _items.Remove(tool)
@@ -594,6 +618,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As UltraToolbar)
             item.Manager = _manager
+            item.Tools.ResolvePending()
             MyBase.InsertItem(index, item)
             _manager.Rebuild()
         End Sub
@@ -759,7 +784,9 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Dim dd As ToolStripDropDownItem
                 If inMenu Then dd = New ToolStripMenuItem Else dd = New ToolStripDropDownButton
                 AttachMenu(dd.DropDown, DirectCast(t, PopupMenuTool))
-                dd.DropDownItems.Add(New ToolStripMenuItem With {.Enabled = False})
+                ' Filled now too, so that the shortcut keys of its items work before it is first opened.
+                Fill(dd.DropDownItems, DirectCast(t, PopupMenuTool).Tools, True, Nothing)
+                If dd.DropDownItems.Count = 0 Then dd.DropDownItems.Add(New ToolStripMenuItem With {.Enabled = False})
                 item = dd
             ElseIf TypeOf t Is LabelTool Then
                 item = New ToolStripLabel
