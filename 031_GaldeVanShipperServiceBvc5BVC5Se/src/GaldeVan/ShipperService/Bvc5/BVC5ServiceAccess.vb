@@ -859,7 +859,7 @@ Namespace Global.GaldeVan.ShipperService.Bvc5
             ' list is shared by all callers and users. With a one-hour sliding expiry, it stays
             ' cached as long as it is read at least once an hour, so changes to the store's
             ' shipping methods show only after the entry lapses.
-            Dim result As ShippingMethod() = HttpContext.Current.Cache(SHIPPINGMETHODSKEY)
+            Dim result As BVC5Services3.ShippingMethod() = HttpContext.Current.Cache(SHIPPINGMETHODSKEY)
             If result Is Nothing Then
                 Dim service As WebServices3 = Nothing
                 Try
@@ -870,7 +870,7 @@ Namespace Global.GaldeVan.ShipperService.Bvc5
                     End If
                     ' Cache.Add keeps an entry that another request stored first. Concurrent first
                     ' calls each fetch the list, but only one copy stays cached.
-                    HttpContext.Current.Cache.Add(SHIPPINGMETHODSKEY, result, Nothing, Cache.NoAbsoluteExpiration, TimeSpan.FromHours(1), CacheItemPriority.Normal, Nothing)
+                    HttpContext.Current.Cache.Add(SHIPPINGMETHODSKEY, result, Nothing, Cache.NoAbsoluteExpiration, System.TimeSpan.FromHours(1), CacheItemPriority.Normal, Nothing)
                 Finally
                     If Not service Is Nothing Then
                         service.Dispose()
@@ -883,13 +883,13 @@ Namespace Global.GaldeVan.ShipperService.Bvc5
 
 
         Public Shared Function Shipping_ShippingMethod_FindByBvin(ByRef token As GaldeVan.ShipperService.Bvc5.BVC5Services3.AuthenticationToken, ByVal bvin As String) As GaldeVan.ShipperService.Bvc5.BVC5Services3.ShippingMethod
-            Dim result As ShippingMethod = Nothing
+            Dim result As BVC5Services3.ShippingMethod = Nothing
             If Not System.Web.HttpContext.Current Is Nothing Then
                 ' Shipping methods are cached one by one under "method-" plus the bvin, with no
                 ' expiry. This is separate from the one-hour list cached by
                 ' Shipping_ShippingMethod_FindAll, so the two can disagree after a change in the
                 ' store.
-                result = CType(HttpContext.Current.Cache("method-" & bvin), ShippingMethod)
+                result = CType(HttpContext.Current.Cache("method-" & bvin), BVC5Services3.ShippingMethod)
             End If
             If result Is Nothing Then
                 Dim service As WebServices3 = Nothing

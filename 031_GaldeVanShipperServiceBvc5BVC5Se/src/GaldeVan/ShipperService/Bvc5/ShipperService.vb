@@ -109,7 +109,7 @@ Public Class ShipperService
         If (Me.Username Is Nothing) Then Return Nothing
         ' Both parts must be non-null, but empty strings still go on to the store check.
         If Username.Username Is Nothing OrElse Username.Password Is Nothing Then Return Nothing
-        Return New ServiceUser(Username.Username, AuthenticationType.CustomForm, StoreDatalayer.IsUserAuthentic(Username.Username, Username.Password))
+        Return New ServiceUser(Username.Username, AuthenticationType.BVC5Authentication, StoreDatalayer.IsUserAuthentic(Username.Username, Username.Password))
     End Function
 End Class
 End Namespace
