@@ -104,7 +104,7 @@ Public Class CarrierJobs
 
     ''' <summary>
     ''' The common job: export, check the Inbox columns, ship through the carrier software's SQL,
-    ''' import, remove. Returns the imported row for the carrier's own checks.
+    ''' import with tracking number, charge and ship date, remove.
     ''' </summary>
     Private Shared Sub RoundTrip(ByVal carrier As ICarrierInterface, ByVal dsn As String, ByVal service As String, _
             ByVal extraFields As NameValueCollection, ByVal inboxColumns As String, ByVal expected() As Object, _
