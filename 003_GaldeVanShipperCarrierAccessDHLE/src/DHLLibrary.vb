@@ -9,9 +9,9 @@ Public Class DHLLibrary
     ''' The first entry belongs in the DB Connect folder itself, and the rest go in one subfolder.
     ''' InstallMappingFiles takes the mapping folder from the first entry that has a folder.
     ''' UninstallMappingFiles tries to remove that folder after each file, so it goes only once it
-    ''' holds no files.
+    ''' holds no files. The names are written with "\" and read with this system's separator.
     ''' </summary>
-    Private Shared MappingFiles As String() = { _
+    Private Shared MappingFiles As String() = Array.ConvertAll(New String() { _
         "EtlStudioConfig.xml", _
         "Utilities\CustDBAccessConfig.xml", _
         "Utilities\functions.js", _
@@ -26,7 +26,7 @@ Public Class DHLLibrary
         "Utilities\mapping_update_deleted_shipment_dhl2cust.js", _
         "Utilities\mapping_update_pieces_shipment_dhl2cust.js", _
         "Utilities\mapping_update_shipment_dhl2cust.js", _
-        "Utilities\UserDefinedFuncs.js"}
+        "Utilities\UserDefinedFuncs.js"}, Function(file As String) file.Replace("\"c, Path.DirectorySeparatorChar))
 
     ''' <summary>
     ''' Missing, unreadable or incomplete settings are ignored without an error.
@@ -229,7 +229,7 @@ Public Class DHLLibrary
             ' entry had a folder, mappingFilesDir would stay empty and the placeholder would be
             ' replaced with an empty string.
             For Each mappingFile As String In MappingFiles
-                mappingDir = Path.GetDirectoryName(mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
+                mappingDir = Path.GetDirectoryName(mappingFile)
                 If mappingDir <> String.Empty Then
                     mappingFilesDir = Path.Combine(integrationPath, mappingDir)
                     If Directory.Exists(mappingFilesDir) Then Exit For
@@ -250,7 +250,7 @@ Public Class DHLLibrary
 
             Dim existingText As String
             For Each mappingFile As String In MappingFiles
-                mappingFilePath = Path.Combine(integrationPath, mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
+                mappingFilePath = Path.Combine(integrationPath, mappingFile)
 
                 ' An empty existing text means the file is missing, and then the resource is
                 ' always written unless it is empty too. Matching content is not rewritten, so a
@@ -274,7 +274,7 @@ Public Class DHLLibrary
                 newText = String.Empty
                 ' The resource name uses only the file name and drops the Utilities\ folder, so
                 ' file names in MappingFiles must be unique across folders.
-                Dim resourceFile As IO.Stream = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("GaldeVan.Shipper.CarrierAccess.DHLEasyShip." & Path.GetFileName(mappingFile.Replace("\"c, Path.DirectorySeparatorChar)))
+                Dim resourceFile As IO.Stream = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("GaldeVan.Shipper.CarrierAccess.DHLEasyShip." & Path.GetFileName(mappingFile))
                 Dim resourceReader As IO.StreamReader = Nothing
                 Try
                     If resourceFile IsNot Nothing Then resourceReader = New IO.StreamReader(resourceFile)
@@ -317,9 +317,9 @@ Public Class DHLLibrary
         Try
             Dim mappingDir As String
             For Each mappingFile As String In MappingFiles
-                mappingDir = Path.GetDirectoryName(mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
+                mappingDir = Path.GetDirectoryName(mappingFile)
 
-                mappingFilePath = Path.Combine(integrationPath, mappingFile.Replace("\"c, Path.DirectorySeparatorChar))
+                mappingFilePath = Path.Combine(integrationPath, mappingFile)
                 ' Missing files are skipped, so uninstalling again after a partial removal does
                 ' not fail.
                 If File.Exists(mappingFilePath) Then File.Delete(mappingFilePath)
