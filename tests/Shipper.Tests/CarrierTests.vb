@@ -10,40 +10,24 @@ Imports GaldeVan.Shipper.DataAccess.ShipperService
 ''' </summary>
 Public Class CarrierTests
 
-    ''' <summary>
-    ''' Each job runs in a fresh AppDomain with this assembly's config file (DSN.* settings): on Mono,
-    ''' a test elsewhere that touches System.Web replaces the configuration of xunit's AppDomain.
-    ''' </summary>
-    Private Shared Sub InFreshDomain(ByVal job As String)
-        Dim setup As New AppDomainSetup()
-        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
-        setup.ConfigurationFile = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile
-        Dim domain As AppDomain = AppDomain.CreateDomain(job, Nothing, setup)
-        Try
-            CallByName(domain.CreateInstanceAndUnwrap(GetType(CarrierJobs).Assembly.FullName, GetType(CarrierJobs).FullName), job, CallType.Method)
-        Finally
-            AppDomain.Unload(domain)
-        End Try
-    End Sub
-
     <Fact>
     Public Sub FedExShipManagerExportsAndImports()
-        InFreshDomain("FedExShipManager")
+        FreshDomain.Run(GetType(CarrierJobs), "FedExShipManager")
     End Sub
 
     <Fact>
     Public Sub DHLEasyShipExportsAndImports()
-        InFreshDomain("DHLEasyShip")
+        FreshDomain.Run(GetType(CarrierJobs), "DHLEasyShip")
     End Sub
 
     <Fact>
     Public Sub EndiciaGalaxyExportsAndImports()
-        InFreshDomain("EndiciaGalaxy")
+        FreshDomain.Run(GetType(CarrierJobs), "EndiciaGalaxy")
     End Sub
 
     <Fact>
     Public Sub UPSWorldShipExportsAndImports()
-        InFreshDomain("UPSWorldShip")
+        FreshDomain.Run(GetType(CarrierJobs), "UPSWorldShip")
     End Sub
 
 End Class

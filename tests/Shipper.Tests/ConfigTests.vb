@@ -4,6 +4,29 @@ Public Class ConfigTests
 
     <Fact>
     Public Sub SettingsSavedComeBackFromAFreshLoad()
+        FreshDomain.Run(GetType(ConfigJobs), "SettingsSavedComeBackFromAFreshLoad")
+    End Sub
+
+    <Fact>
+    Public Sub MethodTranslationWithoutStoreCarrierMatchesEveryCarrier()
+        Dim translations As New ShipmentMethodTranslationCollection
+        translations.Add(New ShipmentMethodTranslation("UPS", "Ground", "guid", "03"))
+        translations.Add(New ShipmentMethodTranslation(String.Empty, "Next Day", "guid", "01"))
+
+        Assert.Equal("03", translations.Find("ups", "GROUND").Service)
+        Assert.Null(translations.Find("FEDEX", "Ground"))
+        Assert.Equal("01", translations.Find("FEDEX", "Next Day").Service)
+    End Sub
+
+End Class
+
+Public Class ConfigJobs
+    Inherits MarshalByRefObject
+
+    ''' <summary>
+    ''' A new machine gets the defaults; a setting saved comes back from a fresh load.
+    ''' </summary>
+    Public Sub SettingsSavedComeBackFromAFreshLoad()
         Dim config As ShipperConfiguration = ShipperConfiguration.Instance()
         Assert.Equal(100, config.PrintCount)
         Assert.Equal(0, config.Stores.Count)
@@ -21,17 +44,6 @@ Public Class ConfigTests
         config.PrintCount = 100
         config.CarrierSettings.Clear()
         config.Save()
-    End Sub
-
-    <Fact>
-    Public Sub MethodTranslationWithoutStoreCarrierMatchesEveryCarrier()
-        Dim translations As New ShipmentMethodTranslationCollection
-        translations.Add(New ShipmentMethodTranslation("UPS", "Ground", "guid", "03"))
-        translations.Add(New ShipmentMethodTranslation(String.Empty, "Next Day", "guid", "01"))
-
-        Assert.Equal("03", translations.Find("ups", "GROUND").Service)
-        Assert.Null(translations.Find("FEDEX", "Ground"))
-        Assert.Equal("01", translations.Find("FEDEX", "Next Day").Service)
     End Sub
 
 End Class
