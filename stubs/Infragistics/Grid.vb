@@ -1145,6 +1145,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
                 BuildColumns()
                 MyBase.DataSource = _source
+                ApplyLook()
             Finally
                 _binding = False
             End Try
@@ -1153,9 +1154,22 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
         End Sub
 
+        ''' <summary>The columns of band 0 in the order of their VisiblePosition (unset ones last, as they stand).</summary>
+        Private Function OrderedColumns() As List(Of UltraGridColumn)
+            Dim list As New List(Of UltraGridColumn)(_layout.Bands(0).Columns.Items)
+            Dim rank As New Dictionary(Of UltraGridColumn, Integer)
+            For i As Integer = 0 To list.Count - 1
+                Dim pos As Integer = list(i).Header.VisiblePosition
+                rank(list(i)) = If(pos >= 0, pos * 1000, 500000) + i
+            Next
+            list.Sort(Function(a, b) rank(a).CompareTo(rank(b)))
+            Return list
+        End Function
+
+        ''' <summary>Makes the view's columns, in display order.</summary>
         Private Sub BuildColumns()
             MyBase.Columns.Clear()
-            For Each c As UltraGridColumn In _layout.Bands(0).Columns
+            For Each c As UltraGridColumn In OrderedColumns()
                 Dim type As Type = If(c.Descriptor Is Nothing, c.DataType, c.Descriptor.PropertyType)
                 Dim col As DataGridViewColumn
                 If type IsNot Nothing AndAlso GetType(Image).IsAssignableFrom(type) Then
@@ -1179,7 +1193,13 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ''' <summary>Shows the column settings (captions, hidden, widths, order, fit) on the view's columns.</summary>
         Private Sub ApplyLook()
-            Dim ordered As New List(Of UltraGridColumn)
+            Dim order As List(Of UltraGridColumn) = OrderedColumns()
+            For i As Integer = 0 To order.Count - 1
+                If order(i).View IsNot Nothing AndAlso order(i).View.Index <> i AndAlso Not _binding AndAlso MyBase.DataSource IsNot Nothing Then
+                    ColumnsChanged()
+                    Return
+                End If
+            Next
             For Each c As UltraGridColumn In _layout.Bands(0).Columns
                 If c.View Is Nothing Then Continue For
                 Dim col As DataGridViewColumn = c.View
@@ -1194,16 +1214,6 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim sortable As Boolean = c.Descriptor IsNot Nothing AndAlso _source.SupportsSorting AndAlso _
                     _layout.Override.HeaderClickAction <> HeaderClickAction.Select AndAlso c.Style <> ColumnStyle.Button
                 col.SortMode = If(sortable, DataGridViewColumnSortMode.Automatic, DataGridViewColumnSortMode.NotSortable)
-                ordered.Add(c)
-            Next
-            Dim keyed As New List(Of KeyValuePair(Of Integer, UltraGridColumn))
-            For i As Integer = 0 To ordered.Count - 1
-                Dim pos As Integer = ordered(i).Header.VisiblePosition
-                keyed.Add(New KeyValuePair(Of Integer, UltraGridColumn)(If(pos >= 0, pos * 1000, 500000) + i, ordered(i)))
-            Next
-            keyed.Sort(Function(a, b) a.Key.CompareTo(b.Key))
-            For i As Integer = 0 To keyed.Count - 1
-                keyed(i).Value.View.DisplayIndex = i
             Next
             Dim last As DataGridViewColumn = MyBase.Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None)
             For Each col As DataGridViewColumn In MyBase.Columns
@@ -1443,6 +1453,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 MyBase.DataSource = Nothing
                 BuildColumns()
                 MyBase.DataSource = _source
+                ApplyLook()
             End If
         End Sub
 

@@ -740,6 +740,8 @@ Namespace Infragistics.Win.UltraWinToolbars
                     strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
                     strip.Dock = DockStyle.Left
                 Else
+                    ' Tools that do not fit go on to a next row rather than out of sight.
+                    If Not bar.IsMainMenuBar Then strip.LayoutStyle = ToolStripLayoutStyle.Flow
                     strip.Dock = DockStyle.Top
                 End If
                 Dim look As AppearanceBase = If(bar.Settings.Appearance, _manager.Appearance)
@@ -747,10 +749,29 @@ Namespace Infragistics.Win.UltraWinToolbars
                 ToolItems.Fill(strip.Items, bar.Tools, False, bar)
                 Controls.Add(strip)
                 strip.BringToFront()
-                extent += If(vertical, strip.PreferredSize.Width, strip.PreferredSize.Height)
             Next
-            If vertical Then Width = extent Else Height = extent
             ResumeLayout()
+            Fit()
+        End Sub
+
+        ''' <summary>Sizes the area to its strips (for the width it has, on the top and bottom).</summary>
+        Private Sub Fit()
+            Dim vertical As Boolean = Dock = DockStyle.Left OrElse Dock = DockStyle.Right
+            Dim extent As Integer = 0
+            For Each strip As Control In Controls
+                If vertical Then
+                    extent += strip.PreferredSize.Width
+                Else
+                    extent += strip.GetPreferredSize(New Size(Math.Max(Width, 1), 0)).Height
+                End If
+            Next
+            If vertical AndAlso Width <> extent Then Width = extent
+            If Not vertical AndAlso Height <> extent Then Height = extent
+        End Sub
+
+        Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            Fit()
         End Sub
     End Class
 
