@@ -1215,7 +1215,10 @@ Namespace Infragistics.Win.UltraWinGrid
                     _layout.Override.HeaderClickAction <> HeaderClickAction.Select AndAlso c.Style <> ColumnStyle.Button
                 col.SortMode = If(sortable, DataGridViewColumnSortMode.Automatic, DataGridViewColumnSortMode.NotSortable)
             Next
-            Dim last As DataGridViewColumn = MyBase.Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None)
+            Dim last As DataGridViewColumn = Nothing
+            For Each col As DataGridViewColumn In MyBase.Columns
+                If col.Visible AndAlso (last Is Nothing OrElse col.DisplayIndex > last.DisplayIndex) Then last = col
+            Next
             For Each col As DataGridViewColumn In MyBase.Columns
                 col.AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
             Next
