@@ -46,6 +46,7 @@ add_app() {
 add_app /bvc5 "$ROOT/host/bvc5" "$ROOT/031_GaldeVanShipperServiceBvc5BVC5Se/src/GaldeVanShipperServiceBvc5BVC5Se.vbproj" "$ROOT/host/admin"
 
 # Stand-ins of the stores' own services (stubs/): one add_app line each.
+add_app /bvc5store "$ROOT/stubs/Bvc5Store/site" "$ROOT/stubs/Bvc5Store/Bvc5Store.vbproj"
 
 cat > "$RUN/nginx.conf" <<NGINX
 worker_processes 1;
