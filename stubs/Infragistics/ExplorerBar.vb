@@ -263,6 +263,17 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Friend Sub Changed()
             If Bar IsNot Nothing Then Bar.Relayout()
         End Sub
+
+        ''' <summary>The items in the order shown: by text when the group (or the bar) sorts and has no separators.</summary>
+        Friend Function Shown() As List(Of UltraExplorerBarItem)
+            Dim list As New List(Of UltraExplorerBarItem)(_items)
+            Dim sort As ItemSortType = _settings.ItemSort
+            If sort = ItemSortType.None AndAlso Bar IsNot Nothing Then sort = Bar.GroupSettings.ItemSort
+            If sort = ItemSortType.None OrElse list.Exists(Function(i As UltraExplorerBarItem) i.IsSeparator) Then Return list
+            Dim ordered As List(Of UltraExplorerBarItem) = list.OrderBy(Function(i As UltraExplorerBarItem) i.Text, StringComparer.CurrentCultureIgnoreCase).ToList()
+            If sort = ItemSortType.Descending Then ordered.Reverse()
+            Return ordered
+        End Function
     End Class
 
     Public Class UltraExplorerBarGroupsCollection
@@ -436,7 +447,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             Dim width As Integer = Math.Max(ClientSize.Width - _margins.Left - _margins.Right, 1)
             For Each g As UltraExplorerBarGroup In _groups
                 If _groupSettings.HeaderVisible <> DefaultableBoolean.False Then y += Font.Height + 8
-                For Each i As UltraExplorerBarItem In g.Items
+                For Each i As UltraExplorerBarItem In g.Shown()
                     Dim h As Integer = If(i.IsSeparator, 8, _imageSizeLarge.Height + Font.Height * 2 + 10)
                     i.Bounds = New Rectangle(_margins.Left, y, width, h)
                     y += h
@@ -469,7 +480,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
                     TextRenderer.DrawText(g, grp.Text, Font, header, SystemColors.ControlText)
                     y += Font.Height + 8
                 End If
-                For Each i As UltraExplorerBarItem In grp.Items
+                For Each i As UltraExplorerBarItem In grp.Shown()
                     Dim r As Rectangle = i.Bounds
                     If i.IsSeparator Then
                         g.DrawLine(SystemPens.ControlLight, r.Left + 4, r.Top + r.Height \ 2, r.Right - 4, r.Top + r.Height \ 2)
@@ -494,7 +505,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Private Function ItemAt(ByVal location As Point) As UltraExplorerBarItem
             Dim p As New Point(location.X - AutoScrollPosition.X, location.Y - AutoScrollPosition.Y)
             For Each grp As UltraExplorerBarGroup In _groups
-                For Each i As UltraExplorerBarItem In grp.Items
+                For Each i As UltraExplorerBarItem In grp.Shown()
                     If Not i.IsSeparator AndAlso i.Bounds.Contains(p) Then Return i
                 Next
             Next

@@ -221,6 +221,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     Public Class PopupMenuTool
         Inherits ToolBase
         Private ReadOnly _tools As ToolsCollection
+        Private _popup As ContextMenuStrip
 
         Public Sub New(ByVal key As String)
             MyBase.New(key)
@@ -238,9 +239,11 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         ''' <summary>Shows the menu at a point of the screen.</summary>
         Public Sub ShowPopup(ByVal location As Point)
-            Dim strip As New ContextMenuStrip
-            ToolItems.AttachMenu(strip, Me)
-            strip.Show(location)
+            If _popup Is Nothing Then
+                _popup = New ContextMenuStrip
+                ToolItems.AttachMenu(_popup, Me)
+            End If
+            _popup.Show(location)
         End Sub
 
         Public Sub ShowPopup()
@@ -794,10 +797,26 @@ Namespace Infragistics.Win.UltraWinToolbars
                         items.Add(entry)
                     Next
                 Else
-                    items.Add(Create(t, inMenu OrElse (bar IsNot Nothing AndAlso bar.IsMainMenuBar), bar))
+                    Dim menu As Boolean = inMenu OrElse (bar IsNot Nothing AndAlso bar.IsMainMenuBar)
+                    items.Add(Create(t, menu, bar))
+                    If Not menu AndAlso TypeOf t Is ButtonTool AndAlso t.SharedProps.Shortcut <> Shortcut.None Then items.Add(ShortcutItem(t))
                 End If
             Next
         End Sub
+
+        ''' <summary>A hidden menu item that gives a toolbar button its shortcut key.</summary>
+        Private Shared Function ShortcutItem(ByVal t As ToolBase) As ToolStripItem
+            Dim item As New ToolStripMenuItem With {.Visible = False}
+            Try
+                item.ShortcutKeys = CType(CInt(t.SharedProps.Shortcut), Keys)
+            Catch ex As System.ComponentModel.InvalidEnumArgumentException
+            End Try
+            AddHandler item.Click, _
+                Sub(sender As Object, e As EventArgs)
+                    If t.SharedProps.Enabled AndAlso t.ToolbarsManager IsNot Nothing Then t.ToolbarsManager.OnToolClick(New ToolClickEventArgs(t, Nothing))
+                End Sub
+            Return item
+        End Function
 
         Private Shared Function Create(ByVal t As ToolBase, ByVal inMenu As Boolean, ByVal bar As UltraToolbar) As ToolStripItem
             Dim item As ToolStripItem
