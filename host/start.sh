@@ -79,8 +79,9 @@ nohup fastcgi-mono-server4 --applications="$APPS" --socket=tcp:127.0.0.1:$FCGI \
     --logfile="$RUN/fastcgi.log" --loglevels=Standard > "$RUN/fastcgi.out" 2>&1 &
 echo $! > "$RUN/fastcgi.pid"
 nginx -c "$RUN/nginx.conf"
-for i in $(seq 1 30); do
-    curl -s -o /dev/null "http://127.0.0.1:$PORT/" && break
+# Wait until the fastcgi server takes connections.
+for i in $(seq 1 60); do
+    (exec 3<>"/dev/tcp/127.0.0.1/$FCGI") 2>/dev/null && break
     sleep 1
 done
 echo "ShipperService host on http://127.0.0.1:$PORT/ (applications: $APPS)"

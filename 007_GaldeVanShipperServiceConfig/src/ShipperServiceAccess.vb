@@ -36,13 +36,20 @@ Public Class ShipperServiceAccess
     Private Shared Function GetProxy() As ShipperService.ShipperService
         Dim myService As New MyShipperService()
 
-        Dim requestUri As New UriBuilder(Current.Request.Url)
-        Dim serviceFileName As String = Path.GetFileName(myService.Url)
-        Dim directoryName As String = Path.GetDirectoryName(requestUri.Path)
-        requestUri.Path = Path.Combine(directoryName, serviceFileName)
-        requestUri.Scheme = Uri.UriSchemeHttp
-        requestUri.Port = 80
-        myService.Url = requestUri.Uri.ToString()
+        ' The address set for this site (appSetting ShipperService.Url), else the service file
+        ' beside this page over http on port 80.
+        Dim serviceUrl As String = System.Configuration.ConfigurationSettings.AppSettings("ShipperService.Url")
+        If serviceUrl <> String.Empty Then
+            myService.Url = serviceUrl
+        Else
+            Dim requestUri As New UriBuilder(Current.Request.Url)
+            Dim serviceFileName As String = Path.GetFileName(myService.Url)
+            Dim directoryName As String = Path.GetDirectoryName(requestUri.Path)
+            requestUri.Path = Path.Combine(directoryName, serviceFileName)
+            requestUri.Scheme = Uri.UriSchemeHttp
+            requestUri.Port = 80
+            myService.Url = requestUri.Uri.ToString()
+        End If
         myService.Credentials = System.Net.CredentialCache.DefaultCredentials
         Return myService
     End Function
