@@ -284,10 +284,9 @@ Namespace Infragistics.Win.Misc
     End Class
 
     ''' <summary>
-    ''' Lays out controls in a grid: each has a cell (OriginX/Y, SpanX/Y); columns and rows take the largest preferred
-    ''' size of their controls (plus insets), falling back to the minimum sizes when the container is too small; space
-    ''' left over goes to the columns and rows by WeightX/WeightY when ExpandToFitWidth/Height is set. In its cell a
-    ''' control fills as Fill says and sits where Anchor says.
+    ''' Lays out controls in a grid: each has a cell (OriginX/Y, SpanX/Y); columns and rows take the preferred sizes
+    ''' of their controls (plus insets) and, with ExpandToFitWidth/Height, are fitted to the container (see Sizes).
+    ''' In its cell a control fills as Fill says, else keeps its preferred size, and sits where Anchor says.
     ''' </summary>
     Public Class UltraGridBagLayoutManager
         Inherits LayoutManagerBase
@@ -388,8 +387,8 @@ Namespace Infragistics.Win.Misc
                 r.Width = Math.Max(0, left(cell.Right) - gc.Insets.Right - r.Left)
                 r.Height = Math.Max(0, top(cell.Bottom) - gc.Insets.Bottom - r.Top)
                 Dim pref As Size = PreferredSizeOf(c)
-                Dim w As Integer = If(gc.Fill = FillType.Horizontal OrElse gc.Fill = FillType.Both, r.Width, Math.Min(pref.Width, r.Width))
-                Dim h As Integer = If(gc.Fill = FillType.Vertical OrElse gc.Fill = FillType.Both, r.Height, Math.Min(pref.Height, r.Height))
+                Dim w As Integer = If(gc.Fill = FillType.Horizontal OrElse gc.Fill = FillType.Both, r.Width, pref.Width)
+                Dim h As Integer = If(gc.Fill = FillType.Vertical OrElse gc.Fill = FillType.Both, r.Height, pref.Height)
                 Dim col As Integer = 1, row As Integer = 1 ' 0 near, 1 middle, 2 far
                 Select Case gc.Anchor
                     Case AnchorType.North : row = 0
@@ -406,66 +405,80 @@ Namespace Infragistics.Win.Misc
             Next
         End Sub
 
-        ''' <summary>Column widths (or row heights) for the available length.</summary>
+        ''' <summary>
+        ''' Column widths (or row heights) for the available length. Each column takes the largest need of its own
+        ''' controls; a spanning control (narrower spans first) adds what its columns lack to those with weight, else
+        ''' to its last. When the layout fits itself to the container, too little room shrinks the columns in
+        ''' proportion to their size, down to the minimum sizes, and room to spare goes by weight (to the last column
+        ''' without weights); otherwise the columns keep their preferred sizes.
+        ''' </summary>
         Private Function Sizes(ByVal items As List(Of Control), ByVal cells As List(Of Rectangle), ByVal count As Integer, ByVal horizontal As Boolean, ByVal available As Integer, ByVal expand As Boolean) As Integer()
-            Dim pref(count - 1) As Integer, min(count - 1) As Integer, weight(count - 1) As Single
-            ' Single-cell controls first, then spanning ones add what their cells lack to their last cell.
-            For pass As Integer = 0 To 1
-                For k As Integer = 0 To items.Count - 1
+            Dim size(count - 1) As Integer, min(count - 1) As Integer, weight(count - 1) As Single
+            Dim order As New List(Of Integer)
+            For k As Integer = 0 To items.Count - 1
+                order.Add(k)
+            Next
+            ' A stable sort by span, so controls of one span keep the order they were set in.
+            order = order.OrderBy(Function(k As Integer) If(horizontal, cells(k).Width, cells(k).Height)).ToList()
+            For pass As Integer = 0 To 1 ' weights first, then sizes
+                For Each k As Integer In order
                     Dim gc As GridBagConstraint = _constraints(items(k))
                     Dim start As Integer = If(horizontal, cells(k).Left, cells(k).Top)
-                    Dim span As Integer = If(horizontal, cells(k).Width, cells(k).Height)
-                    If (span = 1) <> (pass = 0) Then Continue For
+                    Dim last As Integer = start + If(horizontal, cells(k).Width, cells(k).Height) - 1
+                    If pass = 0 Then
+                        Dim sumWeight As Single = 0
+                        For i As Integer = start To last
+                            sumWeight += weight(i)
+                        Next
+                        If sumWeight = 0 Then weight(last) = Math.Max(weight(last), If(horizontal, gc.WeightX, gc.WeightY))
+                        Continue For
+                    End If
                     Dim inset As Integer = If(horizontal, gc.Insets.Left + gc.Insets.Right, gc.Insets.Top + gc.Insets.Bottom)
-                    Dim p As Size = PreferredSizeOf(items(k)), m As Size = MinimumSizeOf(items(k))
-                    Dim needPref As Integer = If(horizontal, p.Width, p.Height) + inset
-                    Dim needMin As Integer = If(horizontal, m.Width, m.Height) + inset
-                    Dim havePref As Integer = 0, haveMin As Integer = 0
-                    For i As Integer = start To start + span - 1
-                        havePref += pref(i)
-                        haveMin += min(i)
+                    Dim p As Size = PreferredSizeOf(items(k))
+                    Dim lack As Integer = If(horizontal, p.Width, p.Height) + inset
+                    For i As Integer = start To last
+                        lack -= size(i)
                     Next
-                    Dim last As Integer = start + span - 1
-                    pref(last) += Math.Max(0, needPref - havePref)
-                    min(last) += Math.Max(0, needMin - haveMin)
-                    weight(last) = Math.Max(weight(last), If(horizontal, gc.WeightX, gc.WeightY))
-                Next
-            Next
-            Dim total As Integer = 0
-            For i As Integer = 0 To count - 1
-                total += pref(i)
-            Next
-            Dim result As Integer() = pref
-            If total > available Then
-                result = min
-                total = 0
-                For i As Integer = 0 To count - 1
-                    total += min(i)
-                Next
-                expand = True
-            End If
-            Dim extra As Integer = available - total
-            If extra > 0 AndAlso expand Then
-                Dim sum As Single = 0
-                For i As Integer = 0 To count - 1
-                    sum += weight(i)
-                Next
-                Dim given As Integer = 0
-                For i As Integer = 0 To count - 1
-                    Dim part As Integer = If(sum > 0, CInt(Math.Floor(extra * weight(i) / sum)), extra \ count)
-                    result(i) += part
-                    given += part
-                Next
-                ' Rounding remainder to the last column that takes extra space.
-                For i As Integer = count - 1 To 0 Step -1
-                    If sum = 0 OrElse weight(i) > 0 Then
-                        result(i) += extra - given
-                        Exit For
+                    If lack > 0 Then Spread(size, weight, start, last, lack)
+                    If _minimum.ContainsKey(items(k)) AndAlso start = last Then
+                        min(start) = Math.Max(min(start), If(horizontal, _minimum(items(k)).Width, _minimum(items(k)).Height) + inset)
                     End If
                 Next
+            Next
+            Dim total As Integer = size.Sum()
+            If Not expand Then Return size
+            If total > available AndAlso total > 0 Then
+                For i As Integer = 0 To count - 1
+                    size(i) = Math.Max(min(i), CInt(Math.Floor(size(i) * CDbl(available) / total)))
+                Next
+                Dim shrunk As Integer = size.Sum()
+                If shrunk < available Then size(count - 1) += available - shrunk
+            ElseIf total < available Then
+                Spread(size, weight, 0, count - 1, available - total)
             End If
-            Return result
+            Return size
         End Function
+
+        ''' <summary>Adds the amount to the columns first..last by their weights (all to the last when none has weight).</summary>
+        Private Shared Sub Spread(ByVal size As Integer(), ByVal weight As Single(), ByVal first As Integer, ByVal last As Integer, ByVal amount As Integer)
+            Dim sum As Single = 0
+            For i As Integer = first To last
+                sum += weight(i)
+            Next
+            If sum = 0 Then
+                size(last) += amount
+                Return
+            End If
+            Dim given As Integer = 0, lastWeighted As Integer = last
+            For i As Integer = first To last
+                If weight(i) = 0 Then Continue For
+                Dim part As Integer = CInt(Math.Floor(amount * weight(i) / sum))
+                size(i) += part
+                given += part
+                lastWeighted = i
+            Next
+            size(lastWeighted) += amount - given
+        End Sub
     End Class
 
 End Namespace
