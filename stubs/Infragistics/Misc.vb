@@ -317,7 +317,7 @@ Namespace Infragistics.Win.Misc
 
         Private Function PreferredSizeOf(ByVal c As Control) As Size
             If _preferred.ContainsKey(c) Then Return _preferred(c)
-            If c.AutoSize Then Return c.PreferredSize
+            If c.AutoSize AndAlso Not TypeOf c Is TextBoxBase Then Return c.PreferredSize
             If Not _natural.ContainsKey(c) Then _natural(c) = c.Size
             Return _natural(c)
         End Function
@@ -448,9 +448,28 @@ Namespace Infragistics.Win.Misc
             Dim total As Integer = size.Sum()
             If Not expand Then Return size
             If total > available AndAlso total > 0 Then
-                For i As Integer = 0 To count - 1
-                    size(i) = Math.Max(min(i), CInt(Math.Floor(size(i) * CDbl(available) / total)))
-                Next
+                ' Columns that would fall below their minimum keep it; the others share the rest.
+                Dim atMin(count - 1) As Boolean
+                Dim fixedSum As Integer = 0, changed As Boolean = True
+                Dim pref As Integer() = DirectCast(size.Clone(), Integer())
+                While changed
+                    changed = False
+                    Dim free As Integer = 0
+                    For i As Integer = 0 To count - 1
+                        If Not atMin(i) Then free += pref(i)
+                    Next
+                    Dim room As Integer = Math.Max(0, available - fixedSum)
+                    For i As Integer = 0 To count - 1
+                        If atMin(i) Then Continue For
+                        size(i) = If(free = 0, 0, CInt(Math.Floor(pref(i) * CDbl(room) / free)))
+                        If size(i) < min(i) Then
+                            size(i) = min(i)
+                            atMin(i) = True
+                            fixedSum += min(i)
+                            changed = True
+                        End If
+                    Next
+                End While
                 Dim shrunk As Integer = size.Sum()
                 If shrunk < available Then size(count - 1) += available - shrunk
             ElseIf total < available Then
