@@ -159,7 +159,7 @@ Public Class ShipperService
         ' The authenticated flag comes from IsUserAuthentic, which is a separate check from
         ' the IsAdminAuthentic used by AuthorizedInStore.
         Return New ServiceUser(Me.Username.Username, _
-            AuthenticationType.Basic, _
+            AuthenticationType.BVC2004Authentication, _
             StoreDatalayer.IsUserAuthentic(Me.Username.Username, Me.Username.Password))
     End Function
 

@@ -163,7 +163,7 @@ Partial Public Class StoreDatalayer
                 If token.TokenRejected Then Throw New ApplicationException(String.Format("'{0}' is not authorized to access vendor information.", username))
                 If ds.Tables.Count > 0 Then
                     For Each row As DataRow In ds.Tables(0).Rows
-                        If String.Compare(name, row("DisplayName").ToString, True, Globalization.CultureInfo.CurrentCulture) = 0 Then
+                        If String.Compare(name, row("DisplayName").ToString, True, System.Globalization.CultureInfo.CurrentCulture) = 0 Then
                             Dim vendor As Vendor
                             vendor = BVC2004ServiceAccess.Vendors_GetVendor(token, CType(row("ID"), Integer))
                             address = vendor.Address
@@ -181,7 +181,7 @@ Partial Public Class StoreDatalayer
                     If token.TokenRejected Then Throw New ApplicationException(String.Format("'{0}' is not authorized to access manufacturer information.", username))
                     If ds.Tables.Count > 0 Then
                         For Each row As DataRow In ds.Tables(0).Rows
-                            If String.Compare(name, row("DisplayName").ToString, True, Globalization.CultureInfo.CurrentCulture) = 0 Then
+                            If String.Compare(name, row("DisplayName").ToString, True, System.Globalization.CultureInfo.CurrentCulture) = 0 Then
                                 Dim man As Manufacturer
                                 man = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(row("ID"), Integer))
                                 address = man.Address
@@ -488,6 +488,36 @@ Partial Public Class StoreDatalayer
             .ShipmentWeight += (item.ShipmentQuantity * item.Weight)
         End With
     End Sub
+    ''' <summary>
+    ''' The new shipments of the store: every order that the store lists as unshipped and that is
+    ''' not cancelled gives one shipment for each of its packages that the store has not shipped,
+    ''' made of the order items in that package. The result holds only these; the conflicts stay
+    ''' in source.
+    ''' </summary>
+    Private Shared Function GetNewShipments(ByVal token As BVC2004Services2.AuthenticationToken, ByVal source As ShipperDataset, ByVal options As SendReceiveOptions) As ShipperDataset
+        Dim result As New ShipperDataset
+        Utility.PrepareShipperDataset(source, result, GetStoreName())
+        Dim orders As DataSet = BVC2004ServiceAccess.Orders_FindUnshippedOrders(token)
+        Try
+            If orders.Tables.Count = 0 Then Return result
+            For Each row As DataRow In orders.Tables(0).Rows
+                Dim order As BVC2004Services2.Order = BVC2004ServiceAccess.Orders_GetExistingOrder(token, Convert.ToInt32(row("ID")))
+                If order Is Nothing OrElse order.Packages Is Nothing OrElse order.Items Is Nothing Then Continue For
+                If order.StatusCode = BVC2004Services2.OrderStatusCode.Canceled Then Continue For
+                For Each package As BVC2004Services2.Package In order.Packages
+                    If BVC2004ServiceAccess.Packages_GetPackageShippingStatus(token, package.ID) = BVC2004Services2.PackageShippingStatus.Shipped Then Continue For
+                    Dim shipment As ShipperDataset.ShipmentsRow = GetNewShipmentsRow(token, result, order, package)
+                    result.Shipments.AddShipmentsRow(shipment)
+                    For Each orderItem As BVC2004Services2.OrderItem In order.Items
+                        If orderItem.PackageID = package.ID Then AddItem(token, result, shipment, orderItem)
+                    Next
+                Next
+            Next
+        Finally
+            orders.Dispose()
+        End Try
+        Return result
+    End Function
     Public Shared Sub AddOrderNote(ByVal token As BVC2004Services2.AuthenticationToken, ByVal order As BVC2004Services2.Order, ByVal message As String)
         ' Notes are best effort. Any failure is swallowed so that it never aborts the package
         ' or payment update that called it. The note time is local server time.
@@ -657,7 +687,7 @@ Partial Public Class StoreDatalayer
                 For Each row As DataRow In ds.Tables(0).Rows
                     If Not row.IsNull("ID") AndAlso Not row.IsNull("ID") Then
                         dsCode = row("ID").ToString
-                        If String.Compare(dsCode, code, True, Globalization.CultureInfo.CurrentCulture) = 0 Then
+                        If String.Compare(dsCode, code, True, System.Globalization.CultureInfo.CurrentCulture) = 0 Then
                             dsMethod = Convert.ToInt32(row("Type"))
                             Exit For
                         End If
@@ -681,7 +711,7 @@ Partial Public Class StoreDatalayer
                 For Each row As DataRow In ds.Tables(0).Rows
                     If Not row.IsNull("Name") AndAlso Not row.IsNull("Type") Then
                         dsName = row("Name").ToString
-                        If String.Compare(dsName, service, True, Globalization.CultureInfo.CurrentCulture) = 0 Then
+                        If String.Compare(dsName, service, True, System.Globalization.CultureInfo.CurrentCulture) = 0 Then
                             dsMethod = Convert.ToInt32(row("Type"))
                             Exit For
                         End If
@@ -763,7 +793,7 @@ Partial Public Class StoreDatalayer
             Return GetBVC2004ShippingTypeByName(token, service)
         ElseIf carrier.Trim = String.Empty Then
             Return GetBVC2004ShippingTypeByName(token, service)
-        ElseIf String.Compare("Merchant", carrier.Trim, True, Globalization.CultureInfo.CurrentCulture) = 0 Then
+        ElseIf String.Compare("Merchant", carrier.Trim, True, System.Globalization.CultureInfo.CurrentCulture) = 0 Then
             Return GetBVC2004ShippingTypeByName(token, service)
         End If
 
@@ -1466,7 +1496,7 @@ Partial Public Class StoreDatalayer
                         If shipment.ShipmentIsVoid Then
                             ' For a voided desk shipment, only the tracking number is checked.
                             ' The comparison ignores case and uses the invariant culture.
-                            If String.Compare(shipment.ShipmentTrackingNumber, storeShipmentTrackingNumber, True, Globalization.CultureInfo.InvariantCulture) <> 0 Then
+                            If String.Compare(shipment.ShipmentTrackingNumber, storeShipmentTrackingNumber, True, System.Globalization.CultureInfo.InvariantCulture) <> 0 Then
                                 ' if it's got a disagreeing tracking number, it's definitely got a mismatch
                                 Throw New ShipmentStatusMismatchException(shipment, storeShipmentCarrier, shipVariesFromStore, storeShipmentMethod, storeShipmentShipDate, storeShipmentTrackingNumber)
                             End If
@@ -1475,12 +1505,12 @@ Partial Public Class StoreDatalayer
                             If shipment.ShipmentCarrier <> String.Empty AndAlso storeShipmentCarrier <> String.Empty Then
                                 ' Carriers are compared only when both sides have one. An
                                 ' empty carrier on either side is accepted.
-                                If String.Compare(shipment.ShipmentCarrier, storeShipmentCarrier, True, Globalization.CultureInfo.InvariantCulture) <> 0 Then
+                                If String.Compare(shipment.ShipmentCarrier, storeShipmentCarrier, True, System.Globalization.CultureInfo.InvariantCulture) <> 0 Then
                                     Throw New ShipmentStatusMismatchException(shipment, storeShipmentCarrier, shipVariesFromStore, storeShipmentMethod, storeShipmentShipDate, storeShipmentTrackingNumber)
                                 End If
                             End If
                             If storeShipmentTrackingNumber <> String.Empty Then
-                                If String.Compare(shipment.ShipmentTrackingNumber, storeShipmentTrackingNumber, True, Globalization.CultureInfo.InvariantCulture) <> 0 Then
+                                If String.Compare(shipment.ShipmentTrackingNumber, storeShipmentTrackingNumber, True, System.Globalization.CultureInfo.InvariantCulture) <> 0 Then
                                     ' if it's got a disagreeing tracking number, it's definitely got a mismatch
                                     Throw New ShipmentStatusMismatchException(shipment, storeShipmentCarrier, shipVariesFromStore, storeShipmentMethod, storeShipmentShipDate, storeShipmentTrackingNumber)
                                 End If
