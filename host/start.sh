@@ -31,7 +31,10 @@ APPS=""
 add_app() {
     local vpath="$1" site="$2" project="$3" extra="$4"
     local dir="$RUN${vpath}"
-    dotnet build "$project" -nologo -v q >/dev/null
+    if ! dotnet build "$project" -nologo -v q >/dev/null; then
+        echo "$vpath left out: $project does not build" >&2
+        return 0
+    fi
     rm -rf "$dir"
     mkdir -p "$dir/bin"
     [ -n "$extra" ] && cp -r "$extra/." "$dir/"
@@ -44,6 +47,8 @@ add_app() {
 
 # The ShipperService of each store adapter, with the admin page (host/admin).
 add_app /bvc5 "$ROOT/host/bvc5" "$ROOT/031_GaldeVanShipperServiceBvc5BVC5Se/src/GaldeVanShipperServiceBvc5BVC5Se.vbproj" "$ROOT/host/admin"
+add_app /bvc2004 "$ROOT/host/bvc2004" "$ROOT/030_GaldeVanShipperServiceBVC2004/src/GaldeVanShipperServiceBVC2004.vbproj" "$ROOT/host/admin"
+add_app /storefront7 "$ROOT/host/storefront7" "$ROOT/032_GaldeVanShipperServiceStoreFront/src/GaldeVanShipperServiceStoreFront.vbproj" "$ROOT/host/admin"
 
 # Stand-ins of the stores' own services (stubs/): one add_app line each.
 add_app /bvc5store "$ROOT/stubs/Bvc5Store/site" "$ROOT/stubs/Bvc5Store/Bvc5Store.vbproj"

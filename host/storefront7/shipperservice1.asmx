@@ -1,0 +1,1 @@
+<%@ WebService Class="GaldeVan.ShipperService.StoreFront7.ShipperService, GaldeVan.ShipperService.StoreFront7" %>
