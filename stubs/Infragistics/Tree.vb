@@ -130,6 +130,7 @@ Namespace Infragistics.Win.UltraWinTree
         Public Sub Remove(ByVal node As UltraTreeNode)
             If _items.Remove(node) Then
                 Views.Remove(node.View)
+                If node.Control IsNot Nothing Then node.Control.Forget(node)
                 node.Attach(Nothing, Nothing)
             End If
         End Sub
@@ -140,6 +141,7 @@ Namespace Infragistics.Win.UltraWinTree
             _items.Clear()
             Views.Clear()
             For Each n As UltraTreeNode In old
+                If n.Control IsNot Nothing Then n.Control.Forget(n)
                 n.Attach(Nothing, Nothing)
                 n.Dispose()
             Next
@@ -514,11 +516,23 @@ Namespace Infragistics.Win.UltraWinTree
                     If img IsNot Nothing Then g.DrawImage(img, New Rectangle(i * 16, 0, 16, 16))
                 Next
             End Using
-            Dim key As String = "n" & node.GetHashCode().ToString()
+            Dim key As String = ImageKey(node)
             If ImageList.Images.ContainsKey(key) Then ImageList.Images.RemoveByKey(key)
             ImageList.Images.Add(key, picture)
             node.View.ImageKey = key
             node.View.SelectedImageKey = key
+        End Sub
+
+        Private Shared Function ImageKey(ByVal node As UltraTreeNode) As String
+            Return "n" & System.Runtime.CompilerServices.RuntimeHelpers.GetHashCode(node).ToString()
+        End Function
+
+        ''' <summary>Drops the pictures of a node leaving the tree, and of its children.</summary>
+        Friend Sub Forget(ByVal node As UltraTreeNode)
+            If ImageList IsNot Nothing AndAlso ImageList.Images.ContainsKey(ImageKey(node)) Then ImageList.Images.RemoveByKey(ImageKey(node))
+            For Each child As UltraTreeNode In node.Nodes
+                Forget(child)
+            Next
         End Sub
 
         Private Sub ShowAll(ByVal nodes As TreeNodesCollection)
