@@ -175,6 +175,40 @@ Partial Public Class StoreDatalayer
     End Function
 
     ''' <summary>
+    ''' Writes the address into the Addresses row whose uid is the address key, the key that
+    ''' GetShipperAddress hands out (the store's, a drop shipper's or a customer's address).
+    ''' </summary>
+    Public Shared Sub UpdateShipperAddress(ByVal address As ShippingAddress)
+        If address Is Nothing Then Throw New ArgumentNullException("address")
+        If address.Key Is Nothing OrElse address.Key Is DBNull.Value Then Throw New ArgumentNullException("address.Key")
+
+        Try
+            OleDbHelper.ExecuteNonQuery(GetConnectionString, _
+                CommandType.Text, _
+                "update Addresses set FirstName = ?, MI = ?, LastName = ?, Company = ?, " & _
+                    "Address1 = ?, Address2 = ?, City = ?, State = ?, Zip = ?, " & _
+                    "Country = ?, Phone = ?, Fax = ?, EMail = ? " & _
+                "where uid = ?", _
+                New OleDbParameter("", address.FirstName), _
+                New OleDbParameter("", address.MiddleInitial), _
+                New OleDbParameter("", address.LastName), _
+                New OleDbParameter("", address.CompanyName), _
+                New OleDbParameter("", address.Street1), _
+                New OleDbParameter("", address.Street2), _
+                New OleDbParameter("", address.City), _
+                New OleDbParameter("", address.State), _
+                New OleDbParameter("", address.PostalCode), _
+                New OleDbParameter("", address.Country), _
+                New OleDbParameter("", address.PhoneNumber), _
+                New OleDbParameter("", address.FaxNumber), _
+                New OleDbParameter("", address.EmailAddress), _
+                New OleDbParameter("", address.Key))
+        Catch ex As Exception
+            Throw New ApplicationException("Can not update shipping address.", ex)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Lists active installed methods, then inactive ones, then methods typed on orders, and
     ''' returns them sorted. Carrier names have "®" removed.
     ''' </summary>
@@ -948,7 +982,7 @@ Partial Public Class StoreDatalayer
                             ds.Tables(0).Select(String.Format("OrderID = {0}", r("OrderID"))), r)
                         Dim shipment As ShipperDataset.ShipmentsRow = GetNewShipmentsRow(changes, r, False, index)
                         Dim row() As DataRow
-                        Dim addItems As Boolean
+                        Dim itemsAdded As Boolean
 
                         '# Override billing address from shipping address data. Addresses
                         '# may exist that have no shipping data but addition billing addrs.
@@ -965,15 +999,15 @@ Partial Public Class StoreDatalayer
                         ' folded into this shipment (combine = True). Otherwise they are left
                         ' for the separate backorder export.
                         If r.IsNull("BOQuantity") OrElse CInt(r("BOQuantity")) = 0 Then
-                            addItems = AddItems(changes, shipment, dsItems.Tables(0), True)
+                            itemsAdded = AddItems(changes, shipment, dsItems.Tables(0), True)
                         Else
-                            addItems = AddItems(changes, shipment, dsItems.Tables(0), False)
+                            itemsAdded = AddItems(changes, shipment, dsItems.Tables(0), False)
                         End If
                         ' Deleting a row that is still in the Added state removes it from the
                         ' table outright. A regular shipment with nothing to ship therefore
                         ' leaves no counterpart behind, and the backorder for the same address
                         ' keeps its charges.
-                        If addItems = False Then
+                        If itemsAdded = False Then
                             shipment.Delete()
                         Else
                             ' Tax is whatever remains of the billed total after the other
@@ -1021,13 +1055,13 @@ Partial Public Class StoreDatalayer
                         changes.Shipments.AddShipmentsRow(shipment)
 
                         ' Add item detail to the shipment.
-                        Dim addItems As Boolean
+                        Dim itemsAdded As Boolean
 
                         ' Combine is True here, but AddItems takes the backorder branch first,
                         ' so backorder shipments send only the backordered quantities.
-                        addItems = AddItems(changes, shipment, dsItems.Tables(0), True)
+                        itemsAdded = AddItems(changes, shipment, dsItems.Tables(0), True)
 
-                        If addItems = False Then
+                        If itemsAdded = False Then
                             shipment.Delete()
                         Else
                             shipment.ShipmentTaxCharge = (shipment.ShipmentTotalCharge - shipment.ShipmentPrice + _
