@@ -1208,7 +1208,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 col.Visible = Not c.Hidden
                 Dim w As Integer = c.Width
                 If w > 0 Then
-                    col.Width = w
+                    col.Width = Math.Max(w, col.MinimumWidth)
                     col.FillWeight = w
                 End If
                 Dim sortable As Boolean = c.Descriptor IsNot Nothing AndAlso _source.SupportsSorting AndAlso _
