@@ -2,7 +2,7 @@
 ' WinForms ToolStrips. Each toolbar shows as a ToolStrip (a MenuStrip for the main menu bar) in the dock area of its
 ' side; a popup menu tool opens a drop-down built from its tools when it opens, and a context menu set with
 ' SetContextMenuUltra shows as a ContextMenuStrip. Clicks raise ToolClick with the clicked tool, whose Key tells it.
-' As in the original, the tools in the manager's Tools are the shared definitions: a tool placed on a toolbar or in a
+' As the designer code uses them, the manager's Tools are the shared definitions: a tool placed on a toolbar or in a
 ' menu with the same key shares their SharedProps (and a popup's tools, a combo's value and list).
 Imports System.Collections.ObjectModel
 
