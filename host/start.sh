@@ -15,7 +15,11 @@ FCGI="${FCGI_PORT:-9000}"
 stop() {
     for p in fastcgi nginx; do
         if [ -f "$RUN/$p.pid" ]; then
-            kill "$(cat "$RUN/$p.pid")" 2>/dev/null || true
+            pid="$(cat "$RUN/$p.pid")"
+            kill "$pid" 2>/dev/null || true
+            # The fastcgi server may outlive TERM.
+            for i in 1 2 3 4 5; do kill -0 "$pid" 2>/dev/null || break; sleep 1; done
+            kill -9 "$pid" 2>/dev/null || true
             rm -f "$RUN/$p.pid"
         fi
     done
