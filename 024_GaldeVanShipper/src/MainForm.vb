@@ -357,10 +357,6 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub Subject_SaveData(ByVal sender As Object, ByVal e As EventArgs) Handles Subject.SaveData
-        ' commits the edit of the focused control before the data is saved
-        Validate()
-    End Sub
 
 #End Region
 

@@ -162,8 +162,8 @@ Public Class StoreTree
             SubNode.Nodes.Add(Storenode)
 
             For Each ci In Wrapper.FindCarriers
-                ' Only enabled carriers get a ready-to-ship folder.
-                If ShipperConfiguration.Instance.CarrierSettings.Item(ci.Guid).Enabled = True Then
+                ' Only enabled carriers get a ready-to-ship folder (a carrier never set up has no settings).
+                If Not ShipperConfiguration.Instance.CarrierSettings.Item(ci.Guid) Is Nothing AndAlso ShipperConfiguration.Instance.CarrierSettings.Item(ci.Guid).Enabled = True Then
                     Storenode = New StoreTreeNode(String.Format("{0}~{1}", stc.Name, ci.Guid), ci.Name)
                     Storenode.Carrier = ci.Guid
                     Storenode.Filter = String.Format("Storename='{0}' AND StageID={1} AND ShipmentProcessor='{2}'", stc.Name, CInt(ShipmentStages.ReadyToShip), ci.Guid)
