@@ -420,6 +420,13 @@ Public Class WebServices3
         End SyncLock
     End Function
 
+    ''' <summary>
+    ''' An address as XML: the Address element in the address schema's namespace.
+    ''' </summary>
+    Private Shared Function AddressSerializer() As XmlSerializer
+        Return New XmlSerializer(GetType(P.Address), "http://www.bvsoftware.com/bvc5/schemas/2005/09/01/Contacts/Address")
+    End Function
+
     <WebMethod()> _
     Public Function Contacts_Address_ToXmlString(ByRef token As P.AuthenticationToken, ByVal instance As P.Address, ByVal omitDeclaration As Boolean) As String
         If Not Valid(token) OrElse instance Is Nothing Then Return String.Empty
@@ -427,7 +434,7 @@ Public Class WebServices3
         settings.OmitXmlDeclaration = omitDeclaration
         Dim text As New StringWriter()
         Using writer As XmlWriter = XmlWriter.Create(text, settings)
-            Call New XmlSerializer(GetType(P.Address)).Serialize(writer, instance)
+            Call AddressSerializer().Serialize(writer, instance)
         End Using
         Return text.ToString()
     End Function
@@ -435,7 +442,7 @@ Public Class WebServices3
     <WebMethod()> _
     Public Function Contacts_Address_FromXmlString(ByRef token As P.AuthenticationToken, ByVal xml As String) As P.Address
         If Not Valid(token) OrElse xml = String.Empty Then Return Nothing
-        Return CType(New XmlSerializer(GetType(P.Address)).Deserialize(New StringReader(xml)), P.Address)
+        Return CType(AddressSerializer().Deserialize(New StringReader(xml)), P.Address)
     End Function
 
     <WebMethod()> _

@@ -874,8 +874,13 @@ Public Class StoreDatalayer
             End If
 
             If Not shipment.ShipmentIsVoid AndAlso options.SendCustomerEmail Then
+                ' The email template is looked up beside the service; outside a request, in the
+                ' current directory.
                 Dim directoryForConfig As String = Environment.CurrentDirectory
-                If HttpContext.Current IsNot Nothing Then directoryForConfig = HttpContext.Current.Request.MapPath(".")
+                Try
+                    directoryForConfig = HttpContext.Current.Request.MapPath(".")
+                Catch ex As Exception
+                End Try
                 Dim helper As New EmailHelper(token)
                 helper.SendEmail(New Object() {shipment.StoreShipmentID, False, directoryForConfig})
             End If
