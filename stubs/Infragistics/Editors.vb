@@ -74,9 +74,25 @@ Namespace Infragistics.Win.UltraWinEditors
         End Sub
     End Class
 
+    ''' <summary>A CheckBox; text aligned to the top or bottom is drawn here (Mono draws CheckBox text centred).</summary>
     Public Class UltraCheckEditor
         Inherits CheckBox
         Private WithEvents _appearance As AppearanceBase
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            Dim row As Integer = CInt(Math.Log(CInt(TextAlign), 2)) \ 4
+            If row = 1 OrElse CheckAlign <> ContentAlignment.TopLeft Then
+                MyBase.OnPaint(e)
+                Return
+            End If
+            Const Box As Integer = 13
+            Dim state As ButtonState = If(Checked, ButtonState.Checked, ButtonState.Normal) Or If(Enabled, ButtonState.Normal, ButtonState.Inactive)
+            ControlPaint.DrawCheckBox(e.Graphics, New Rectangle(Padding.Left, Padding.Top + 1, Box, Box), state)
+            Dim flags As TextFormatFlags = TextFormatFlags.WordBreak Or If(row = 2, TextFormatFlags.Bottom, TextFormatFlags.Top)
+            Dim area As New Rectangle(Padding.Left + Box + 4, Padding.Top, Math.Max(0, ClientSize.Width - Box - 4 - Padding.Horizontal), Math.Max(0, ClientSize.Height - Padding.Vertical))
+            TextRenderer.DrawText(e.Graphics, Text, Font, area, If(Enabled, ForeColor, SystemColors.GrayText), flags)
+            If Focused AndAlso ShowFocusCues Then ControlPaint.DrawFocusRectangle(e.Graphics, New Rectangle(area.Left - 1, area.Top, Math.Min(area.Width, TextRenderer.MeasureText(Text, Font, area.Size, flags).Width) + 2, Font.Height + 1))
+        End Sub
 
         Public Property Appearance() As AppearanceBase
             Get
