@@ -1,4 +1,5 @@
 Imports GaldeVan.Shipper.Config
+Imports GaldeVan.Shipper.CarrierAccess
 Imports GaldeVan.Shipper.DataAccess
 Imports GaldeVan.Shipper.DataAccess.ShipperService
 
@@ -7,11 +8,23 @@ Imports GaldeVan.Shipper.DataAccess.ShipperService
 Partial Public Class ShipperSubject
 
     ''' <summary>
-    ''' Loads the offline data and tells the observers to build their lookup data (the store tree).
-    ''' The host calls it once, after its panes observe the subject.
+    ''' Loads the offline data, starts the carriers that the configuration enables (a carrier
+    ''' works only once initialized; a failure is reported as a carrier error), and tells the
+    ''' observers to build their lookup data (the store tree). The host calls it once, after its
+    ''' panes observe the subject.
     ''' </summary>
     Public Sub Start()
         LoadLocalData()
+        For Each carrier As ICarrierInterface In Wrapper.FindCarriers
+            Dim setting As CarrierSettings = ShipperConfiguration.Instance.CarrierSettings(carrier.Guid)
+            If Not setting Is Nothing AndAlso setting.Enabled Then
+                Try
+                    carrier.Initialize()
+                Catch ex As CarrierException
+                    OnCarrierError(carrier.Guid, ex.Message)
+                End Try
+            End If
+        Next carrier
         PrepareLookupTables()
     End Sub
 

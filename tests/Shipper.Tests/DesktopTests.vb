@@ -1,0 +1,267 @@
+Imports System.Data.Odbc
+Imports System.IO
+Imports System.Windows.Forms
+Imports GaldeVan.Shipper
+Imports GaldeVan.Shipper.Config
+Imports GaldeVan.Shipper.DataAccess.ShipperService
+Imports Infragistics.Win.UltraWinTree
+
+''' <summary>
+''' The desktop program's jobs, through ShipperSubject as the main window joins it (tries start at
+''' the window, behind the licence check). Each job runs in its own AppDomain with its own
+''' settings file, so the other tests keep theirs.
+''' </summary>
+Public Class DesktopTests
+
+    Private Shared Sub Run(ByVal job As String)
+        Dim config As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Desktop.Tests.config")
+        File.WriteAllText(config, File.ReadAllText(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile).Replace("Shipper.Tests.settings", "Desktop.Tests.settings"))
+        Dim setup As New AppDomainSetup()
+        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
+        setup.ConfigurationFile = config
+        Dim domain As AppDomain = AppDomain.CreateDomain(job, Nothing, setup)
+        Try
+            CallByName(domain.CreateInstanceAndUnwrap(GetType(DesktopJobs).Assembly.FullName, GetType(DesktopJobs).FullName), job, CallType.Method)
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WindowShowsStoreFoldersAndOfflineShipments()
+        Run("WindowShowsStoreFoldersAndOfflineShipments")
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAFolderFiltersTheShipments()
+        Run("ChoosingAFolderFiltersTheShipments")
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAShipmentShowsItsPackingSlip()
+        Run("ChoosingAShipmentShowsItsPackingSlip")
+    End Sub
+
+    <Fact>
+    Public Sub StoreAddedInOptionsShowsInTheTree()
+        Run("StoreAddedInOptionsShowsInTheTree")
+    End Sub
+
+    <Fact>
+    Public Sub ShipmentMarkedShippedMovesToTheOutbox()
+        Run("ShipmentMarkedShippedMovesToTheOutbox")
+    End Sub
+
+    <Fact>
+    Public Sub MovingAShipmentToACarrierWritesItsInbox()
+        Run("MovingAShipmentToACarrierWritesItsInbox")
+    End Sub
+
+    <Fact>
+    Public Sub SendReceiveErrorShowsAsAToast()
+        Run("SendReceiveErrorShowsAsAToast")
+    End Sub
+
+End Class
+
+Public Class DesktopJobs
+    Inherits MarshalByRefObject
+
+    Private Const Store As String = "Desk Store"
+    Private Const FedEx As String = "14E04115-637D-40b4-B31F-DE6642D82F33"
+    Private _window As MainForm
+
+    ''' <summary>
+    ''' One store; offline data with two shipments in its Inbox and one in its Outbox; the window
+    ''' opened on them. withFedEx: FedEx enabled (the window's start initializes it) and the
+    ''' store's Ground method mapped to its Ground service.
+    ''' </summary>
+    Private Sub Open(Optional ByVal withFedEx As Boolean = False)
+        Dim config As ShipperConfiguration = ShipperConfiguration.Instance
+        config.Stores.Clear()
+        config.CarrierSettings.Clear()
+        Dim settings As New StoreConfig
+        settings.Name = Store
+        config.Stores.Add(settings)
+        If withFedEx Then
+            ' as the Options dialog keeps it: enabled, each option at the carrier's default
+            Dim carrier As New CarrierSettings(FedEx)
+            carrier.Enabled = True
+            For Each field As GaldeVan.Shipper.CarrierAccess.ExtraField In GaldeVan.Shipper.CarrierAccess.Wrapper.Carrier(FedEx).ExtraFields
+                carrier.Options.Add(New CarrierOption(field.Name, field.DefaultValue))
+            Next
+            config.CarrierSettings.Add(carrier)
+            settings.ShipmentMethodTranslations.Add(New ShipmentMethodTranslation(String.Empty, "Ground", FedEx, "Ground"))
+        End If
+        config.PrintFormat = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print Formats", "Packing Slips.xsl")
+        config.Save()
+
+        Dim data As New ShipperDataset
+        For i As Integer = 1 To 3
+            Dim row As ShipperDataset.ShipmentsRow = data.Shipments.NewShipmentsRow()
+            row.StoreName = Store
+            row.StoreShipmentID = CStr(i)
+            row.ShipmentIsBackorder = False
+            row.StageID = If(i = 3, ShipmentStages.Outbox, ShipmentStages.Inbox)
+            row.OrderNumber = "ORD-" & i
+            row.ShipmentMethod = "Ground"
+            row.ShipToCompany = "Acme " & i
+            row.ShipToCity = "Springfield"
+            row.ShipmentWeight = 2.5
+            row.ShipmentValue = 40D
+            row.ConflictType = 0
+            data.Shipments.AddShipmentsRow(row)
+        Next
+        data.AcceptChanges()
+        SerializationHelper.Serialize(data, ShipperConfiguration.PrivateAppDataPath())
+
+        _window = New MainForm
+        _window.Show()
+        Pump(Function() Folder("Outbox") IsNot Nothing)
+    End Sub
+
+    Private Sub Close()
+        _window.Close()
+        _window.Dispose()
+    End Sub
+
+    Private Shared Sub Pump(ByVal done As Func(Of Boolean))
+        Dim start As DateTime = DateTime.Now
+        Do Until done() OrElse DateTime.Now.Subtract(start).TotalSeconds > 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Application.DoEvents()
+    End Sub
+
+    Private Function StoreNode(ByVal name As String) As UltraTreeNode
+        For Each node As UltraTreeNode In _window.StorePane1.StoreTree1.Tree.Nodes(0).Nodes
+            If node.Text = name Then Return node
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The store's folder of this name (shown with its count after it).</summary>
+    Private Function Folder(ByVal name As String) As UltraTreeNode
+        Dim node As UltraTreeNode = StoreNode(Store)
+        If node Is Nothing Then Return Nothing
+        For Each child As UltraTreeNode In node.Nodes
+            If child.Text = name OrElse child.Text.StartsWith(name & " (") Then Return child
+        Next
+        Return Nothing
+    End Function
+
+    Private ReadOnly Property Grid() As Infragistics.Win.UltraWinGrid.UltraGrid
+        Get
+            Return _window.ShipmentsPane1.ShipmentList1.Grid
+        End Get
+    End Property
+
+    Public Sub WindowShowsStoreFoldersAndOfflineShipments()
+        Open()
+        Assert.Equal("Inbox (2)", Folder("Inbox").Text)
+        Assert.Equal("Outbox (1)", Folder("Outbox").Text)
+        Assert.Equal("All Stores", _window.Subject.CurrentViewName)
+        Assert.Equal(3, Grid.Rows.Count)
+        Close()
+    End Sub
+
+    Public Sub ChoosingAFolderFiltersTheShipments()
+        Open()
+        Folder("Outbox").Selected = True
+        Pump(Function() Grid.Rows.Count = 1)
+        Assert.Equal(Store & " / Outbox (1)", _window.Subject.CurrentViewName)
+        Assert.Equal(1, Grid.Rows.Count)
+        Assert.Equal("ORD-3", CType(Grid.Rows(0).ListObject, DataRowView)("OrderNumber"))
+        Close()
+    End Sub
+
+    Public Sub ChoosingAShipmentShowsItsPackingSlip()
+        Open()
+        Grid.ClearSelection()
+        Grid.Rows(1).Selected = True
+        Dim page As Control = FindControl(_window.PrintPreviewPane1, GetType(AxSHDocVw.AxWebBrowser))
+        Pump(Function() page.Text.Contains("Packing Slip"))
+        Assert.Equal("2", _window.Subject.CurrentShipmentKeys(0).StoreShipmentID)
+        Assert.Contains("Order ORD-2", page.Text)
+        Assert.Contains("Acme 2", page.Text)
+        Close()
+    End Sub
+
+    Public Sub StoreAddedInOptionsShowsInTheTree()
+        Open()
+        ' What the Options dialog hands back: an edited copy of the configuration.
+        Dim edited As ShipperConfiguration = CType(ShipperConfiguration.Instance.Clone(), ShipperConfiguration)
+        Dim added As New StoreConfig
+        added.Name = "Second Store"
+        edited.Stores.Add(added)
+        _window.Subject.UpdateConfiguration(edited)
+        Pump(Function() StoreNode("Second Store") IsNot Nothing)
+        Assert.NotNull(StoreNode("Second Store"))
+        Assert.True(ShipperConfiguration.Instance.Stores.Contains("Second Store"))
+        Close()
+    End Sub
+
+    Public Sub ShipmentMarkedShippedMovesToTheOutbox()
+        Open()
+        Dim row As ShipperDataset.ShipmentsRow = _window.Subject.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder("1", Store, False)
+        _window.Subject.AddShipmentToOutbox(row, "UPS", "Ground", "1Z999", DateTime.Today, False, False)
+        Pump(Function() Folder("Outbox").Text = "Outbox (2)")
+        Assert.Equal("Outbox (2)", Folder("Outbox").Text)
+        Assert.Equal("Inbox (1)", Folder("Inbox").Text)
+        Assert.Equal("1Z999", row.ShipmentTrackingNumber)
+        Close()
+    End Sub
+
+    Public Sub MovingAShipmentToACarrierWritesItsInbox()
+        Open(True)
+        Pump(Function() Folder("FedEx Ship Manager") IsNot Nothing)
+        Dim carrier As GaldeVan.Shipper.CarrierAccess.ICarrierInterface = GaldeVan.Shipper.CarrierAccess.Wrapper.Carrier(FedEx)
+        Assert.True(carrier.IsActive)
+        carrier.RemoveShipments(Store)
+
+        Dim row As ShipperDataset.ShipmentsRow = _window.Subject.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder("2", Store, False)
+        _window.Subject.AddShipmentToInbox(row)
+        Pump(Function() Folder("FedEx Ship Manager").Text = "FedEx Ship Manager (1)")
+        Assert.Equal(CInt(ShipmentStages.ShipmentReady), row.StageID)
+        Assert.Equal("FedEx Ship Manager (1)", Folder("FedEx Ship Manager").Text)
+        Using connection As New OdbcConnection("DSN=Shipper for FedEx")
+            connection.Open()
+            Using command As New OdbcCommand("SELECT COUNT(*) FROM Inbox WHERE ss_StoreName = ?", connection)
+                command.Parameters.AddWithValue("p0", Store)
+                Assert.Equal(1, Convert.ToInt32(command.ExecuteScalar()))
+            End Using
+        End Using
+        carrier.RemoveShipments(Store)
+        Close()
+    End Sub
+
+    Public Sub SendReceiveErrorShowsAsAToast()
+        ' The store has no service serial number, so the exchange fails before it leaves.
+        Open()
+        _window.RunCommand("Send/Receive", Nothing)
+        Pump(Function() FindToast() IsNot Nothing)
+        Dim shown As Toast = FindToast()
+        Assert.NotNull(shown)
+        Assert.Contains(Store, CStr(shown.Title.Text))
+        Assert.Contains("serial number", CStr(shown.Message.Text))
+        Close()
+    End Sub
+
+    Private Shared Function FindToast() As Toast
+        For Each form As Form In Application.OpenForms
+            If TypeOf form Is Toast Then Return CType(form, Toast)
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function FindControl(ByVal parent As Control, ByVal type As Type) As Control
+        For Each child As Control In parent.Controls
+            If type.IsInstanceOfType(child) Then Return child
+            Dim found As Control = FindControl(child, type)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+End Class
