@@ -408,9 +408,9 @@ Namespace Infragistics.Win.Misc
         ''' <summary>
         ''' Column widths (or row heights) for the available length. Each column takes the largest need of its own
         ''' controls; a spanning control (narrower spans first) adds what its columns lack to those with weight, else
-        ''' to its last. When the layout fits itself to the container, too little room shrinks the columns in
-        ''' proportion to their size, down to the minimum sizes, and room to spare goes by weight (to the last column
-        ''' without weights); otherwise the columns keep their preferred sizes.
+        ''' to its last. When the layout fits itself to the container, too little room is taken from the columns
+        ''' with weight, then from all in proportion to their size, down to the minimum sizes; room to spare goes by
+        ''' weight (to the last column without weights). Otherwise the columns keep their preferred sizes.
         ''' </summary>
         Private Function Sizes(ByVal items As List(Of Control), ByVal cells As List(Of Rectangle), ByVal count As Integer, ByVal horizontal As Boolean, ByVal available As Integer, ByVal expand As Boolean) As Integer()
             Dim size(count - 1) As Integer, min(count - 1) As Integer, weight(count - 1) As Single
@@ -448,7 +448,23 @@ Namespace Infragistics.Win.Misc
             Dim total As Integer = size.Sum()
             If Not expand Then Return size
             If total > available AndAlso total > 0 Then
-                ' Columns that would fall below their minimum keep it; the others share the rest.
+                ' The columns with weight give up room first, by weight, down to their minimum.
+                Dim sumWeight As Single = weight.Sum()
+                Dim deficit As Integer = total - available
+                If sumWeight > 0 Then
+                    Dim taken As Integer = 0
+                    For i As Integer = 0 To count - 1
+                        Dim part As Integer = Math.Min(size(i) - min(i), CInt(Math.Ceiling(deficit * weight(i) / sumWeight)))
+                        If part <= 0 Then Continue For
+                        part = Math.Min(part, deficit - taken)
+                        size(i) -= part
+                        taken += part
+                    Next
+                    total = size.Sum()
+                End If
+            End If
+            If total > available AndAlso total > 0 Then
+                ' Then all shrink in proportion; columns that would fall below their minimum keep it.
                 Dim atMin(count - 1) As Boolean
                 Dim fixedSum As Integer = 0, changed As Boolean = True
                 Dim pref As Integer() = DirectCast(size.Clone(), Integer())
