@@ -239,7 +239,11 @@ Public Class Bvc5Runner
         Dim values() As Object = shipment.ItemArray
         Dim packageBvin As String = shipment.StoreShipmentID
         Dim orderBvin As String = shipment.OrderID
+        ' Sending the customer email moves the process to the service's folder; the other tests
+        ' keep theirs.
+        Dim folder As String = Environment.CurrentDirectory
         _service.SendReceiveShipments(data, options)
+        Environment.CurrentDirectory = folder
 
         Dim result As New List(Of String)
         result.Add(PackageState(packageBvin))
