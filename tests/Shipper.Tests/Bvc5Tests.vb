@@ -101,11 +101,11 @@ Public Class Bvc5Tests
     <Fact>
     Public Sub ShipperAddresses_AreReadAndUpdated()
         Dim runner As Bvc5Runner = Bvc5Tests.Runner()
-        Assert.Equal("C|100 Dock Street|Seattle|WA|US|orders@store.example", runner.ShipperAddress(String.Empty))
         Assert.Equal("M.maker-bolt|9 Forge Lane|Vancouver|BC|CA|docks@bolt.example", runner.ShipperAddress("bolt works"))
         Assert.Null(runner.ShipperAddress("Nobody"))
         Dim street As String = "7 Mill Road " & Date.Now.Ticks
         Assert.Equal("V.vendor-acme|" & street & "|Portland|OR|US|ship@acme.example", runner.UpdateShipperStreet("Acme Supply", street))
+        Assert.Equal("C|" & street & "|Seattle|WA|US|orders@store.example", runner.UpdateShipperStreet(String.Empty, street))
     End Sub
 
     <Fact>

@@ -1220,13 +1220,13 @@ Namespace Global.GaldeVan.ShipperService.Bvc5
             Dim service As WebServices3 = Nothing
             Try
                 service = GetBVC5ServicesProxy()
-                ' This leaves in place any value WebAppSettings_GetStringSetting cached for the
-                ' same name. That method keeps returning the old value until the cache drops the
-                ' entry.
                 Dim result As Boolean = service.WebAppSettings_UpdateStringSetting(token, name, content)
                 If token.TokenRejected = True Then
                     Throw GetAuthorizationException(token)
                 End If
+                ' The value WebAppSettings_GetStringSetting cached for the same name is dropped, so
+                ' the next read gets the new one.
+                If Not HttpContext.Current Is Nothing Then HttpContext.Current.Cache.Remove("webappsetting-WebAppSettings_GetStringSetting(" & name & ")")
                 Return result
             Finally
                 If Not service Is Nothing Then
