@@ -56,6 +56,8 @@ add_app /storefront7 "$ROOT/host/storefront7" "$ROOT/032_GaldeVanShipperServiceS
 
 # Stand-ins of the stores' own services (stubs/): one add_app line each.
 add_app /bvc5store "$ROOT/stubs/Bvc5Store/site" "$ROOT/stubs/Bvc5Store/Bvc5Store.vbproj"
+# The BVC5 store's core assembly, which the BVC5 service loads by name (store information).
+cp "$ROOT/stubs/Bvc5Store/bin/Debug/net48/BVSoftware.Bvc5.Core.dll" "$RUN/bvc5/bin/"
 
 cat > "$RUN/nginx.conf" <<NGINX
 worker_processes 1;
