@@ -1,0 +1,1 @@
+<%@ WebService Class="GaldeVan.ShipperService.Bvc5.Bvc5MissingService, GaldeVan.ShipperService.BVC5" %>
