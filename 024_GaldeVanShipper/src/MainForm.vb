@@ -135,8 +135,8 @@ Public Class MainForm
         Next
         Toolbars.Toolbars.AddRange(New UltraToolbar() {mainMenu})
         Toolbars.DockWithinContainer = Me
-        Toolbars.SetContextMenuUltra(StorePane1, "StoreContext")
-        Toolbars.SetContextMenuUltra(ShipmentsPane1, "ShipmentContext")
+        Toolbars.SetContextMenuUltra(StorePane1.StoreTree1.Tree, "StoreContext")
+        Toolbars.SetContextMenuUltra(ShipmentsPane1.ShipmentList1.Grid, "ShipmentContext")
         CType(Toolbars, System.ComponentModel.ISupportInitialize).EndInit()
     End Sub
 
@@ -262,7 +262,9 @@ Public Class MainForm
             Case "StoreContext"
                 StorePane1.GetNode(Control.MousePosition)
             Case "ShipmentContext"
-                ShipmentsPane1.GetRow(Control.MousePosition)
+                ' the row clicked becomes the selection unless it is part of it
+                Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow = ShipmentsPane1.GetRow(Control.MousePosition)
+                If Not row Is Nothing AndAlso Not row.Selected Then row.Activate()
             Case "Actions"
                 If Subject.IsOnline Then
                     Toolbars.Tools("Work Online").SharedProps.Caption = "Work Offline"
