@@ -155,6 +155,14 @@ Namespace Infragistics.Win.Misc
                 BackColor = value
             End Set
         End Property
+
+        ''' <summary>A button too small for the framework's text margins (a close box) gets its text drawn over it.</summary>
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If ClientSize.Height < Font.Height + 8 Then
+                TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPadding)
+            End If
+        End Sub
     End Class
 
     ''' <summary>A GroupBox with a caption appearance.</summary>
