@@ -10,7 +10,8 @@
 ''' </code>
 ''' and configSections gives the handler type of each section. The file holds
 ''' &lt;configuration&gt;&lt;name&gt;serialized object&lt;/name&gt;&lt;/configuration&gt;. A relative path is
-''' taken from the application's folder.
+''' taken from the application's folder. The object of each section is kept in memory between
+''' calls.
 ''' </summary>
 Public NotInheritable Class ConfigurationManager
 
@@ -24,18 +25,28 @@ Public NotInheritable Class ConfigurationManager
     End Function
 
     ''' <summary>
-    ''' Nothing when the file or the section in it does not exist yet.
+    ''' Nothing when the file or the section in it does not exist yet. The object read is kept and
+    ''' handed out again, so that changes made to it can be written back; with refreshOnChange it
+    ''' is read anew once the file has changed.
     ''' </summary>
     Public Shared Function Read(ByVal sectionName As String) As Object
         Dim file As String = StoragePath(sectionName)
-        If Not IO.File.Exists(file) Then Return Nothing
+        SyncLock _cache
+            Dim cached As CachedSection = CType(_cache(sectionName), CachedSection)
+            If Not cached Is Nothing AndAlso (Not RefreshOnChange(sectionName) OrElse cached.Written = IO.File.GetLastWriteTimeUtc(file)) Then
+                Return cached.Value
+            End If
+            If Not IO.File.Exists(file) Then Return Nothing
 
-        Dim doc As New XmlDocument
-        doc.Load(file)
-        Dim section As XmlNode = doc.DocumentElement.SelectSingleNode(sectionName)
-        If section Is Nothing OrElse section.FirstChild Is Nothing Then Return Nothing
+            Dim doc As New XmlDocument
+            doc.Load(file)
+            Dim section As XmlNode = doc.DocumentElement.SelectSingleNode(sectionName)
+            If section Is Nothing OrElse section.FirstChild Is Nothing Then Return Nothing
 
-        Return GetHandler(sectionName).Create(Nothing, Nothing, section.FirstChild)
+            Dim value As Object = GetHandler(sectionName).Create(Nothing, Nothing, section.FirstChild)
+            _cache(sectionName) = New CachedSection(value, IO.File.GetLastWriteTimeUtc(file))
+            Return value
+        End SyncLock
     End Function
 
     Public Shared Sub Write(ByVal value As Object)
@@ -62,8 +73,23 @@ Public NotInheritable Class ConfigurationManager
         If Not IO.Directory.Exists(IO.Path.GetDirectoryName(file)) Then
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
         End If
-        doc.Save(file)
+        SyncLock _cache
+            doc.Save(file)
+            _cache(sectionName) = New CachedSection(value, IO.File.GetLastWriteTimeUtc(file))
+        End SyncLock
     End Sub
+
+    Private Shared _cache As New Hashtable
+
+    Private Class CachedSection
+        Public ReadOnly Value As Object
+        Public ReadOnly Written As DateTime
+
+        Public Sub New(ByVal value As Object, ByVal written As DateTime)
+            Me.Value = value
+            Me.Written = written
+        End Sub
+    End Class
 
     Private Shared Function Settings() As XmlNode
         Dim node As XmlNode = CType(System.Configuration.ConfigurationManager.GetSection(SECTIONNAME), XmlNode)
@@ -75,6 +101,11 @@ Public NotInheritable Class ConfigurationManager
 
     Private Shared Function DefaultSection() As String
         Return Settings.Attributes("defaultSection").Value
+    End Function
+
+    Private Shared Function RefreshOnChange(ByVal sectionName As String) As Boolean
+        Dim attribute As XmlNode = Settings.SelectSingleNode(String.Format("configSection[@name='{0}']/configProvider/@refreshOnChange", sectionName))
+        Return Not attribute Is Nothing AndAlso Boolean.Parse(attribute.Value)
     End Function
 
     Private Shared Function StoragePath(ByVal sectionName As String) As String

@@ -2,9 +2,19 @@ Imports GaldeVan.Shipper.Config
 
 Public Class ConfigTests
 
+    ''' <summary>
+    ''' A new machine gets the defaults; settings saved come back from a fresh load, each load in
+    ''' its own AppDomain as in its own run of the program, with the settings file where the
+    ''' program keeps it.
+    ''' </summary>
     <Fact>
     Public Sub SettingsSavedComeBackFromAFreshLoad()
-        FreshDomain.Run(GetType(ConfigJobs), "SettingsSavedComeBackFromAFreshLoad")
+        Const settings As String = "%APPDATA%\GaldeVan\Shipper\shipper.config"
+        If IO.Directory.Exists(FreshDomain.Profile(GetType(ConfigJobs))) Then
+            IO.Directory.Delete(FreshDomain.Profile(GetType(ConfigJobs)), True)
+        End If
+        FreshDomain.Run(GetType(ConfigJobs), "ChangeDefaults", settings)
+        FreshDomain.Run(GetType(ConfigJobs), "FindChanges", settings)
     End Sub
 
     <Fact>
@@ -23,10 +33,7 @@ End Class
 Public Class ConfigJobs
     Inherits MarshalByRefObject
 
-    ''' <summary>
-    ''' A new machine gets the defaults; a setting saved comes back from a fresh load.
-    ''' </summary>
-    Public Sub SettingsSavedComeBackFromAFreshLoad()
+    Public Sub ChangeDefaults()
         Dim config As ShipperConfiguration = ShipperConfiguration.Instance()
         Assert.Equal(100, config.PrintCount)
         Assert.Equal(0, config.Stores.Count)
@@ -37,13 +44,16 @@ Public Class ConfigJobs
         config.CarrierSettings.Add(settings)
         config.Save()
 
-        Dim loaded As ShipperConfiguration = ShipperConfiguration.Instance()
-        Assert.Equal(250, loaded.PrintCount)
-        Assert.Equal("Package", loaded.CarrierSettings("d8c14cf8-dc37-401f-a770-a0c6a80e1ae7").Options("PackageType").Value)
+        ' As the dialogs do: a change made on Instance is saved by the next Instance.
+        ShipperConfiguration.Instance.ShowInkButtons = True
+        ShipperConfiguration.Instance.Save()
+    End Sub
 
-        config.PrintCount = 100
-        config.CarrierSettings.Clear()
-        config.Save()
+    Public Sub FindChanges()
+        Dim config As ShipperConfiguration = ShipperConfiguration.Instance()
+        Assert.Equal(250, config.PrintCount)
+        Assert.True(config.ShowInkButtons)
+        Assert.Equal("Package", config.CarrierSettings("d8c14cf8-dc37-401f-a770-a0c6a80e1ae7").Options("PackageType").Value)
     End Sub
 
 End Class

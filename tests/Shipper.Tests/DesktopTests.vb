@@ -9,22 +9,12 @@ Imports Infragistics.Win.UltraWinTree
 ''' <summary>
 ''' The desktop program's jobs, through ShipperSubject as the main window joins it (tries start at
 ''' the window, behind the licence check). Each job runs in its own AppDomain with its own
-''' settings file, so the other tests keep theirs.
+''' settings file and user profile, so the other tests and the user keep theirs.
 ''' </summary>
 Public Class DesktopTests
 
     Private Shared Sub Run(ByVal job As String)
-        Dim config As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Desktop.Tests.config")
-        File.WriteAllText(config, File.ReadAllText(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile).Replace("Shipper.Tests.settings", "Desktop.Tests.settings"))
-        Dim setup As New AppDomainSetup()
-        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
-        setup.ConfigurationFile = config
-        Dim domain As AppDomain = AppDomain.CreateDomain(job, Nothing, setup)
-        Try
-            CallByName(domain.CreateInstanceAndUnwrap(GetType(DesktopJobs).Assembly.FullName, GetType(DesktopJobs).FullName), job, CallType.Method)
-        Finally
-            AppDomain.Unload(domain)
-        End Try
+        FreshDomain.Run(GetType(DesktopJobs), job, "Desktop.Tests.settings")
     End Sub
 
     <Fact>
