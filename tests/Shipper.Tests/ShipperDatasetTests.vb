@@ -55,8 +55,8 @@ Public Class ShipperDatasetTests
         Assert.Equal(1, ds.ShipmentUpdates.Count)
     End Sub
 
-    ' The desktop saves its data as XmlSerializer(DataSet) writes it (shipper.xml) and on start
-    ' reads it back as a DataSet and merges it when its namespace is the current one.
+    ' The desktop saves its data through SerializationHelper (shipper.xml) and on start reads it
+    ' back as a DataSet and merges it when its namespace is the current one.
     <Fact>
     Public Sub OfflineDataFileLoadsBack()
         Dim saved As New Dsk.ShipperDataset()
@@ -65,10 +65,10 @@ Public Class ShipperDatasetTests
         wire.Position = 0
         saved.Merge(CType(New XmlSerializer(GetType(Dsk.ShipperDataset)).Deserialize(wire), DataSet))
 
-        Dim file As New MemoryStream()
-        Call New XmlSerializer(GetType(DataSet)).Serialize(file, saved)
-        file.Position = 0
-        Dim read As DataSet = CType(New XmlSerializer(GetType(DataSet)).Deserialize(file), DataSet)
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "ShipperDatasetTests")
+        Directory.CreateDirectory(folder)
+        GaldeVan.Shipper.SerializationHelper.Serialize(saved, folder)
+        Dim read As DataSet = CType(GaldeVan.Shipper.SerializationHelper.Deserialize(folder), DataSet)
         Dim data As New Dsk.ShipperDataset()
         Assert.Equal(data.Namespace, read.Namespace)
         data.Merge(read, False, MissingSchemaAction.Ignore)
