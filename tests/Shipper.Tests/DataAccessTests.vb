@@ -5,61 +5,13 @@ Imports Svc = GaldeVan.ShipperService
 
 Public Class DataAccessTests
 
-    ' A store's ShipperService as far as GetServiceToken reaches it: licensed by a licence the
-    ' test builds itself, with a salt per user.
-    Private Class TokenService
-        Inherits Svc.ShipperServiceBase
-        Public Sub New(ByVal serialNumber As String)
-            _license = New GaldeVan.Licensing.ExtendedLicense(serialNumber)
-        End Sub
-        Protected Overrides Function GetSaltFromStore(ByVal username As String) As String
-            Return "salt of " & username
-        End Function
-        Protected Overrides Function AuthorizedInStore(ByVal username As String, ByVal password As String) As Boolean
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function ChangePasswordInStore(ByVal username As String, ByVal oldPassword As String, ByVal newPassword As String) As Boolean
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetIdentity() As System.Security.Principal.IIdentity
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetDropShippersFromStore() As String()
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetShipperAddressFromStore(ByVal name As String) As Svc.ShippingAddress
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetShippingMethodsFromStore() As Svc.ShippingMethod()
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetStoreInformationFromStore() As Svc.StoreInformation
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetUsernamesFromStore() As String()
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetVersionOfService() As Svc.VersionInformation
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function SendReceiveShipmentsFromStore(ByVal shipments As Svc.ShipperDataset, ByVal options As Svc.SendReceiveOptions) As Svc.ShipperDataset
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function SendShipmentsToStore(ByVal shipments As Svc.ShipperDataset, ByVal options As Svc.SendReceiveOptions) As Svc.ShipperDataset
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Sub UpdateShipperAddressInStore(ByVal address As Svc.ShippingAddress)
-            Throw New NotSupportedException()
-        End Sub
-    End Class
-
     ' The agent's own (private) steps of GetServiceToken, called as it calls them.
     Private Shared Function Agent(ByVal name As String, ByVal a As String, ByVal b As String) As String
         Dim method As MethodInfo = GetType(WebServicesAgentBase).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static, Nothing, New Type() {GetType(String), GetType(String)}, Nothing)
         Return CStr(method.Invoke(Nothing, New Object() {a, b}))
     End Function
 
-    Private Shared Function AskToken(ByVal service As TokenService, ByVal serial As String, ByVal requestSerial As String) As String
+    Private Shared Function AskToken(ByVal service As StoreService, ByVal serial As String, ByVal requestSerial As String) As String
         service.Username = New Svc.ShipperServiceBase.UsernameToken()
         service.Username.Username = "serviceAdmin"
         service.Username.Password = Agent("GetPasswordHash", serial, "saltPassword")
@@ -68,12 +20,12 @@ Public Class DataAccessTests
 
     <Fact>
     Public Sub ServiceTokenIsSharedThroughTheSerialNumber()
-        Dim token As String = AskToken(New TokenService("SN-1234-5678"), "SN-1234-5678", "SN-1234-5678")
+        Dim token As String = AskToken(New StoreService("SN-1234-5678"), "SN-1234-5678", "SN-1234-5678")
         Assert.Equal("salt of clerk", Agent("GetSaltFromToken", token, "SN-1234-5678"))
         Assert.ThrowsAny(Of Exception)(Function() Agent("GetSaltFromToken", token, "SN-0000-0000"))
         ' A request encrypted with another serial number is refused, as is a wrong admin hash.
-        Assert.ThrowsAny(Of Exception)(Function() AskToken(New TokenService("SN-1234-5678"), "SN-1234-5678", "SN-0000-0000"))
-        Assert.ThrowsAny(Of Exception)(Function() AskToken(New TokenService("SN-1234-5678"), "SN-0000-0000", "SN-1234-5678"))
+        Assert.ThrowsAny(Of Exception)(Function() AskToken(New StoreService("SN-1234-5678"), "SN-1234-5678", "SN-0000-0000"))
+        Assert.ThrowsAny(Of Exception)(Function() AskToken(New StoreService("SN-1234-5678"), "SN-0000-0000", "SN-1234-5678"))
     End Sub
 
     <Fact>

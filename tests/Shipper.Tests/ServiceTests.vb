@@ -12,54 +12,6 @@ Imports Svc = GaldeVan.ShipperService
 ' ShipperService.config in a folder of the test's own.
 Public Class ServiceTests
 
-    ' A store's ShipperService behind a licence the test builds itself.
-    Public Class StoreService
-        Inherits Svc.ShipperServiceBase
-        Public Identity As IIdentity
-        Public Sub New(ByVal serialNumber As String)
-            _license = New GaldeVan.Licensing.ExtendedLicense(serialNumber)
-        End Sub
-        Protected Overrides Function GetSaltFromStore(ByVal username As String) As String
-            Return String.Empty
-        End Function
-        Protected Overrides Function GetIdentity() As IIdentity
-            Return Identity
-        End Function
-        Protected Overrides Function GetDropShippersFromStore() As String()
-            Return New String() {"Acme", "Zeta"}
-        End Function
-        Protected Overrides Function GetUsernamesFromStore() As String()
-            Return New String() {"admin", "clerk"}
-        End Function
-        Protected Overrides Function AuthorizedInStore(ByVal username As String, ByVal password As String) As Boolean
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function ChangePasswordInStore(ByVal username As String, ByVal oldPassword As String, ByVal newPassword As String) As Boolean
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetShipperAddressFromStore(ByVal name As String) As Svc.ShippingAddress
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetShippingMethodsFromStore() As Svc.ShippingMethod()
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetStoreInformationFromStore() As Svc.StoreInformation
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function GetVersionOfService() As Svc.VersionInformation
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function SendReceiveShipmentsFromStore(ByVal shipments As Svc.ShipperDataset, ByVal options As Svc.SendReceiveOptions) As Svc.ShipperDataset
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Function SendShipmentsToStore(ByVal shipments As Svc.ShipperDataset, ByVal options As Svc.SendReceiveOptions) As Svc.ShipperDataset
-            Throw New NotSupportedException()
-        End Function
-        Protected Overrides Sub UpdateShipperAddressInStore(ByVal address As Svc.ShippingAddress)
-            Throw New NotSupportedException()
-        End Sub
-    End Class
-
     Private Shared Sub InSite(ByVal test As String)
         Dim bin As String = Path.GetDirectoryName(New Uri(GetType(ServiceTests).Assembly.CodeBase).LocalPath)
         Dim root As String = bin
