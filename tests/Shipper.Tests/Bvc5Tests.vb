@@ -9,12 +9,12 @@ Imports P = GaldeVan.ShipperService.Bvc5.BVC5Services3
 
 ''' <summary>
 ''' The jobs of the Shipper Service for BVC5 (031) against the store stand-in (stubs/Bvc5Store)
-''' served by host/start.sh on 127.0.0.1:8080, started here when it is not running. Behind the
+''' served by host/start.sh on 127.0.0.1:8080 (HOST_PORT, as there), started here when it is not running. Behind the
 ''' licence, each job runs in an application domain configured as the service's web application,
 ''' on a service that the test builds with its own ExtendedLicense.
 ''' </summary>
 Public Class Bvc5Tests
-    Friend Const HOST As String = "http://127.0.0.1:8080"
+    Friend Shared ReadOnly HOST As String = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("HOST_PORT"), "8080")
     Private Shared _runner As Bvc5Runner
 
     Private Shared Function Runner() As Bvc5Runner
