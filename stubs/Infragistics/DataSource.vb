@@ -1,6 +1,7 @@
 ' Stand-in for Infragistics.Win.UltraWinDataSource: an in-memory table (a DataTable underneath) with the columns of its
-' band; as an IListSource it is a DataSource for grids and other bound controls.
+' band; as an IListSource it is a DataSource for grids and other bound controls. A rows collection serializes its table.
 Imports System.ComponentModel
+Imports System.Runtime.Serialization
 
 Namespace Infragistics.Win.UltraWinDataSource
 
@@ -46,7 +47,7 @@ Namespace Infragistics.Win.UltraWinDataSource
 
     Public Class UltraDataBand
         Private ReadOnly _columns As UltraDataColumnsCollection
-        Private ReadOnly _view As DataView
+        Friend ReadOnly _view As DataView
 
         Friend Sub New(ByVal view As DataView)
             _view = view
@@ -69,11 +70,26 @@ Namespace Infragistics.Win.UltraWinDataSource
         End Property
     End Class
 
+    <Serializable()>
     Public Class UltraDataRowsCollection
+        Implements ISerializable
         Private ReadOnly _table As DataTable
 
         Friend Sub New(ByVal table As DataTable)
             _table = table
+        End Sub
+
+        ''' <summary>The rows of the band under the parent row; bands here have no child bands, so they are the band's rows.</summary>
+        Protected Sub New(ByVal band As UltraDataBand, ByVal parentRow As Object)
+            _table = band._view.Table
+        End Sub
+
+        Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
+            _table = CType(info.GetValue("Rows", GetType(DataTable)), DataTable)
+        End Sub
+
+        Public Overridable Sub GetObjectData(ByVal info As SerializationInfo, ByVal context As StreamingContext) Implements ISerializable.GetObjectData
+            info.AddValue("Rows", _table)
         End Sub
 
         ''' <summary>Adds a row holding the values in column order.</summary>
