@@ -309,7 +309,7 @@ Namespace BVC2004Services2
         
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2/DiscountingS"& _ 
-            "ervices_Sales_AddProductsToSale", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
+            "ervices_Sales_AddProductsToSale", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function DiscountingServices_Sales_AddProductsToSale(ByRef token As AuthenticationToken, ByVal productID() As String, ByVal saleID As Integer) As Boolean
             ' The whole ID array goes as one element. Passing Nothing or an empty array still
             ' sends the request, and the outcome is up to the server.
@@ -353,7 +353,7 @@ Namespace BVC2004Services2
         
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2/DiscountingS"& _ 
-            "ervices_Sales_RemoveProductsFromSale", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
+            "ervices_Sales_RemoveProductsFromSale", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function DiscountingServices_Sales_RemoveProductsFromSale(ByRef token As AuthenticationToken, ByVal productID() As String, ByVal saleID As Integer) As Boolean
             ' This is the array form of the single-product removal. Each ID in the array is a
             ' product ID string, not a sale ID.
@@ -398,7 +398,7 @@ Namespace BVC2004Services2
         
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2/DiscountingS"& _ 
-            "ervices_Sales_AddCategoriesToSale", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
+            "ervices_Sales_AddCategoriesToSale", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function DiscountingServices_Sales_AddCategoriesToSale(ByRef token As AuthenticationToken, ByVal categoryID() As Integer, ByVal saleID As Integer) As Boolean
             ' The whole category ID array is sent as one element. A Nothing or empty array still
             ' makes a round trip.

@@ -142,7 +142,7 @@ Namespace BVC2004Services2
         End Sub
         
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2/OrderServices" & _ 
-            "_OrderManagerSearch2", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)> _
+            "_OrderManagerSearch2", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)> _
         Public Function OrderServices_OrderManagerSearch2(ByRef token As AuthenticationToken, ByVal m As OrderSearchMode, ByVal d As OrderSearchDateRange) As System.Data.DataSet
             ' m and d are sent as they stand. This proxy does no mapping or checking of either
             ' value.

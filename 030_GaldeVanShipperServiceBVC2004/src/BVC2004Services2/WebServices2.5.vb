@@ -227,7 +227,7 @@ Partial Public Class WebServices2
     End Function
     
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2/Catalog_ProductChoic"& _ 
-        "esItems_MoveUp", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
+        "esItems_MoveUp", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
     Public Function Catalog_ProductChoicesItems_MoveUp(ByRef token As AuthenticationToken, ByVal id As String, ByVal choiceID As Integer) As Boolean
         ' The id is sent as a String and choiceID as an Integer, in that order after the token.
         ' Swapping positions in this array would send each value under the other parameter's
@@ -248,7 +248,7 @@ Partial Public Class WebServices2
     End Function
     
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2/Catalog_ProductChoic"& _ 
-        "esItems_MoveDown", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
+        "esItems_MoveDown", RequestNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", ResponseNamespace:="http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
     Public Function Catalog_ProductChoicesItems_MoveDown(ByRef token As AuthenticationToken, ByVal id As String, ByVal choiceID As Integer) As Boolean
         ' The argument order matches MoveUp, so the two moves differ only in the operation named.
         Dim results() As Object = Me.Invoke("Catalog_ProductChoicesItems_MoveDown", New Object() {token, id, choiceID})
