@@ -31,9 +31,9 @@ mkdir -p "$RUN/tmp"
 APPS=""
 
 # add_app <virtual path> <folder with the site files> <project whose build output is the bin/>
-#         [folder with more site files]
+#         [folders with more site files]
 add_app() {
-    local vpath="$1" site="$2" project="$3" extra="$4"
+    local vpath="$1" site="$2" project="$3" extra
     local dir="$RUN${vpath}"
     if ! dotnet build "$project" -nologo -v q >/dev/null; then
         echo "$vpath left out: $project does not build" >&2
@@ -41,7 +41,7 @@ add_app() {
     fi
     rm -rf "$dir"
     mkdir -p "$dir/bin"
-    [ -n "$extra" ] && cp -r "$extra/." "$dir/"
+    for extra in "${@:4}"; do cp -r "$extra/." "$dir/"; done
     cp -r "$site/." "$dir/"
     cp "$(dirname "$project")"/bin/Debug/net48/*.dll "$dir/bin/"
     # The service address the admin page calls (ShipperServiceAccess) points at this host.
@@ -49,15 +49,13 @@ add_app() {
     APPS="$APPS${APPS:+,}$vpath:$dir"
 }
 
-# The ShipperService of each store adapter, with the admin page (host/admin).
-add_app /bvc5 "$ROOT/host/bvc5" "$ROOT/031_GaldeVanShipperServiceBvc5BVC5Se/src/GaldeVanShipperServiceBvc5BVC5Se.vbproj" "$ROOT/host/admin"
+# The ShipperService of each store adapter, with the admin page (host/admin). The BVC5 service is
+# installed in the store's site, as a BVC5 install runs it: one application with the store
+# stand-in (stubs/Bvc5Store: webservices3.asmx, and BVSoftware.Bvc5.Core, which the service loads
+# by name for the store information), so the two see one store.
+add_app /bvc5 "$ROOT/host/bvc5" "$ROOT/stubs/Bvc5Store/Bvc5Store.vbproj" "$ROOT/host/admin" "$ROOT/stubs/Bvc5Store/site"
 add_app /bvc2004 "$ROOT/host/bvc2004" "$ROOT/030_GaldeVanShipperServiceBVC2004/src/GaldeVanShipperServiceBVC2004.vbproj" "$ROOT/host/admin"
 add_app /storefront7 "$ROOT/host/storefront7" "$ROOT/032_GaldeVanShipperServiceStoreFront/src/GaldeVanShipperServiceStoreFront.vbproj" "$ROOT/host/admin"
-
-# Stand-ins of the stores' own services (stubs/): one add_app line each.
-add_app /bvc5store "$ROOT/stubs/Bvc5Store/site" "$ROOT/stubs/Bvc5Store/Bvc5Store.vbproj"
-# The BVC5 store's core assembly, which the BVC5 service loads by name (store information).
-cp "$ROOT/stubs/Bvc5Store/bin/Debug/net48/BVSoftware.Bvc5.Core.dll" "$RUN/bvc5/bin/"
 
 cat > "$RUN/nginx.conf" <<NGINX
 worker_processes 1;

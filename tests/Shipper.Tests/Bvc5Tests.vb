@@ -20,22 +20,34 @@ Public Class Bvc5Tests
     Private Shared Function Runner() As Bvc5Runner
         If _runner Is Nothing Then
             EnsureHost()
-            ' The service's web application: its web.config and bin in a folder of its own.
-            Dim folder As String = Path.Combine(Path.GetTempPath(), "bvc5tests-" & Guid.NewGuid().ToString("N"))
-            Directory.CreateDirectory(Path.Combine(folder, "bin"))
-            For Each assembly As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
-                File.Copy(assembly, Path.Combine(folder, "bin", Path.GetFileName(assembly)))
-            Next
-            File.WriteAllText(Path.Combine(folder, "web.config"), String.Format(
-                "<configuration><configSections>" &
-                "<section name=""applicationConfigurationManagement"" type=""GaldeVan.ApplicationBlocks.ConfigurationManagement.ConfigurationManagerSectionHandler, GaldeVan.ApplicationBlocks.ConfigurationManagement"" />" &
-                "<section name=""shipperService"" type=""GaldeVan.ShipperService.Config.ServiceConfigurationHandler, GaldeVan.ShipperService.Config"" /></configSections>" &
-                "<applicationConfigurationManagement defaultSection=""shipperService""><configSection name=""shipperService"">" &
-                "<configProvider path=""ShipperService.config"" refreshOnChange=""true"" encrypted=""false"" /></configSection></applicationConfigurationManagement>" &
-                "<appSettings><add key=""StandardURL"" value=""{0}/bvc5store"" /></appSettings></configuration>", HOST))
-            _runner = CType(System.Web.Hosting.ApplicationHost.CreateApplicationHost(GetType(Bvc5Runner), "/bvc5store", folder), Bvc5Runner)
+            _runner = CType(Site(GetType(Bvc5Runner), NewFolder(HOST & "/bvc5")), Bvc5Runner)
         End If
         Return _runner
+    End Function
+
+    ''' <summary>
+    ''' A service's web application: its web.config (the store at standardUrl) and bin in a folder of
+    ''' its own.
+    ''' </summary>
+    Friend Shared Function NewFolder(ByVal standardUrl As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "bvc5tests-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(folder, "bin"))
+        For Each assembly As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
+            File.Copy(assembly, Path.Combine(folder, "bin", Path.GetFileName(assembly)))
+        Next
+        File.WriteAllText(Path.Combine(folder, "web.config"), String.Format(
+            "<configuration><configSections>" &
+            "<section name=""applicationConfigurationManagement"" type=""GaldeVan.ApplicationBlocks.ConfigurationManagement.ConfigurationManagerSectionHandler, GaldeVan.ApplicationBlocks.ConfigurationManagement"" />" &
+            "<section name=""shipperService"" type=""GaldeVan.ShipperService.Config.ServiceConfigurationHandler, GaldeVan.ShipperService.Config"" /></configSections>" &
+            "<applicationConfigurationManagement defaultSection=""shipperService""><configSection name=""shipperService"">" &
+            "<configProvider path=""ShipperService.config"" refreshOnChange=""true"" encrypted=""false"" /></configSection></applicationConfigurationManagement>" &
+            "<appSettings><add key=""StandardURL"" value=""{0}"" /></appSettings></configuration>", standardUrl))
+        Return folder
+    End Function
+
+    ''' <summary>Gives an object of type runner made in the web application /bvc5 in folder.</summary>
+    Friend Shared Function Site(ByVal runner As Type, ByVal folder As String) As Object
+        Return System.Web.Hosting.ApplicationHost.CreateApplicationHost(runner, "/bvc5", folder)
     End Function
 
     Private Shared Function Answers(ByVal url As String) As Boolean
@@ -49,16 +61,20 @@ Public Class Bvc5Tests
         End Try
     End Function
 
-    Private Shared Sub EnsureHost()
-        If Answers(HOST & "/bvc5store/webservices3.asmx") Then Exit Sub
-        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(root.FullName, "host/start.sh"))
-            root = root.Parent
+    Private Shared Function Root() As String
+        Dim folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(folder.FullName, "host/start.sh"))
+            folder = folder.Parent
         Loop
-        Dim start As Process = Process.Start(New ProcessStartInfo("bash", Path.Combine(root.FullName, "host/start.sh")) With {.UseShellExecute = False})
+        Return folder.FullName
+    End Function
+
+    Private Shared Sub EnsureHost()
+        If Answers(HOST & "/bvc5/webservices3.asmx") Then Exit Sub
+        Dim start As Process = Process.Start(New ProcessStartInfo("bash", Path.Combine(Root(), "host/start.sh")) With {.UseShellExecute = False})
         start.WaitForExit()
         For n As Integer = 1 To 60
-            If Answers(HOST & "/bvc5store/webservices3.asmx") Then Exit Sub
+            If Answers(HOST & "/bvc5/webservices3.asmx") Then Exit Sub
             Threading.Thread.Sleep(1000)
         Next
     End Sub
@@ -122,6 +138,31 @@ Public Class Bvc5Tests
     End Sub
 
     <Fact>
+    Public Sub StoreInformation_AnswersTheContactEmailTheServiceSet()
+        EnsureHost()
+        ' The host's BVC5 application as host/start.sh lays it out, served here on a port of the test's own.
+        Dim free As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        Dim address As String = "127.0.0.1:" & CType(free.LocalEndpoint, IPEndPoint).Port
+        free.Stop()
+        Dim hosted As String = Path.Combine(Root(), "run/host/bvc5")
+        Dim folder As String = NewFolder(String.Empty)
+        For Each name As String In Directory.GetFiles(hosted)
+            File.WriteAllText(Path.Combine(folder, Path.GetFileName(name)), File.ReadAllText(name).Replace(New Uri(HOST).Authority, address))
+        Next
+        For Each assembly As String In Directory.GetFiles(Path.Combine(hosted, "bin"))
+            If Not File.Exists(Path.Combine(folder, "bin", Path.GetFileName(assembly))) Then File.Copy(assembly, Path.Combine(folder, "bin", Path.GetFileName(assembly)))
+        Next
+        Dim application As Bvc5Site = CType(Site(GetType(Bvc5Site), folder), Bvc5Site)
+        Try
+            Dim email As String = "shipping" & Date.Now.Ticks & "@store.example"
+            Assert.Equal(New String() {"orders@store.example", email}, application.Serve("http://" & address & "/bvc5/").StoreEmailAfterUpdate(email))
+        Finally
+            application.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OverHttp_EveryLicensedCallIsRefused()
         EnsureHost()
         For Each method As String In New String() {"ChangePassword", "GetDropShippers", "GetServiceToken", "GetShipperAddress", "GetShippingMethods", "GetUsernames", "SendReceiveShipments", "SendShipments", "UpdateShipperAddress"}
@@ -139,6 +180,99 @@ Public Class Bvc5Tests
             End Using
         Next
     End Sub
+End Class
+
+''' <summary>
+''' Serves the web application it is made in on 127.0.0.1, each request handed to ASP.NET in this
+''' application domain, and runs the service calls beside it (a Bvc5Runner of the same domain).
+''' </summary>
+Public Class Bvc5Site
+    Inherits MarshalByRefObject
+
+    Private ReadOnly _listener As New HttpListener()
+
+    Public Function Serve(ByVal prefix As String) As Bvc5Runner
+        _listener.Prefixes.Add(prefix)
+        _listener.Start()
+        Dim answering As New Threading.Thread(AddressOf Answer)
+        answering.IsBackground = True
+        answering.Start()
+        Return New Bvc5Runner()
+    End Function
+
+    Public Sub Close()
+        _listener.Close()
+    End Sub
+
+    Private Sub Answer()
+        Try
+            Do
+                Dim request As New ListenerRequest(_listener.GetContext())
+                HttpRuntime.ProcessRequest(request)
+                request.Done.WaitOne()
+            Loop
+        Catch ex As HttpListenerException
+        Catch ex As ObjectDisposedException
+        End Try
+    End Sub
+
+    Private Class ListenerRequest
+        Inherits System.Web.Hosting.SimpleWorkerRequest
+        Public ReadOnly Done As New Threading.ManualResetEvent(False)
+        Private ReadOnly _context As HttpListenerContext
+        Private ReadOnly _body As New MemoryStream()
+
+        Public Sub New(ByVal context As HttpListenerContext)
+            MyBase.New(context.Request.Url.AbsolutePath.Substring(HttpRuntime.AppDomainAppVirtualPath.Length + 1), context.Request.Url.Query.TrimStart("?"c), TextWriter.Null)
+            _context = context
+            context.Request.InputStream.CopyTo(_body)
+        End Sub
+
+        Public Overrides Function GetHttpVerbName() As String
+            Return _context.Request.HttpMethod
+        End Function
+
+        Public Overrides Function GetKnownRequestHeader(ByVal index As Integer) As String
+            Return _context.Request.Headers(GetKnownRequestHeaderName(index))
+        End Function
+
+        Public Overrides Function GetUnknownRequestHeader(ByVal name As String) As String
+            Return _context.Request.Headers(name)
+        End Function
+
+        Public Overrides Function GetUnknownRequestHeaders() As String()()
+            Dim headers As New List(Of String())
+            For Each name As String In _context.Request.Headers.AllKeys
+                If GetKnownRequestHeaderIndex(name) < 0 Then headers.Add(New String() {name, _context.Request.Headers(name)})
+            Next
+            Return headers.ToArray()
+        End Function
+
+        Public Overrides Function GetPreloadedEntityBody() As Byte()
+            Return _body.ToArray()
+        End Function
+
+        Public Overrides Function IsEntireEntityBodyIsPreloaded() As Boolean
+            Return True
+        End Function
+
+        Public Overrides Sub SendStatus(ByVal statusCode As Integer, ByVal statusDescription As String)
+            _context.Response.StatusCode = statusCode
+        End Sub
+
+        Public Overrides Sub SendKnownResponseHeader(ByVal index As Integer, ByVal value As String)
+            If index = HeaderContentType Then _context.Response.ContentType = value
+        End Sub
+
+        Public Overrides Sub SendResponseFromMemory(ByVal data() As Byte, ByVal length As Integer)
+            _context.Response.OutputStream.Write(data, 0, length)
+        End Sub
+
+        Public Overrides Sub EndOfRequest()
+            _context.Response.Close()
+            Done.Set()
+        End Sub
+    End Class
 End Class
 
 ''' <summary>
@@ -179,7 +313,7 @@ Public Class Bvc5Runner
 
     Private Shared Function OpenStore(ByRef token As P.AuthenticationToken) As P.WebServices3
         Dim proxy As New P.WebServices3()
-        proxy.Url = Bvc5Tests.HOST & "/bvc5store/webservices3.asmx"
+        proxy.Url = Bvc5Tests.HOST & "/bvc5/webservices3.asmx"
         token = proxy.Login("admin", "admin5")
         Return proxy
     End Function
@@ -309,6 +443,16 @@ Public Class Bvc5Runner
         Return ShipperAddress(name)
     End Function
 
+    ''' <summary>The store information's e-mail before and after the store's contact e-mail is updated.</summary>
+    Public Function StoreEmailAfterUpdate(ByVal email As String) As String()
+        Enter()
+        Dim before As String = _service.GetStoreInformation().Email
+        Dim address As ShippingAddress = _service.GetShipperAddress(String.Empty)
+        address.EmailAddress = email
+        _service.UpdateShipperAddress(address)
+        Return New String() {before, _service.GetStoreInformation().Email}
+    End Function
+
     Public Function Authorized(ByVal username As String, ByVal password As String) As String
         Enter()
         Try
@@ -334,7 +478,7 @@ Public Class Bvc5Runner
 
     Public Function StoreLogin(ByVal username As String, ByVal password As String) As Boolean
         Dim proxy As New P.WebServices3()
-        proxy.Url = Bvc5Tests.HOST & "/bvc5store/webservices3.asmx"
+        proxy.Url = Bvc5Tests.HOST & "/bvc5/webservices3.asmx"
         Return Not proxy.Login(username, password).TokenRejected
     End Function
 End Class

@@ -1,1 +1,0 @@
-<%@ WebService Language="VB" Class="GaldeVan.ShipperService.Bvc5.Bvc5MissingService, GaldeVan.ShipperService.BVC5" %>
