@@ -48,7 +48,7 @@ Public Class ServiceTests
     End Sub
 
     ' A token as the desktop asks for it (028's agent builds the request from the serial number).
-    Private Shared Function IssueToken(ByVal service As StoreService, ByVal serial As String) As String
+    Friend Shared Function IssueToken(ByVal service As StoreService, ByVal serial As String) As String
         Dim request As MethodInfo = GetType(GaldeVan.Shipper.DataAccess.WebServicesAgentBase).GetMethod("GetEncryptedServiceRequest", BindingFlags.NonPublic Or BindingFlags.Static)
         service.Username = New Svc.ShipperServiceBase.UsernameToken()
         service.Username.Username = "serviceAdmin"

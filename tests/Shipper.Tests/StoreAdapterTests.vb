@@ -1,14 +1,18 @@
 Imports System.Reflection
 Imports System.Security.Cryptography
 Imports System.Text
+Imports System.Runtime.Serialization
+Imports System.Web
+Imports System.Web.Services.Protocols
 Imports Bvc2004 = GaldeVan.ShipperService.BVC2004
 Imports Svc = GaldeVan.ShipperService
 
 ''' <summary>
 ''' What the BVC 2004 (030) and StoreFront 7 (032) adapters do without their stores: StoreFront's
 ''' stored password layout, BVC 2004's shipping method types, address building and the shipment
-''' quantities an order item's status gives. SQL Server, OLE DB and the BVC 2004 store's own service
-''' can't run here. The rules are private to the data layers and are called as their callers do.
+''' quantities an order item's status gives, and the BVC 2004 service's calls to its store's web service
+''' (a listener of the test's own). SQL Server and OLE DB can't run here. The rules are private to the
+''' data layers and are called as their callers do.
 ''' </summary>
 Public Class StoreAdapterTests
 
@@ -73,6 +77,58 @@ Public Class StoreAdapterTests
         FreshDomain.Run(GetType(StoreAdapterJobs), "OrderItems")
     End Sub
 
+    <Fact>
+    Public Sub Bvc2004StoreCallsGoToTheStoresWebService()
+        ' The store's webservices2.asmx: a listener of the test's own. Login gives a token and the
+        ' permission check says yes; every other call is answered with a fault.
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim store As String = "http://127.0.0.1:" & CType(free.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        free.Stop()
+        Dim requests As New List(Of String)
+        Using listener As New Net.HttpListener()
+            listener.Prefixes.Add(store)
+            listener.Start()
+            Dim answering As New Threading.Thread(Sub() AnswerAsStore(listener, requests))
+            answering.IsBackground = True
+            answering.Start()
+            Dim jobs As Bvc2004Jobs = CType(Bvc5Tests.Site(GetType(Bvc2004Jobs), Bvc5Tests.NewFolder(store)), Bvc2004Jobs)
+            Assert.True(jobs.StoreCalls())
+        End Using
+        ' Authorized, then ChangePassword, GetShippingMethods, GetShipperAddress, UpdateShipperAddress,
+        ' SendReceiveShipments and SendShipments: with user authentication on (the default), each of
+        ' these first checks the user with a login, then logs in for its job. SendReceiveShipments
+        ' then needs SQL Server (the store name), and SendShipments has nothing to send.
+        Dim login As String = "MembershipServices_Login"
+        Assert.Equal(New String() {login, "SecurityServices_UserHasPermissions",
+            login, login, "MembershipServices_GetUser", login, login, "ShippingServices_GetAllShippingMethods",
+            login, login, "ContactServices_Vendors_ListVendorsAlphabetical", login, login, "ContactServices_Vendors_GetVendor",
+            login, login, login, login}, requests.ToArray())
+    End Sub
+
+    Private Shared Sub AnswerAsStore(ByVal listener As Net.HttpListener, ByVal requests As List(Of String))
+        Const NS As String = "http://www.bvsoftware.com/bvc2004/schemas/2004/11/01/WebServices2"
+        Try
+            Do
+                Dim context As Net.HttpListenerContext = listener.GetContext()
+                Dim action As String = context.Request.Headers("SOAPAction").Trim(""""c)
+                Dim operation As String = action.Substring(action.LastIndexOf("/"c) + 1)
+                requests.Add(If(context.Request.Url.AbsolutePath = "/BVServices/webservices2.asmx" AndAlso action.StartsWith(NS & "/"), operation, action))
+                Dim body As String = String.Format("<{0}Response xmlns=""{1}""><{0}Result>{2}</{0}Result></{0}Response>", operation, NS, If(operation = "SecurityServices_UserHasPermissions", "true", ""))
+                If operation <> "MembershipServices_Login" AndAlso operation <> "SecurityServices_UserHasPermissions" Then
+                    context.Response.StatusCode = 500
+                    body = "<soap:Fault><faultcode>soap:Server</faultcode><faultstring>Not in this store.</faultstring></soap:Fault>"
+                End If
+                context.Response.ContentType = "text/xml; charset=utf-8"
+                Dim answer() As Byte = Encoding.UTF8.GetBytes("<?xml version=""1.0"" encoding=""utf-8""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body>" & body & "</soap:Body></soap:Envelope>")
+                context.Response.OutputStream.Write(answer, 0, answer.Length)
+                context.Response.Close()
+            Loop
+        Catch ex As Net.HttpListenerException
+        Catch ex As ObjectDisposedException
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>The jobs that touch System.Web, each run in a fresh AppDomain.</summary>
@@ -128,5 +184,39 @@ Public Class StoreAdapterJobs
         Assert.Equal(30D, shipment.ShipmentValue)
         Assert.Equal(4.5, shipment.ShipmentWeight)
     End Sub
+
+End Class
+
+''' <summary>
+''' The BVC 2004 service (030) behind the test's licence, in a web application whose StandardURL is
+''' the test's store: each of the service's store jobs, as far as it gets without SQL Server.
+''' </summary>
+Public Class Bvc2004Jobs
+    Inherits MarshalByRefObject
+
+    Public Function StoreCalls() As Boolean
+        Const SERIAL As String = "BVC2004-TEST-0001"
+        HttpContext.Current = New HttpContext(New System.Web.Hosting.SimpleWorkerRequest("shipperservice1.asmx", String.Empty, New IO.StringWriter()))
+        Dim service As Bvc2004.ShipperService = CType(FormatterServices.GetUninitializedObject(GetType(Bvc2004.ShipperService)), Bvc2004.ShipperService)
+        GetType(Svc.ShipperServiceBase).GetField("_license", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(service, New GaldeVan.Licensing.ExtendedLicense(SERIAL))
+        ' A token of the same licence (030 takes the user's salt from SQL Server).
+        Dim issuer As New StoreService(SERIAL)
+        service.Token = New Svc.ShipperServiceBase.RequestToken()
+        service.Token.Value = ServiceTests.IssueToken(issuer, SERIAL)
+        service.Username = issuer.Username
+        Dim address As New Svc.ShippingAddress()
+        address.Key = "V.3"
+        Dim authorized As Boolean = service.Authorized("admin", "pw")
+        For Each job As Action In New Action() {
+                Sub() service.ChangePassword("clerk", "pw", "pw2"), Sub() service.GetShippingMethods(), Sub() service.GetShipperAddress("Acme"),
+                Sub() service.UpdateShipperAddress(address), Sub() service.SendReceiveShipments(New Svc.ShipperDataset(), Nothing),
+                Sub() service.SendShipments(New Svc.ShipperDataset(), Nothing)}
+            Try
+                job()
+            Catch ex As SoapException
+            End Try
+        Next
+        Return authorized
+    End Function
 
 End Class
