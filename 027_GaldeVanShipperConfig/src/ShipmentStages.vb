@@ -8,9 +8,10 @@ Public Enum ShipmentStages As Integer
     ShipmentReady = 2
     ShipmentShipped = 4
     ''' <summary>
-    ''' Sent to the store, awaiting its answer.
+    ''' The stage the desktop asks the store's service to give the new shipments it sends back
+    ''' (the default of the StageID column it sends, which the service takes): the store's Inbox.
     ''' </summary>
-    Confirming = 8
+    Confirming = ShipmentPending
     ' The names the desktop and the data layer use for the same stages: the store's Inbox,
     ' a carrier's folder (ready to ship) and the Outbox.
     Inbox = ShipmentPending
