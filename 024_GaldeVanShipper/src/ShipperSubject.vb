@@ -2776,6 +2776,15 @@ Partial Public Class ShipperSubject
                     ' Payment status is always sent for update, whatever markOrderPaid is.
                     options.UpdatePaymentStatus = True
                     stage = _serviceAgent.SendShipments(storename, stage, options)
+                    ' Nothing comes back when the call failed: the agent has reported it
+                    ' (SendReceiveError), and this store's rows go back as they were.
+                    If stage Is Nothing Then
+                        For Each shipment As ShipperDataset.ShipmentsRow In shipments.Shipments.Select(filter)
+                            shipment.RejectChanges()
+                            count -= 1
+                        Next shipment
+                        Continue For
+                    End If
                     ' The dataset returned by the service replaces the staging dataset and is
                     ' merged as this store's shipments and conflicts.
                     MergeStoreShipments(storename, stage)
