@@ -91,8 +91,13 @@ Public NotInheritable Class ConfigurationManager
         End Sub
     End Class
 
+    ' Kept from the first read, as .NET keeps the application's configuration: on Mono the first
+    ' SOAP call (System.Web.Services) hands GetSection to the web configuration, which lacks it.
+    Private Shared _settings As XmlNode
+
     Private Shared Function Settings() As XmlNode
-        Dim node As XmlNode = CType(System.Configuration.ConfigurationManager.GetSection(SECTIONNAME), XmlNode)
+        If _settings Is Nothing Then _settings = CType(System.Configuration.ConfigurationManager.GetSection(SECTIONNAME), XmlNode)
+        Dim node As XmlNode = _settings
         If node Is Nothing Then
             Throw New System.Configuration.ConfigurationErrorsException("The " & SECTIONNAME & " section is missing from the application's configuration file.")
         End If
