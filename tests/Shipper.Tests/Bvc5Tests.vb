@@ -17,7 +17,7 @@ Public Class Bvc5Tests
     Friend Shared ReadOnly HOST As String = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("HOST_PORT"), "8080")
     Private Shared _runner As Bvc5Runner
 
-    Private Shared Function Runner() As Bvc5Runner
+    Friend Shared Function Runner() As Bvc5Runner
         If _runner Is Nothing Then
             EnsureHost()
             ' The service's web application: its web.config and bin in a folder of its own.
@@ -168,6 +168,11 @@ Public Class Bvc5Runner
 
     Public Overrides Function InitializeLifetimeService() As Object
         Return Nothing
+    End Function
+
+    ''' <summary>The address where this service answers the desktop over SOAP (SoapEndpoint).</summary>
+    Public Function Serve() As String
+        Return SoapEndpoint.Start(_service)
     End Function
 
     ''' <summary>

@@ -52,6 +52,19 @@ Public Class DesktopTests
         Run("SendReceiveErrorShowsAsAToast")
     End Sub
 
+    ' The store's service: the BVC5 service behind the test's licence, as Bvc5Tests runs it.
+    <Fact>
+    Public Sub ReceivedShipmentsShowInTheStoresInbox()
+        Environment.SetEnvironmentVariable("DESKTOP_TESTS_SERVICE", Bvc5Tests.Runner().Serve())
+        Run("ReceivedShipmentsShowInTheStoresInbox")
+    End Sub
+
+    <Fact>
+    Public Sub RefusedSendNowIsReportedOnce()
+        Environment.SetEnvironmentVariable("DESKTOP_TESTS_SERVICE", Bvc5Tests.Runner().Serve())
+        Run("RefusedSendNowIsReportedOnce")
+    End Sub
+
 End Class
 
 Public Class DesktopJobs
@@ -235,6 +248,62 @@ Public Class DesktopJobs
         Assert.NotNull(shown)
         Assert.Contains(Store, CStr(shown.Title.Text))
         Assert.Contains("serial number", CStr(shown.Message.Text))
+        Close()
+    End Sub
+
+    ''' <summary>The store's service at path under the address the test hands over.</summary>
+    Private Sub UseService(ByVal path As String)
+        Dim settings As StoreConfig = ShipperConfiguration.Instance.Stores(Store)
+        settings.ServicePath = Environment.GetEnvironmentVariable("DESKTOP_TESTS_SERVICE") & path
+        settings.ServiceSerialNumber = "BVC5-TEST-0001"
+        settings.ServiceUsername = "admin"
+        settings.ServicePassword = "admin5"
+        ShipperConfiguration.Instance.Save()
+    End Sub
+
+    Private Function Orders() As List(Of String)
+        Dim result As New List(Of String)
+        For i As Integer = 0 To Grid.Rows.Count - 1
+            result.Add(CStr(CType(Grid.Rows(i).ListObject, DataRowView)("OrderNumber")))
+        Next
+        Return result
+    End Function
+
+    Public Sub ReceivedShipmentsShowInTheStoresInbox()
+        Open()
+        UseService("bvc5/")
+        _window.RunCommand("Send/Receive", Nothing)
+        Pump(Function() Orders().Contains("1001"))
+        Folder("Inbox").Selected = True
+        Pump(Function() Orders().Contains("1001"))
+        Assert.Contains("1001", Orders())
+        Assert.Contains("1002", Orders())
+        Assert.Equal(String.Format("Inbox ({0})", Grid.Rows.Count), Folder("Inbox").Text)
+        Close()
+    End Sub
+
+    Public Sub RefusedSendNowIsReportedOnce()
+        Open()
+        UseService("refused/")
+        Grid.ClearSelection()
+        Grid.Rows(0).Selected = True
+        ' Send Now! in the Ship dialog.
+        Dim click As New Timer With {.Interval = 200}
+        AddHandler click.Tick, Sub()
+                                   For Each form As SimpleShip In Application.OpenForms.OfType(Of SimpleShip)().ToArray()
+                                       CType(form.Controls.Find("SendNow", True)(0), Button).PerformClick()
+                                   Next
+                               End Sub
+        click.Start()
+        _window.RunCommand("Ship", Nothing)
+        click.Stop()
+        Pump(Function() FindToast() IsNot Nothing)
+        Dim toasts As New List(Of Toast)(Application.OpenForms.OfType(Of Toast)())
+        Assert.Equal(1, toasts.Count)
+        Assert.Contains(Store, CStr(toasts(0).Title.Text))
+        Assert.Contains("You are not licensed to run Shipper Service.", CStr(toasts(0).Message.Text))
+        Assert.Equal("Inbox (2)", Folder("Inbox").Text)
+        Assert.Equal(CInt(ShipmentStages.Inbox), _window.Subject.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder("1", Store, False).StageID)
         Close()
     End Sub
 
