@@ -209,12 +209,14 @@ Partial Public Class Options
         Me.ep.SetError(Me.ServiceUsername, String.Empty)
         Me.ep.SetError(Me.ServicePassword, String.Empty)
 
-        ' clear and restore the bindings
-        Me.StoreName.DataBindings.Clear()
-        Me.ServicePath.DataBindings.Clear()
-        Me.ServiceSerialNumber.DataBindings.Clear()
-        Me.ServiceUsername.DataBindings.Clear()
-        Me.ServicePassword.DataBindings.Clear()
+        ' clear and restore the bindings; each is set to write no more first, as Mono leaves a
+        ' cleared binding attached to its control
+        For Each c As Control In New Control() {Me.StoreName, Me.ServicePath, Me.ServiceSerialNumber, Me.ServiceUsername, Me.ServicePassword}
+            For Each b As Binding In c.DataBindings
+                b.DataSourceUpdateMode = DataSourceUpdateMode.Never
+            Next
+            c.DataBindings.Clear()
+        Next
 
         Me.StoreName.Text = String.Empty
         Me.ServicePath.Text = String.Empty

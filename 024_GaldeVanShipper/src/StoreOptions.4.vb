@@ -64,10 +64,11 @@ Partial Public Class StoreOptions
     ''' <summary>
     ''' _isValid starts False and is set only by the Accept and Cancel buttons. Any other way of
     ''' closing ends with a Cancel result. An Accept that fails ValidateForm also ends as
-    ''' Cancel.
+    ''' Cancel. Mono raises Closing for the OK button before its Click, so an OK result is
+    ''' validated here too.
     ''' </summary>
     Private Sub StoreOptions_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        If Not _isValid Then
+        If Not _isValid AndAlso Not (Me.DialogResult = DialogResult.OK AndAlso Me.ValidateForm()) Then
             Me.DialogResult = DialogResult.Cancel
         End If
     End Sub
