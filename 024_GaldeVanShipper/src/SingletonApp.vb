@@ -8,6 +8,7 @@ Imports System.Collections
 
 Public Class SingletonApp
 	Private Shared _mutex As Mutex
+	Private Shared _lock As FileStream
 	Private Shared _license As System.ComponentModel.License = Nothing
 
 	Private Shared Sub CopyLicenseFile()
@@ -73,6 +74,15 @@ Public Class SingletonApp
 	Private Shared Function IsFirstInstance() As Boolean
 		' Try to open existing mutex.
 		_mutex = New Mutex(False, String.Format("{0} Mutex", Application.ProductName))
+		If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+			' Mono keeps a named mutex within its process: a lock on a file holds across processes.
+			_lock = New FileStream(Path.Combine(Path.GetTempPath(), String.Format("{0} Mutex {1}", Application.ProductName, Environment.UserName)), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
+			Try
+				_lock.Lock(0, 1)
+			Catch ex As IOException
+				Return False
+			End Try
+		End If
 
 		Return _mutex.WaitOne(TimeSpan.Zero, False)
 
