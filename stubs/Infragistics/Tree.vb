@@ -399,7 +399,7 @@ Namespace Infragistics.Win.UltraWinTree
         Private ReadOnly _nodes As TreeNodesCollection
         Private ReadOnly _levelOverrides As New NodeLevelOverrides
         Private _override As Override
-        Private _activeNode As UltraTreeNode
+        Private _activeNode, _lastSelected As UltraTreeNode
         Private _borderStyle As UIElementBorderStyle
         Private _imageSlots As Integer
         Public ImagePadding As Integer
@@ -458,9 +458,11 @@ Namespace Infragistics.Win.UltraWinTree
             End Set
         End Property
 
+        ''' <summary>The selected node; once the handle is gone (a closed dialog), the last one selected.</summary>
         Public ReadOnly Property SelectedNodes() As SelectedNodesCollection
             Get
-                Return New SelectedNodesCollection(ToNode(SelectedNode))
+                If IsHandleCreated OrElse SelectedNode IsNot Nothing Then Return New SelectedNodesCollection(ToNode(SelectedNode))
+                Return New SelectedNodesCollection(_lastSelected)
             End Get
         End Property
 
@@ -479,6 +481,7 @@ Namespace Infragistics.Win.UltraWinTree
             MyBase.OnAfterSelect(e)
             Dim node As UltraTreeNode = ToNode(e.Node)
             If node IsNot Nothing Then _activeNode = node
+            _lastSelected = node
             RaiseEvent AfterSelect(Me, New SelectEventArgs(New SelectedNodesCollection(node)))
         End Sub
 
