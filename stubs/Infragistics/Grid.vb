@@ -1136,7 +1136,11 @@ Namespace Infragistics.Win.UltraWinGrid
                 _lastRow = Nothing
                 MyBase.DataSource = Nothing
                 MyBase.Columns.Clear()
+                ' the bound view keeps its own RowFilter (Mono's BindingSource puts its empty Filter on it)
+                Dim view As DataView = TryCast(ListBindingHelper.GetList(_dataSource), DataView)
+                Dim filter As String = If(view Is Nothing, Nothing, view.RowFilter)
                 _source.DataSource = _dataSource
+                If view IsNot Nothing AndAlso view.RowFilter <> filter Then view.RowFilter = filter
                 If _dataSource Is Nothing Then
                     _layout.Bands(0).Bind(New PropertyDescriptorCollection(Nothing))
                     Return
