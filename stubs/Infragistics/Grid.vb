@@ -1468,7 +1468,13 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim i As Integer = cell.Row.Index
             Dim col As DataGridViewColumn = cell.Column.View
             If i < 0 OrElse i >= MyBase.Rows.Count Then Return
-            If col Is Nothing OrElse Not col.Visible Then col = MyBase.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+            If col Is Nothing OrElse Not col.Visible Then
+                ' the first visible column shown (Mono's GetFirstColumn gives Nothing)
+                col = Nothing
+                For Each c As DataGridViewColumn In MyBase.Columns
+                    If c.Visible AndAlso (col Is Nothing OrElse c.DisplayIndex < col.DisplayIndex) Then col = c
+                Next
+            End If
             If col IsNot Nothing Then CurrentCell = MyBase.Rows(i).Cells(col.Index)
         End Sub
 
