@@ -1273,6 +1273,13 @@ Namespace Infragistics.Win.UltraWinGrid
                         InitRow(RowFor(_source(i)), True)
                     Next
             End Select
+            ' rows came, went or moved: the selection is told again once the view has caught up
+            If e.ListChangedType <> ListChangedType.ItemChanged AndAlso IsHandleCreated Then BeginInvoke(New Action(Of EventArgs)(AddressOf OnSelectionChanged), EventArgs.Empty)
+        End Sub
+
+        ''' <summary>Not told while the view's rows lag behind the list (their indexes would name other items).</summary>
+        Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+            If MyBase.DataSource Is Nothing OrElse MyBase.Rows.Count = _source.Count Then MyBase.OnSelectionChanged(e)
         End Sub
 
         Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
