@@ -52,6 +52,21 @@ Public Class DesktopTests
         Run("SendReceiveErrorShowsAsAToast")
     End Sub
 
+    <Fact>
+    Public Sub MovingShipmentsToAFolderWritesTheCarriersInbox()
+        Run("MovingShipmentsToAFolderWritesTheCarriersInbox")
+    End Sub
+
+    <Fact>
+    Public Sub ResolvedConflictLeavesTheConflictsList()
+        Run("ResolvedConflictLeavesTheConflictsList")
+    End Sub
+
+    <Fact>
+    Public Sub FolderShowsOnlyItsShipmentsAfterTheConflicts()
+        Run("FolderShowsOnlyItsShipmentsAfterTheConflicts")
+    End Sub
+
 End Class
 
 Public Class DesktopJobs
@@ -235,6 +250,120 @@ Public Class DesktopJobs
         Assert.NotNull(shown)
         Assert.Contains(Store, CStr(shown.Title.Text))
         Assert.Contains("serial number", CStr(shown.Message.Text))
+        Close()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the dialogs of Move to Folder as a user does: the folder of the path under the store
+    ''' and OK; in the mapping wizard, the first service of the carrier and OK.
+    ''' </summary>
+    Private Sub MoveSelectedTo(ByVal ParamArray path() As String)
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub(sender As Object, e As EventArgs)
+                                    For Each form As Form In Application.OpenForms
+                                        If TypeOf form Is MoveToFolder Then
+                                            Dim node As UltraTreeNode = CType(form, MoveToFolder).Folders.Nodes(Store)
+                                            For Each key As String In path
+                                                node = node.Nodes(key)
+                                            Next
+                                            node.Selected = True
+                                            CType(form, MoveToFolder).AcceptBtn.PerformClick()
+                                            Return
+                                        ElseIf TypeOf form Is MethodMappingWizard AndAlso form.Visible Then
+                                            ' the service picked from the list, as a click commits it
+                                            Dim wizard As MethodMappingWizard = CType(form, MethodMappingWizard)
+                                            wizard.Services.SelectedIndex = 0
+                                            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wizard.Services, New Object() {EventArgs.Empty})
+                                            wizard.ConfirmAction.PerformClick()
+                                            Return
+                                        End If
+                                    Next
+                                End Sub
+        answer.Start()
+        _window.RunCommand("Move to Folder", Nothing)
+        answer.Dispose()
+    End Sub
+
+    Private Function Highlighted() As ShipmentKeyCollection
+        Dim keys As New ShipmentKeyCollection
+        For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In Grid.Selected.Rows
+            keys.Add(New ShipmentKey(CType(row.ListObject, DataRowView).Row))
+        Next
+        Return keys
+    End Function
+
+    Private Function CountInFedExInbox() As Integer
+        Using connection As New OdbcConnection("DSN=Shipper for FedEx")
+            connection.Open()
+            Using command As New OdbcCommand("SELECT COUNT(*) FROM Inbox WHERE ss_StoreName = ?", connection)
+                command.Parameters.AddWithValue("p0", Store)
+                Return Convert.ToInt32(command.ExecuteScalar())
+            End Using
+        End Using
+    End Function
+
+    Public Sub MovingShipmentsToAFolderWritesTheCarriersInbox()
+        Open(True)
+        Pump(Function() Folder("FedEx Ship Manager") IsNot Nothing)
+        GaldeVan.Shipper.CarrierAccess.Wrapper.Carrier(FedEx).RemoveShipments(Store)
+        ' as a store hands them: each shipment names its carrier
+        For Each row As ShipperDataset.ShipmentsRow In _window.Subject.Shipments
+            row.ShipmentCarrier = "UPS"
+        Next
+        Folder("Inbox").Selected = True
+        Pump(Function() Grid.Rows.Count = 2)
+        Grid.SelectAll()
+        Pump(Function() _window.Subject.CurrentShipmentKeys.Count = 2)
+        MoveSelectedTo("Inbox", "FedEx Ship Manager")
+        Assert.Equal(2, CountInFedExInbox())
+        Folder("FedEx Ship Manager").Selected = True
+        Pump(Function() Grid.Rows.Count = 2)
+        Grid.ClearSelection()
+        Grid.Rows(0).Selected = True
+        Pump(Function() _window.Subject.CurrentShipmentKeys.Count = 1)
+        MoveSelectedTo("Inbox")
+        Assert.Equal(1, CountInFedExInbox())
+        ' the row left highlighted is the one the commands act on
+        Pump(Function() Highlighted().Equals(_window.Subject.CurrentShipmentKeys))
+        Assert.Equal(1, Highlighted().Count)
+        Assert.True(Highlighted().Equals(_window.Subject.CurrentShipmentKeys))
+        GaldeVan.Shipper.CarrierAccess.Wrapper.Carrier(FedEx).RemoveShipments(Store)
+        Close()
+    End Sub
+
+    Public Sub ResolvedConflictLeavesTheConflictsList()
+        Open()
+        Dim conflict As ShipperDataset.ShipmentConflictsRow = _window.Subject.Conflicts.NewShipmentConflictsRow()
+        conflict.StoreName = Store
+        conflict.StoreShipmentID = "2"
+        conflict.ShipmentIsBackorder = False
+        conflict.OrderNumber = "ORD-2"
+        conflict.ConflictType = ConflictType.MissingOrChangedData
+        conflict.ConflictText = "The order changed in the store."
+        _window.Subject.Conflicts.AddShipmentConflictsRow(conflict)
+        With _window.Subject.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder("2", Store, False)
+            ' the shipping fields the local version hands to the store's
+            .ConflictType = ConflictType.MissingOrChangedData
+            .ShipmentCarrier = "UPS" : .ShipmentIsPending = True : .ShipmentIsVoid = False : .ShipmentProcessor = ""
+            .ShipmentService = "" : .ShipmentShipDate = DateTime.Today : .ShipmentTrackingNumber = ""
+        End With
+        _window.StorePane1.StoreTree1.Tree.Nodes(1).Selected = True
+        Pump(Function() Grid.Rows.Count = 1)
+        Grid.Rows(0).Selected = True
+        Pump(Function() _window.ConflictPane1.LocalPanel.Visible)
+        _window.ConflictPane1.LocalPanel.SelectVersion.PerformClick()
+        Pump(Function() Grid.Rows.Count = 0)
+        Assert.Equal(0, Grid.Rows.Count)
+        Close()
+    End Sub
+
+    Public Sub FolderShowsOnlyItsShipmentsAfterTheConflicts()
+        Open()
+        _window.StorePane1.StoreTree1.Tree.Nodes(1).Selected = True
+        Pump(Function() _window.Subject.CurrentViewName = "Conflicts")
+        Folder("Inbox").Selected = True
+        Pump(Function() Grid.Rows.Count = 2)
+        Assert.Equal(2, Grid.Rows.Count)
         Close()
     End Sub
 
