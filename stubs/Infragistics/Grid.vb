@@ -1136,7 +1136,11 @@ Namespace Infragistics.Win.UltraWinGrid
                 _lastRow = Nothing
                 MyBase.DataSource = Nothing
                 MyBase.Columns.Clear()
+                ' the bound view keeps its own RowFilter (Mono's BindingSource puts its empty Filter on it)
+                Dim view As DataView = TryCast(ListBindingHelper.GetList(_dataSource), DataView)
+                Dim filter As String = If(view Is Nothing, Nothing, view.RowFilter)
                 _source.DataSource = _dataSource
+                If view IsNot Nothing AndAlso view.RowFilter <> filter Then view.RowFilter = filter
                 If _dataSource Is Nothing Then
                     _layout.Bands(0).Bind(New PropertyDescriptorCollection(Nothing))
                     Return
@@ -1269,6 +1273,13 @@ Namespace Infragistics.Win.UltraWinGrid
                         InitRow(RowFor(_source(i)), True)
                     Next
             End Select
+            ' rows came, went or moved: the selection is told again once the view has caught up
+            If e.ListChangedType <> ListChangedType.ItemChanged AndAlso IsHandleCreated Then BeginInvoke(New Action(Of EventArgs)(AddressOf OnSelectionChanged), EventArgs.Empty)
+        End Sub
+
+        ''' <summary>Not told while the view's rows lag behind the list (their indexes would name other items).</summary>
+        Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+            If MyBase.DataSource Is Nothing OrElse MyBase.Rows.Count = _source.Count Then MyBase.OnSelectionChanged(e)
         End Sub
 
         Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
@@ -1464,7 +1475,13 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim i As Integer = cell.Row.Index
             Dim col As DataGridViewColumn = cell.Column.View
             If i < 0 OrElse i >= MyBase.Rows.Count Then Return
-            If col Is Nothing OrElse Not col.Visible Then col = MyBase.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+            If col Is Nothing OrElse Not col.Visible Then
+                ' the first visible column shown (Mono's GetFirstColumn gives Nothing)
+                col = Nothing
+                For Each c As DataGridViewColumn In MyBase.Columns
+                    If c.Visible AndAlso (col Is Nothing OrElse c.DisplayIndex < col.DisplayIndex) Then col = c
+                Next
+            End If
             If col IsNot Nothing Then CurrentCell = MyBase.Rows(i).Cells(col.Index)
         End Sub
 
