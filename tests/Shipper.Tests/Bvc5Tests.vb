@@ -141,10 +141,7 @@ Public Class Bvc5Tests
     Public Sub StoreInformation_AnswersTheContactEmailTheServiceSet()
         EnsureHost()
         ' The host's BVC5 application as host/start.sh lays it out, served here on a port of the test's own.
-        Dim free As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim address As String = "127.0.0.1:" & CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
+        Dim address As String = SoapEndpoint.FreeAddress()
         Dim hosted As String = Path.Combine(Root(), "run/host/bvc5")
         Dim folder As String = NewFolder(String.Empty)
         For Each name As String In Directory.GetFiles(hosted)

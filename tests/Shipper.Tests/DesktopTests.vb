@@ -243,13 +243,7 @@ Public Class DesktopJobs
         Pump(Function() Folder("FedEx Ship Manager").Text = "FedEx Ship Manager (1)")
         Assert.Equal(CInt(ShipmentStages.ShipmentReady), row.StageID)
         Assert.Equal("FedEx Ship Manager (1)", Folder("FedEx Ship Manager").Text)
-        Using connection As New OdbcConnection("DSN=Shipper for FedEx")
-            connection.Open()
-            Using command As New OdbcCommand("SELECT COUNT(*) FROM Inbox WHERE ss_StoreName = ?", connection)
-                command.Parameters.AddWithValue("p0", Store)
-                Assert.Equal(1, Convert.ToInt32(command.ExecuteScalar()))
-            End Using
-        End Using
+        Assert.Equal(1, CountInFedExInbox())
         carrier.RemoveShipments(Store)
         Close()
     End Sub

@@ -19,10 +19,7 @@ Friend Class SoapEndpoint
 
     Friend Shared Function Start(ByVal licensed As ShipperServiceBase) As String
         If _url IsNot Nothing Then Return _url
-        Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        probe.Start()
-        Dim url As String = "http://127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port & "/"
-        probe.Stop()
+        Dim url As String = "http://" & FreeAddress() & "/"
         Dim listener As New HttpListener()
         listener.Prefixes.Add(url)
         listener.Start()
@@ -35,6 +32,14 @@ Friend Class SoapEndpoint
         serve.Start()
         _url = url
         Return url
+    End Function
+
+    ''' <summary>127.0.0.1 and a port that nothing listens on.</summary>
+    Friend Shared Function FreeAddress() As String
+        Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        FreeAddress = "127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
     End Function
 
     Private Shared Function Read(ByVal element As XmlElement, ByVal type As Type) As Object

@@ -81,10 +81,7 @@ Public Class StoreAdapterTests
     Public Sub Bvc2004StoreCallsGoToTheStoresWebService()
         ' The store's webservices2.asmx: a listener of the test's own. Login gives a token and the
         ' permission check says yes; every other call is answered with a fault.
-        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        free.Start()
-        Dim store As String = "http://127.0.0.1:" & CType(free.LocalEndpoint, Net.IPEndPoint).Port & "/"
-        free.Stop()
+        Dim store As String = "http://" & SoapEndpoint.FreeAddress() & "/"
         Dim requests As New List(Of String)
         Using listener As New Net.HttpListener()
             listener.Prefixes.Add(store)
