@@ -148,7 +148,13 @@ namespace Infragistics.Win.Misc
 						// removed, so the border line still shows in the gaps between them.
 						UIElementsCollection children = grpBox.UIElement.Header.ChildElements;
 						foreach (UIElement child in children)
-							resultRegion.Exclude(child.Region);
+						{
+							Region childRegion = child.Region;
+							if (childRegion != null)
+								resultRegion.Exclude(childRegion);
+							else
+								resultRegion.Exclude(child.Rect);
+						}
 
 						UltraExpandableGroupBox expandableGrpBox = grpBox as UltraExpandableGroupBox;
 						if (expandableGrpBox != null &&
