@@ -400,8 +400,9 @@ namespace Infragistics.Win.Misc
             groupBox.ResolveAppearance(ref appData, ref requestedProps);
 
             Size imageSize = Size.Empty;
-            if (appData.Image != null)
-                imageSize = (appData.Image as Image).Size;
+            Image headerImage = appData.Image as Image;
+            if (headerImage != null)
+                imageSize = headerImage.Size;
 
             // Determine if the size of the header will be horizontal or vertical.
             //
