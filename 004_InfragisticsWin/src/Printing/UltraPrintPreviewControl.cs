@@ -678,7 +678,7 @@ namespace Infragistics.Win.Printing
                 return;
 
             // Printing swaps in a standard or status controller for the real print. It restores
-            // the document's own controller only if Print does not throw.
+            // the document's own controller afterwards, also when Print throws.
             PrintController tmpPrintController = doc.PrintController;
 
             if (showStatusDialog)
@@ -694,9 +694,14 @@ namespace Infragistics.Win.Printing
                 doc.PrintController = new StandardPrintController();
             }
 
-            doc.Print();
-
-            doc.PrintController = tmpPrintController;
+            try
+            {
+                doc.Print();
+            }
+            finally
+            {
+                doc.PrintController = tmpPrintController;
+            }
         }
         #endregion //Print
 
@@ -1055,9 +1060,8 @@ namespace Infragistics.Win.Printing
 				PrintDocument doc = this.document;
 
 				// The document's own print controller is swapped out for the preview run and put
-				// back afterwards. Only InvalidPrinterException is caught here. Any other
-				// exception from Print skips the restore, and the document keeps the preview
-				// controller.
+				// back afterwards. InvalidPrinterException is reported here. Any other
+				// exception from Print restores the controller and is rethrown.
 				PrintController tmpPrintController = doc.PrintController;
 
 				
@@ -1097,6 +1101,11 @@ namespace Infragistics.Win.Printing
 					// report that the printer's unavailable
 					//
 					this.printExceptionMsg = e.Message;
+				}
+				catch
+				{
+					doc.PrintController = tmpPrintController;
+					throw;
 				}
 
 				// The pages and ruler DPI are taken from the controller even when printing failed.
