@@ -1469,10 +1469,11 @@ namespace Infragistics.Win.Printing
 			//
 			double[] zoomArray = this.DefaultZoomIncrements;
 
-			// The array is sorted in place before the null check, so the lookup below can assume
+			// A returned array is sorted in place, so the lookup below can assume
 			// ascending order. Because the returned array is sorted in place, a derived class that
 			// returns a shared field has that field reordered.
-			Array.Sort( (Array)zoomArray );
+			if ( null != zoomArray )
+				Array.Sort( (Array)zoomArray );
 
 			// make sure the zoom increments are set
 			//
