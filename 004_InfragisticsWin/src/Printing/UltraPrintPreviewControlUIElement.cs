@@ -307,7 +307,7 @@ namespace Infragistics.Win.Printing
 				if ( this.Control is UltraPrintPreviewControl )
 					return (int)( (UltraPrintPreviewControl)this.Control ).CurrentState;
 				else if ( this.Control is UltraPrintPreviewThumbnail )
-					return (long)( (UltraPrintPreviewControl)this.Control ).CurrentState;
+					return (long)( (UltraPrintPreviewThumbnail)this.Control ).CurrentState;
 
 				return base.CurrentState;
 			}
@@ -327,7 +327,7 @@ namespace Infragistics.Win.Printing
 				if ( this.Control is UltraPrintPreviewControl )
 					return ( (UltraPrintPreviewControl)this.Control ).KeyActionMappings;
 				else if ( this.Control is UltraPrintPreviewThumbnail )
-					return ( (UltraPrintPreviewControl)this.Control ).KeyActionMappings;
+					return ( (UltraPrintPreviewThumbnail)this.Control ).KeyActionMappings;
 
 				return base.KeyActionMappings;
 			}
