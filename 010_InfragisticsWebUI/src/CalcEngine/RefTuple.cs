@@ -307,7 +307,7 @@ namespace Infragistics.WebUI.CalcEngine
 				else if (')' == ch && state == State.TupleScopePortion)
 				{
 					// End of scope
-					if (count + 1 != refName.Length)
+					if (count + 1 != refName.Length && refName.Substring(count + 1).Trim().Length != 0)
 						return SR.GetString("Error_RT_InvalidTuple_CharactersAfterScopeEnd", refName);
 
 					RefParser.TrimTrailingSpaces(sb, lastUnescapedChar);
