@@ -109,7 +109,7 @@ namespace Infragistics.WebUI.Design
 
 				}
 			}
-			return String.Empty;
+			return null;
 		}
         
 		#endregion
@@ -153,6 +153,9 @@ namespace Infragistics.WebUI.Design
 					// Paths under this folder are stored as "./" relative paths with forward
 					// slashes.
 					String d = vsPath != null ? vsPath : Directory.GetCurrentDirectory();
+					// As with folder below, a trailing backslash makes the prefix test match whole folders.
+					if (!d.EndsWith("\\"))
+						d += "\\";
 					dialog.InitialDirectory = d;
 					if(dialog.ShowDialog() == DialogResult.OK)
 					{
@@ -188,8 +191,8 @@ namespace Infragistics.WebUI.Design
 									if (result == DialogResult.No)
 									{
 										fileName = dialog.FileName;
-										fileName.Replace("\\", "/");
-										return "./" + fileName;
+										fileName = fileName.Replace("\\", "/");
+										return fileName;
 									}
 									
 								}
