@@ -161,10 +161,9 @@ namespace Infragistics.WebUI.Shared
                     // local file system - ignore webservice
                     string  docBase = getCurrentDocumentPath(smartWebControl.Site);
 
-                    string  fullFileName = docBase + fileName.Remove(0, 1);
                     StreamReader sr = null;
                     try {
-                        sr = new System.IO.StreamReader(fullFileName);
+                        sr = new System.IO.StreamReader(Path.Combine(docBase, fileName));
                         styleText = sr.ReadToEnd();
                         sr.Close();
                     } catch (Exception excpt) {
@@ -175,6 +174,7 @@ namespace Infragistics.WebUI.Shared
 
                     // web access
                     if (!(fileName.ToLower().StartsWith("http:") ||
+                        fileName.ToLower().StartsWith("https:") ||
                         fileName.ToLower().StartsWith("file:") ||
                         fileName.StartsWith("."))) {
                         // insert the protocol in front of the name 
