@@ -269,7 +269,7 @@ namespace Infragistics.WebUI.Shared
 
 			// Ticks is read on a non-empty operand only, because Ticks throws on an empty date.
 			if ( endDateTime.IsEmpty)
-				return new TimeSpan( startDateTime.Ticks );
+				return new TimeSpan( -startDateTime.Ticks );
 
 			if ( startDateTime.IsEmpty )
 				return new TimeSpan( endDateTime.Ticks );
