@@ -167,9 +167,9 @@ namespace Infragistics.WebUI.Shared
 						{
 							if ( Char.IsLetter(x) )
 							{
-								// A 'p' adds 12 to hours below 12, and 12 PM becomes 0; any other
-								// hour of 12 or more stops the scan. Letters other than 'p' only
-								// advance the field index.
+								// A 'p' adds 12 to hours below 12 and keeps 12 PM as 12; any other
+								// hour above 12 stops the scan. An 'a' turns 12 AM into 0; other
+								// letters only advance the field index.
 								if ( x=='p' || x == 'P' ) //PM
 								{
 									if ( date_fields[3] < 12 ) 
@@ -177,9 +177,10 @@ namespace Infragistics.WebUI.Shared
 									else
 									{
 										if ( date_fields[3] != 12 ) break;
-										date_fields[3] = 0;
 									}
 								}
+								else if ( ( x=='a' || x == 'A' ) && date_fields[3] == 12 ) //AM
+									date_fields[3] = 0;
 							}
 							// Every non-digit moves to the next field, so "9:05 PM" puts the
 							// letter into the seconds slot after the space; the index check below
