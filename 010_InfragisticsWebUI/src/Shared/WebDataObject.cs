@@ -163,7 +163,7 @@ namespace Infragistics.WebUI.Shared
 				// sub-objects are skipped.
 				while( it.MoveNext() )
 				{
-					WebObjectBase subObject = (WebObjectBase)it.Current;
+					WebObjectBase subObject = it.Value as WebObjectBase;
 
 					WebDataObject subItem = subObject as WebDataObject;
 
