@@ -247,12 +247,12 @@ namespace Infragistics.WebUI.Util.Serialization
 				throw new ArgumentException( Infragistics.WebUI.Shared.SR.GetString( "LE_PresetLoadStreamNull_Msg" ), "fileStream" );
 
 			Serializer serializer = new Serializer(target);
-			// The writer is neither flushed nor closed, so buffered output may not reach the
-			// stream unless the caller flushes it.
+			// The writer is flushed but not closed, so the caller's stream stays open.
 			XmlTextWriter xmlWriter = new XmlTextWriter(fileStream, System.Text.Encoding.UTF8 );
 			xmlWriter.Formatting = Formatting.Indented;
 			serializer.PresetType = presetType;
 			serializer.WriteLayoutToXml(xmlWriter, serializer.GetPresetHeader(name, desc, presetType));
+			xmlWriter.Flush();
 			serializer = null;
 			xmlWriter = null;
 		}
@@ -541,8 +541,7 @@ namespace Infragistics.WebUI.Util.Serialization
 				return;
 
 			// The header is read first, and the same stream is then read again for the layout, so
-			// the stream position after LoadFromXml decides what the second read sees. Only
-			// FileStream instances produce a reader here.
+			// the stream position after LoadFromXml decides what the second read sees.
 			PresetInfo presetInfo = PresetInfo.LoadFromXml(xtw, target);
 			Serializer serializer = new Serializer(target);
 			if( presetInfo != null )
@@ -666,8 +665,8 @@ namespace Infragistics.WebUI.Util.Serialization
 					//Failed to create the TextReader
 				}
 			}
-			else if (stream is FileStream) {
-				xmlReader = new XmlTextReader( (FileStream)stream, System.Xml.XmlNodeType.Element, context );
+			else if (stream is Stream) {
+				xmlReader = new XmlTextReader( (Stream)stream, System.Xml.XmlNodeType.Element, context );
 			}
 			else if (stream is TextReader) {
 				string xmlContent = ((TextReader)stream).ReadToEnd();
@@ -740,7 +739,7 @@ namespace Infragistics.WebUI.Util.Serialization
 			XmlNode controlNode = FindControlNode(xmlDocument.DocumentElement, prefix + target.GetType().Name);
 			if( controlNode == null ) {
 				for( Type type = target.GetType(); type != null && type != typeof(object); type = type.BaseType ) {
-					if( type.Namespace.StartsWith("Infragistics.WebUI") && IsSignedByInfragistics(type.Assembly) ) {
+					if( type.Namespace != null && type.Namespace.StartsWith("Infragistics.WebUI") && IsSignedByInfragistics(type.Assembly) ) {
 						string typePrefix = GetTagPrefixForType(type);
 						controlNode = FindControlNode(xmlDocument.DocumentElement, typePrefix + ":" + type.Name);
 						if( controlNode != null )
@@ -851,10 +850,10 @@ namespace Infragistics.WebUI.Util.Serialization
 					if( ((ICollection)currentObj).Count < itemIndex + 1 ) {
 						// Falls back to this control's prefix and the local name; a qualified name
 						// such as "igtbl:Column" replaces this with its two parts. An unqualified
-						// name splits into one part, and indexing the second part then fails.
+						// name keeps the fallback.
 						string[] elementName = new string[]{TagPrefix, xmlNode.LocalName};
 						string theName = xmlNode.Name;
-						if( theName != null && theName.Length > 0 )
+						if( theName != null && theName.IndexOf(':') > -1 )
 							elementName = theName.Split(new char[]{':'});
 						Type itemType = GetTypeFromPrefix(elementName[0], elementName[1]);
 						if( itemType != null ) {
@@ -912,10 +911,10 @@ namespace Infragistics.WebUI.Util.Serialization
 						value = att.Value;
 						propertyType = theProperty.PropertyType;
 						if( theProperty.Converter.CanConvertFrom(typeof(string)) || propertyType == typeof(object) ) {
-							if( propertyType != typeof(object) )
-								value = theProperty.Converter.ConvertFromInvariantString((string)value);
-
 							try {
+								if( propertyType != typeof(object) )
+									value = theProperty.Converter.ConvertFromInvariantString((string)value);
+
 								// only set the property value for primitive types if there is some kind of a change
 								object val = theProperty;
 								if( propertyType.IsPrimitive || propertyType.IsEnum || propertyType.Equals(typeof(string)) || propertyType.Equals(typeof(Unit)) || propertyType.Equals(typeof(Color)) )
