@@ -61,18 +61,18 @@ namespace Infragistics.WebUI.WebControls.Buttons
 			RenderAttributes(str, owner);
 
 			str.Append("\" name=\"").Append(owner.UniqueID).Append("\"");
-			// The caption goes through the owner's ToHtmlString. AccessKey and ToolTip are written
-			// as they are.
+			// The caption goes through the owner's ToHtmlString. AccessKey and ToolTip are HTML
+			// encoded.
 			str.Append(" value=\"").Append(owner.ToHtmlString(owner.Text)).Append("\"");
 
 			String temp = owner.AccessKey;
 			if ( temp.Length > 0 )
-				str.Append(" accesskey=\"").Append(temp).Append("\"");
+				str.Append(" accesskey=\"").Append(System.Web.HttpUtility.HtmlEncode(temp)).Append("\"");
 			
 			temp = owner.ToolTip;
 			// The tooltip is written as alt, not title.
 			if ( temp.Length > 0 )
-				str.Append(" alt=\"").Append(temp).Append("\"");
+				str.Append(" alt=\"").Append(System.Web.HttpUtility.HtmlEncode(temp)).Append("\"");
 			
 			str.Append(" />");
 			str.Append(o.NewLine);
