@@ -1028,7 +1028,7 @@ namespace Infragistics.WebUI.WebControls.Buttons
 		/// <returns>True if supported</returns>
 		internal bool IsRenderUp()
 		{
-			return (BrowserTarget == BrowserTarget.Automatic) ||
+			return (BrowserTarget == BrowserTarget.UpLevel) ||
 				(Client.IsUpLevel && (this.BrowserTarget != BrowserTarget.DownLevel));
 		}
 
@@ -1182,7 +1182,7 @@ namespace Infragistics.WebUI.WebControls.Buttons
 			if (node.Attributes != null)
 				foreach (XmlAttribute xa in node.Attributes)
 				{
-					if ((pd = TypeDescriptor.GetProperties(obj).Find(xa.Name, false)) == null)
+					if ((pd = TypeDescriptor.GetProperties(obj).Find(xa.Name, false)) == null || !pd.PropertyType.IsValueType)
 						continue;
 					
 					o = HttpUtility.UrlDecode(xa.Value);
