@@ -442,9 +442,9 @@ namespace Infragistics.WebUI.WebControls
 		public virtual void RenderControlCreate(HtmlTextWriter output, string className)
 		{
 			StringBuilder buffer = this.RenderControlCreateString(className);
-			// The control ID is the startup script key, so only one script per ID is registered
-			// per page.
-			this.smartWebControl.Page.RegisterStartupScript(this.smartWebControl.ID, buffer.ToString());
+			// The control ClientID is the startup script key, so one script is registered per
+			// control on the page.
+			this.smartWebControl.Page.RegisterStartupScript(this.smartWebControl.ClientID, buffer.ToString());
 		}
 
 		/// <summary>
