@@ -622,7 +622,7 @@ namespace Infragistics.WebUI.WebControls {
 				}
 			
 
-				for (XmlNode node = xmlNode; node != null; node = xmlNode.NextSibling)
+				for (XmlNode node = xmlNode; node != null; node = node.NextSibling)
 				{
 					if (node.Name == "StateItems")
 					{
