@@ -179,8 +179,11 @@ namespace Infragistics.WebUI.Design
 				}
 
 				// getActiveDocumentPath returns null only when the Path property is not a string;
-				// an empty path is kept as is.
-				string imgDir = (path != null ? path : Directory.GetCurrentDirectory());
+				// an empty path also falls back to the current directory.
+				string imgDir = (path != null && path.Length > 0 ? path : Directory.GetCurrentDirectory());
+				// As with dialogDir below, a trailing backslash makes the prefix test match whole folders.
+				if (!imgDir.EndsWith("\\"))
+					imgDir += "\\";
 
 				dialog.InitialDirectory = imgDir;
 				
@@ -243,15 +246,20 @@ namespace Infragistics.WebUI.Design
 								{
 									imagePath = dialog.FileName;
 
-									imagePath.Replace("\\","/");
+									imagePath = imagePath.Replace("\\","/");
 
-									value = "./"+imagePath;
+									value = imagePath;
 
+									return value;
+								}
+								if (questionResult == DialogResult.Cancel)
+								{
+									Directory.SetCurrentDirectory(cur);
 									return value;
 								}
 							}
 							// The copy overwrites the target: by this point either no file exists
-							// there or the user chose Yes, since Cancel also reaches this line.
+							// there or the user chose Yes.
 							File.Copy(dialog.FileName, destinationPath, true);
 
 							// return the name of the copied file
