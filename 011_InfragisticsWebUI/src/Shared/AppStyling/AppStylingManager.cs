@@ -923,7 +923,7 @@ namespace Infragistics.WebUI.Shared.AppStyling
 			}
 			// This refreshes the controls under every watched web.config, not only the one whose
 			// style set changed.
-			AppStylingManager.configFileManager.UpdateAllDesignControls();
+			AppStylingManagerDesign.configFileManager.UpdateAllDesignControls();
         }
     }
 }
