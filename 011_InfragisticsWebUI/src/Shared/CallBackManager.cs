@@ -27,6 +27,7 @@ namespace Infragistics.WebUI.Shared
         private bool processValidators = true;
         private string emtpyResponse = "&nbsp;";
         private static CallBackManager[] managers;
+        private static readonly object managersLock = new object();
         private long autoDestroyTime = 0;
         private bool processSrcJS = true, processStyles = true;
 
@@ -58,32 +59,35 @@ namespace Infragistics.WebUI.Shared
         {
             this.ResetErrorListeners();
 
-            if (managers == null)
-                return false;
-
-            int i = -1, c = managers.Length;
-            while (++i < c)
-                if (managers[i] == this)
-                    break;
-
-            if (i >= c)
-                return false;
-
-            if (c == 1)
+            lock (managersLock)
             {
-                managers = null;
+                if (managers == null)
+                    return false;
+
+                int i = -1, c = managers.Length;
+                while (++i < c)
+                    if (managers[i] == this)
+                        break;
+
+                if (i >= c)
+                    return false;
+
+                if (c == 1)
+                {
+                    managers = null;
+                    return true;
+                }
+
+                CallBackManager[] newManagers = new CallBackManager[c - 1];
+                while (--c > i)
+                    newManagers[c - 1] = managers[c];
+
+                while (i-- > 0)
+                    newManagers[i] = managers[i];
+
+                managers = newManagers;
                 return true;
             }
-
-            CallBackManager[] newManagers = new CallBackManager[c - 1];
-            while (--c > i)
-                newManagers[c - 1] = managers[c];
-
-            while (i-- > 0)
-                newManagers[i] = managers[i];
-
-            managers = newManagers;
-            return true;
         }
         #endregion
 
@@ -318,61 +322,64 @@ namespace Infragistics.WebUI.Shared
         {
             CallBackManager mgr;
 
-            if (managers == null)
+            lock (managersLock)
             {
-                if (!create)
+                if (managers == null)
                 {
-                    System.Web.HttpContext current = System.Web.HttpContext.Current;
-                    if (current != null && current.Items != null)
-                        return current.Items[ClientParamName] as CallBackManager;
-                    return null;
-                }
-
-                mgr = new CallBackManager(page);
-                managers = new CallBackManager[]{mgr};
-            }
-            else
-            {
-                long now = DateTime.Now.Ticks;
-                int i = -1;
-                while (++i < managers.Length)
-                {
-                    mgr = managers[i];
-                    if (mgr.page == page)
+                    if (!create)
                     {
-                        return mgr;
+                        System.Web.HttpContext current = System.Web.HttpContext.Current;
+                        if (current != null && current.Items != null)
+                            return current.Items[ClientParamName] as CallBackManager;
+                        return null;
                     }
 
-                    if (mgr.autoDestroyTime < now)
-                    {
-                        mgr.Destroy();
-                        if (managers == null)
-                            break;
-                        --i;
-                    }
+                    mgr = new CallBackManager(page);
+                    managers = new CallBackManager[]{mgr};
                 }
-
-                if (!create)
+                else
                 {
-                    System.Web.HttpContext current = System.Web.HttpContext.Current;
-                    if (current != null && current.Items != null)
-                        return current.Items[ClientParamName] as CallBackManager;
-                    return null;
+                    long now = DateTime.Now.Ticks;
+                    int i = -1;
+                    while (++i < managers.Length)
+                    {
+                        mgr = managers[i];
+                        if (mgr.page == page)
+                        {
+                            return mgr;
+                        }
+
+                        if (mgr.autoDestroyTime < now)
+                        {
+                            mgr.Destroy();
+                            if (managers == null)
+                                break;
+                            --i;
+                        }
+                    }
+
+                    if (!create)
+                    {
+                        System.Web.HttpContext current = System.Web.HttpContext.Current;
+                        if (current != null && current.Items != null)
+                            return current.Items[ClientParamName] as CallBackManager;
+                        return null;
+                    }
+
+                    mgr = new CallBackManager(page);
+                    CallBackManager[] tmp = new CallBackManager[i + 1];
+                    tmp[i] = mgr;
+                    while (i-- > 0)
+                        tmp[i] = managers[i];
+                    managers = tmp;
                 }
 
-                mgr = new CallBackManager(page);
-                CallBackManager[] tmp = new CallBackManager[i + 1];
-                tmp[i] = mgr;
-                while (i-- > 0)
-                    tmp[i] = managers[i];
-                managers = tmp;
+                System.Web.HttpContext context = System.Web.HttpContext.Current;
+                if (context != null && context.Items != null)
+                    context.Items[ClientParamName] = mgr;
+
+                return mgr;
             }
-
-            System.Web.HttpContext context = System.Web.HttpContext.Current;
-            if (context != null && context.Items != null)
-                context.Items[ClientParamName] = mgr;
-
-            return mgr;
         }
         #endregion
 
@@ -451,6 +458,7 @@ namespace Infragistics.WebUI.Shared
                 }
                 catch (Exception e)
                 {
+                    this.callBackOutput = null;
                     this.FireError(e, false);
                 }
 
@@ -836,11 +844,11 @@ namespace Infragistics.WebUI.Shared
                 if (errorText.Length > 0 && !CallBackManager.ShowErrorDetails())
                     errorText = "Server Error";
                 this.callBackOutput = string.Format("{0}{1}{0}{2}{0}<error>{0}{3}{0}", CallBackManager.UniqueSeparator,
-                                         this.owner.UniqueID, this.postKey, errorText);
+                                         this.owner.UniqueID, HttpUtility.HtmlEncode(this.postKey), errorText);
                 return;
             }
 
-            this.callBackOutput = string.Format("{0}{1}{0}{2}{0}", CallBackManager.UniqueSeparator, this.owner.UniqueID, this.postKey);
+            this.callBackOutput = string.Format("{0}{1}{0}{2}{0}", CallBackManager.UniqueSeparator, this.owner.UniqueID, HttpUtility.HtmlEncode(this.postKey));
 
             int i = 0;
             ICallBackResponseRenderer owner = this.owner as ICallBackResponseRenderer;
