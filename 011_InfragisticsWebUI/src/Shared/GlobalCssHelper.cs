@@ -31,14 +31,17 @@ namespace Infragistics.WebUI.Shared
         private const int FlagRender = 2;
 
         /// <summary>
-        /// This static table is shared by all requests in the AppDomain, and no lock guards it.
+        /// This static table is shared by all requests in the AppDomain; pagesLock guards it.
         /// </summary>
         private static PageContainer[] pages;
+        private static readonly object pagesLock = new object();
 
 
 
         private static PageContainer GetPageContainer(Page page, bool create)
         {
+            lock (pagesLock)
+            {
             PageContainer pc = null;
 
             if (pages == null)
@@ -101,6 +104,7 @@ namespace Infragistics.WebUI.Shared
             }
 
             return pc;
+            }
         }
 
 
