@@ -107,9 +107,8 @@ namespace Infragistics.WebUI.Shared.Util
 			if (c != null)
 			{
                 type = c.GetType();
-				// Types with a null namespace would throw here, because StartsWith is called on
-				// the namespace without a check.
-				while(  !type.Namespace.StartsWith("Infragistics") && 
+				// Types with a null namespace are treated as outside Infragistics and skipped.
+				while(  (type.Namespace == null || !type.Namespace.StartsWith("Infragistics")) && 
                             type != typeof(object) )
 				{
 					type = type.BaseType;
