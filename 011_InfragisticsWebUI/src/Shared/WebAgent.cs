@@ -36,6 +36,7 @@ namespace Infragistics.WebUI.Shared
 		private bool afterPreRender = false;
 		private bool compatibilityMode = false;
 		private static ArrayList pageControls;
+		private static readonly object pageControlsLock = new object();
 
 		public WebAgent(System.Web.UI.Control control)
 		{
@@ -766,7 +767,7 @@ namespace Infragistics.WebUI.Shared
 		{
 			if(!this.IsDesignMode)
 				return;
-			AppStylingManager.configFileManager.UpdateAllDesignControls(page);
+			AppStylingManagerDesign.configFileManager.UpdateAllDesignControls(page);
 		}
 
 		public string ImageDirectoryOverride
@@ -1044,19 +1045,31 @@ namespace Infragistics.WebUI.Shared
 			if(pageControls == null || control.Page == null)
 				return null;
 			System.Web.UI.Page page = control.Page;
-			foreach(System.Web.UI.Control ctl in pageControls)
+			lock(pageControlsLock)
 			{
-				if(ctl.Page == page)
-					return ctl as IProvideAppStyling;
+				foreach(WeakReference wr in pageControls)
+				{
+					System.Web.UI.Control ctl = wr.Target as System.Web.UI.Control;
+					if(ctl != null && ctl.Page == page)
+						return ctl as IProvideAppStyling;
+				}
 			}
 			return null;
 		}
 
 		public void RegisterPageControl(System.Web.UI.WebControls.WebControl control)
 		{
-			if(pageControls == null)
-				pageControls = new ArrayList();
-			pageControls.Add(control);
+			lock(pageControlsLock)
+			{
+				if(pageControls == null)
+					pageControls = new ArrayList();
+				for(int i = pageControls.Count - 1; i >= 0; i--)
+				{
+					if(!((WeakReference)pageControls[i]).IsAlive)
+						pageControls.RemoveAt(i);
+				}
+				pageControls.Add(new WeakReference(control));
+			}
 		}
 	}
 
