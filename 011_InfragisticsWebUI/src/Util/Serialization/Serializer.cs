@@ -522,9 +522,9 @@ namespace Infragistics.WebUI.Util.Serialization
 			
 			s.PresetType = presetType;
 
-            // The writer is neither flushed nor closed here. Output may stay buffered until the
-            // caller flushes the stream.
+            // The writer is flushed but not closed, so the caller's stream stays open.
             s.WriteLayoutToXml(xtw, s.GetPresetHeader(name, desc, presetType));
+            xtw.Flush();
 
 			s = null;
 
@@ -1322,13 +1322,11 @@ namespace Infragistics.WebUI.Util.Serialization
 						object obj = null;
 						if (((System.Collections.ICollection)currentObj).Count < (count + 1 ) )
 						{
-							// This default pair is used only when the child's Name is empty.
-							// Otherwise the qualified name is split at the colon, so an unprefixed
-							// name gives a single element, and checkPrefix[1] would be out of
-							// range.
+							// This default pair is used when the child's Name has no colon.
+							// Otherwise the qualified name is split at the colon.
 							string[] checkPrefix = { this.TagPrefix, childNode.LocalName};
 							string xmlPrefix = childNode.Name;
-							if (xmlPrefix != null && xmlPrefix.Length > 0)
+							if (xmlPrefix != null && xmlPrefix.IndexOf(':') > -1)
 							{
 								checkPrefix = xmlPrefix.Split(':');
 							}
@@ -1428,10 +1426,10 @@ namespace Infragistics.WebUI.Util.Serialization
 							// server cultures.
 							if (prop.Converter.CanConvertFrom(typeof(string)) || propType == typeof(object))
 							{
-								val = prop.Converter.ConvertFromInvariantString( (string)val );
 
 								try
 								{
+									val = prop.Converter.ConvertFromInvariantString( (string)val );
 									Object currentPropertyValue = prop;
 
 									// For simple value types, strings, Unit and Color, the setter
