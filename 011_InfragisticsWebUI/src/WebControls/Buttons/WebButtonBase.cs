@@ -1097,7 +1097,7 @@ namespace Infragistics.WebUI.WebControls.Buttons
 
         internal bool IsRenderUp()  
         { 
-			return BrowserTarget == WebControls.BrowserTarget.Auto || (Client.IsUpLevel && BrowserTarget != WebControls.BrowserTarget.DownLevel); 
+			return BrowserTarget == WebControls.BrowserTarget.UpLevel || (Client.IsUpLevel && BrowserTarget != WebControls.BrowserTarget.DownLevel); 
 		}
 
         private RendererBase GetRenderer()
@@ -1231,7 +1231,7 @@ namespace Infragistics.WebUI.WebControls.Buttons
                 foreach (XmlAttribute att in node.Attributes)
                 {
                     PropertyDescriptor pd = TypeDescriptor.GetProperties(obj).Find(att.Name, false);
-                    if (pd != null)
+                    if (pd != null && pd.PropertyType.IsValueType)
                     {
                         Object o = HttpUtility.UrlDecode(att.Value);
                         if (pd.Converter.CanConvertFrom(typeof(string)))
