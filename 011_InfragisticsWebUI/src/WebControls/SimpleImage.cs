@@ -250,10 +250,6 @@ namespace Infragistics.WebUI.WebControls
 		/// <param name="writer">the HtmlTextWriter to output to.</param>
 		public virtual void WriteImage(HtmlTextWriter writer)
 		{
-			writer.WriteBeginTag("img");
-
-
-
 			// With no state, no src or alt is written, and only extra attributes and the bare tag
 			// are output.
 			if (null  != this.viewState)
@@ -271,14 +267,15 @@ namespace Infragistics.WebUI.WebControls
 				this.OnRenderAdditionalProperties( writer );
 			}
 
-			// Attributes that are added through AddAttribute above are not written by
-			// WriteBeginTag; only the collection renders into the tag directly.
+			// Attributes that are added through AddAttribute above, and the collection, are
+			// emitted by RenderBeginTag.
 			if (null != this.attributesCollection)
 			{
-				this.attributesCollection.Render(writer);
+				this.attributesCollection.AddAttributes(writer);
 			}
 
-			writer.Write(" />");
+			writer.RenderBeginTag(HtmlTextWriterTag.Img);
+			writer.RenderEndTag();
 
 
 		}
@@ -532,10 +529,13 @@ namespace Infragistics.WebUI.WebControls
 
 			}
 
-			// attributesViewState is read without creating it, so attribute state arrives only
-			// once the collection has been initialized.
+			// The attribute collection is created when attribute state arrives before it exists.
 			if( attrViewstate != null )
+			{
+				if (null == this.attributesViewState)
+					this.InitializeAttributesCollection();
 				((IStateManager)this.attributesViewState).LoadViewState( attrViewstate );
+			}
 		}
 
 		object IStateManager.SaveViewState()
