@@ -503,7 +503,7 @@ namespace Infragistics.WebUI.WebControls
 		protected virtual Color GetValue(string id, Color def)
 		{
 			object o = ViewState[id];
-			return o is int ? (Color)o : def;
+			return o is Color ? (Color)o : def;
 		}
 
 		protected virtual void SetValue(long id, object value)
