@@ -101,7 +101,8 @@ namespace Infragistics.WebUI.UltraWebListbar
 					// get set to the value the user selected from the
 					// ListBox.
 					//
-					value = list.SelectedItem;
+					if ( list.SelectedItem != null )
+						value = list.SelectedItem;
 				}
 			}
 
