@@ -1745,7 +1745,7 @@ namespace Infragistics.WebUI.UltraWebListbar
 				foreach (XmlAttribute attr in node.Attributes)
 				{
 					PropertyDescriptor pd = TypeDescriptor.GetProperties(obj).Find(attr.Name, false);
-					if (pd != null)
+					if (pd != null && IsPostDataProperty(pd))
 					{
 						object value = HttpUtility.UrlDecode(attr.Value);
 						if (pd.Converter.CanConvertFrom(typeof(string)))
@@ -1765,13 +1765,26 @@ namespace Infragistics.WebUI.UltraWebListbar
 				foreach (XmlNode child in node.ChildNodes)
 				{
 					PropertyDescriptor pd = TypeDescriptor.GetProperties(obj).Find(child.Name, false);
-					if (pd != null)
+					if (pd != null && IsPostDataProperty(pd))
 					{
 						ProcessXmlData(child, pd.GetValue(obj));
 					}
 				}
 			}
 			
+		}
+		private static bool IsPostDataProperty(PropertyDescriptor pd)
+		{
+			switch (pd.Name)
+			{
+				case "JavaScriptFilename":
+				case "JavaScriptFileNameCommon":
+				case "ImageDirectory":
+				case "UserControlUrl":
+				case "ClientSideEvents":
+					return false;
+			}
+			return true;
 		}
 		#endregion LoadPostData
 		
