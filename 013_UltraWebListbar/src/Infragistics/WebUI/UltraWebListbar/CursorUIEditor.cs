@@ -56,9 +56,9 @@ namespace Infragistics.WebUI.UltraWebListbar
 					// Blocks until the drop-down closes, through a click, Enter, or focus loss.
 					edSvc.DropDownControl(listbox);
 
-					// If nothing was picked, SelectedItem is null, and null is returned as the new
-					// value.
-					value = listbox.SelectedItem;
+					// If nothing was picked, SelectedItem is null, and the existing value is kept.
+					if (listbox.SelectedItem != null)
+						value = listbox.SelectedItem;
 				}
 			}
 			
