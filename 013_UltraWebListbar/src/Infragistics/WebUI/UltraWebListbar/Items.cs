@@ -346,10 +346,10 @@ namespace Infragistics.WebUI.UltraWebListbar
 				if ( oPos > -1 )
 				{
 				
-					// The old position is checked against Count so that a stale index larger than
-					// the list cannot throw; in that case the item already at slot i keeps the
+					// The old position is checked against the snapshot length so that a stale index
+					// past the snapshot cannot throw; in that case the item already at slot i keeps the
 					// state.
-					if( oPos != i && oPos < base.Count)
+					if( oPos != i && oPos < currItems.Length)
 					{
 						InnerList[i] = currItems[ oPos ];
               
