@@ -260,9 +260,9 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		{
 			TBLabel lbl = new TBLabel();
 
-			// Clone copies the view state properties one by one. Image is not among the ones
-			// copied here.
+			// Clone copies the view state properties one by one.
 			lbl.Text = this.Text == null?null:String.Copy(this.Text);
+			lbl.Image = this.Image;
 			lbl.ToolTip = this.ToolTip == null?null: String.Copy(this.ToolTip); 
 			lbl.ImageAlign = this.ImageAlign;
 			lbl.TabIndex = this.TabIndex;
@@ -313,7 +313,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		{
 			this.TrackViewState();
 
-			if (this.HasDefaultStyle)
+			if (this.style != null)
 				((IStateManager)this.DefaultStyle).TrackViewState();
 			
 			//Workaround for .NET bug where when no properties are set the start and length of the 
