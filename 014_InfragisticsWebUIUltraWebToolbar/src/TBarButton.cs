@@ -848,18 +848,18 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		}
 
 		/// <summary>
-		/// Only styles that already hold content start tracking here; styles created later start
+		/// Styles that already exist start tracking here; styles created later start
 		/// tracking in their getters.
 		/// </summary>
 		void IStateManager.TrackViewState() {
 			this.TrackViewState();
 
-            if (HasDefaultStyle)
-                ((IStateManager)DefaultStyle).TrackViewState();
-            if (HasSelectedStyle)
-                ((IStateManager)SelectedStyle).TrackViewState();
-            if (HasHoverStyle)
-                ((IStateManager)HoverStyle).TrackViewState();
+            if (style != null)
+                ((IStateManager)style).TrackViewState();
+            if (selectedStyle != null)
+                ((IStateManager)selectedStyle).TrackViewState();
+            if (hoverStyle != null)
+                ((IStateManager)hoverStyle).TrackViewState();
 		}
 
 		#endregion IStateManager Implementation
