@@ -75,8 +75,9 @@ namespace Infragistics.WebUI.UltraWebToolbar
 					ListBox lb = CreateListBox(context, value);
 					edSvc.DropDownControl(lb);
 					// If nothing is selected when the dropdown closes, SelectedItem is null and
-					// that null is returned as the new value.
-					value = lb.SelectedItem;
+					// the existing value is kept.
+					if (lb.SelectedItem != null)
+						value = lb.SelectedItem;
 				}
 			}
 			return value;
