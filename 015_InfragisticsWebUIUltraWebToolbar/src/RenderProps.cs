@@ -26,8 +26,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 
 		#region Indetification Keys in the Client
 		/// <summary>
-		/// False at design time and without a page; a request that carries no user agent would
-		/// throw here.
+		/// False at design time, without a page, and for a request that carries no user agent.
 		/// </summary>
 		internal bool IsFirefox
 		{
@@ -42,7 +41,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 						System.Web.HttpRequest request = this.tbar.Page.Request;
 						bRet = null != request && 
 								request.Browser.Browser != "IE" && 
-								request.UserAgent.LastIndexOf("Firefox") > -1;
+								request.UserAgent != null && request.UserAgent.LastIndexOf("Firefox") > -1;
 					}
 				}
 
