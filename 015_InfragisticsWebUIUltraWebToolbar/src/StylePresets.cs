@@ -469,13 +469,12 @@ namespace Infragistics.WebUI.UltraWebToolbar
 				{
 					rp.tbar.Items.AddButton("Button1");
 					rp.tbar.Items.AddButton("Button2");
-					// The index casts assume the toolbar was empty before these additions, so the
-					// new toggles land at positions 2 and 3. Load unchecks AddItems when items
-					// already exist for this reason.
+					// Each toggle is cast at the last index, where it was just added, so any
+					// existing items are left alone.
 					rp.tbar.Items.AddButton("Toggle3");
-					((TBarButton)rp.tbar.Items[2]).ToggleButton = true;
+					((TBarButton)rp.tbar.Items[rp.tbar.Items.Count - 1]).ToggleButton = true;
 					rp.tbar.Items.AddButton("Toggle4");
-					((TBarButton)rp.tbar.Items[3]).ToggleButton = true;
+					((TBarButton)rp.tbar.Items[rp.tbar.Items.Count - 1]).ToggleButton = true;
 				}
 			}
 
@@ -516,13 +515,13 @@ namespace Infragistics.WebUI.UltraWebToolbar
 					rp.tbar.Items.AddButton("Button1");
 					rp.tbar.Items.AddButton("Button2");
 
-					// As above, the index casts are correct only when the toolbar started with no
-					// items.
+					// As above, each toggle is cast at the last index, where it was just
+					// added.
 					rp.tbar.Items.AddButton("Toggle3");
-					((TBarButton)rp.tbar.Items[2]).ToggleButton = true;
+					((TBarButton)rp.tbar.Items[rp.tbar.Items.Count - 1]).ToggleButton = true;
 					
 					rp.tbar.Items.AddButton("Toggle4");
-					((TBarButton)rp.tbar.Items[3]).ToggleButton = true;
+					((TBarButton)rp.tbar.Items[rp.tbar.Items.Count - 1]).ToggleButton = true;
 				}
 			}
 
@@ -542,7 +541,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		private void StylePresets_Load(object sender, System.EventArgs e)
 		{
 			// Sample items are added by default only to an empty toolbar, which keeps existing
-			// items and the index casts above intact.
+			// items intact.
 			if(rp.Items.Count > 0)
 				AddItems.Checked			= false;
 		}
