@@ -1008,8 +1008,8 @@ namespace Infragistics.WebUI.UltraWebToolbar
             string v = this.Page.Request.Browser.Version;
             string platform = this.Page.Request.Browser.Platform;
 
-            int ver = Convert.ToInt32((v.Substring(0, 1)));
-            int minorVer = Convert.ToInt32((v.Substring(2, 1)));
+            int ver = Convert.ToInt32((v.Substring(0, v.IndexOf('.'))));
+            int minorVer = Convert.ToInt32((v.Substring(v.IndexOf('.') + 1, 1)));
 
             rp.IsIE = (browser.IndexOf("IE") >= 0);
             if (browser != "IE")
