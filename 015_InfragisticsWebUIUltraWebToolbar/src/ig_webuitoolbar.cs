@@ -71,7 +71,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 			{
 				// A null tag converts to an empty string.
 				if (value != null)
-					return value;
+					return value.ToString();
 				else return "";
 			}
 			// Lets the designer persist the tag as a string built from a char array of the tag's
