@@ -593,6 +593,7 @@ namespace Infragistics.Win.Pager
                 this.UnhookContentControl();
 
                 this.contentControl = value;
+                this.control = null;
 
                 this.HookContentControl();
 
