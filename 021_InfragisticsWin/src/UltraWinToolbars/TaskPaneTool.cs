@@ -160,6 +160,9 @@ namespace Infragistics.Win.UltraWinToolbars
 		{
 			get
 			{
+				if (this.OwnerIsToolbarInternal && this.OwningToolbarInternal is UltraTaskPaneToolbar)
+					return (UltraTaskPaneToolbar)this.OwningToolbarInternal;
+
 				// We may be indirectly attached to the toolbar via a menu and its arrowtool.
 				ToolBase owningTool = this.OwnerIsToolbarInternal ? this.OwningToolbarInternal.TearawayToolOwner : this.OwningMenuInternal;
 				if (owningTool != null && owningTool.OwnerIsToolbarInternal && owningTool.OwningToolbarInternal.OwningTaskPaneToolbar != null)
