@@ -3511,6 +3511,9 @@ namespace Infragistics.Win.UltraWinToolbars
 			tool = tool is MdiMergePlaceholderTool ? tool.UnderlyingTool : tool;
 			TaskPaneNavigationTool navtool = tool as TaskPaneNavigationTool;
 
+			if ( navtool == null )
+				return true;
+
 			switch ( navtool.ToolType )
 			{
 				case TaskPaneNavigationToolType.Home:
