@@ -193,7 +193,7 @@ namespace Infragistics.Win.UltraWinTree
 				try
 				{
 					this.inPositionChanged = true;
-					this.TreeControl.ActiveNode = this.GetActiveNode( this.parentBandName );
+					this.TreeControl.ActiveNode = this.GetActiveNode( this.bandName );
 				}
 				finally
 				{
