@@ -148,7 +148,7 @@ namespace Infragistics.Win.UltraWinTree
 					UltraTreeNodeColumn activeColumn = this.treeControl.ActiveCellColumn;
 					LightweightCell firstCell = this.FirstCellInNode;
 
-					return firstCell.DataColumn == activeColumn && firstCell.Node == activeNode;
+					return firstCell != null && firstCell.DataColumn == activeColumn && firstCell.Node == activeNode;
 				}
 
 				return false;
@@ -165,7 +165,7 @@ namespace Infragistics.Win.UltraWinTree
 					UltraTreeNodeColumn activeColumn = this.treeControl.ActiveCellColumn;
 					LightweightCell lastCell = this.LastCellInNode;
 
-					return lastCell.DataColumn == activeColumn && lastCell.Node == activeNode;
+					return lastCell != null && lastCell.DataColumn == activeColumn && lastCell.Node == activeNode;
 				}
 
 				return false;
