@@ -299,13 +299,10 @@ namespace Infragistics.Win.UltraWinTree
 		/// </summary>
 		public void Clear()
 		{
-			if ( this.Control != null )
-			{
-				// Walking backwards keeps the remaining indexes valid while items are removed.
-				// Passing false defers notification to the single call after the loop.
-				for ( int i = this.Count - 1; i >= 0; i-- )
-					this.RemoveHelper( this[ i ], false );
-			}
+			// Walking backwards keeps the remaining indexes valid while items are removed.
+			// Passing false defers notification to the single call after the loop.
+			for ( int i = this.Count - 1; i >= 0; i-- )
+				this.RemoveHelper( this[ i ], false );
 
 			// refresh positions for the other columns sets 
 			//
