@@ -1646,9 +1646,9 @@ namespace Infragistics.Win.UltraWinTree
 					IProvidesEmbeddableEditor provides = cell.EditorControl as IProvidesEmbeddableEditor;
 
 					// The as-cast gives null when the editor control does not implement
-					// IProvidesEmbeddableEditor, and the Editor access below does not check for
-					// that.
-					return provides.Editor;
+					// IProvidesEmbeddableEditor, and the column's editor is used in that case.
+					if ( provides != null )
+						return provides.Editor;
 				}
 			}
 
@@ -1667,9 +1667,10 @@ namespace Infragistics.Win.UltraWinTree
             // Check the editor to ensure we can support the data type.
             //
             EmbeddableEditorBase editor = null;
-            if (node.HasCells && node.Cells.HasCell(this.column))
+            UltraTreeNodeColumn dataColumn = node.GetDataColumnFromDisplayColumn(this.column);
+            if (node.HasCells && node.Cells.HasCell(dataColumn))
             {
-                editor = this.GetEditor(node.Cells[this.column]);
+                editor = this.GetEditor(node.Cells[dataColumn]);
 
                 // An editor that cannot edit the column's data type blocks edit mode, whatever the
                 // edit settings say.
@@ -1678,11 +1679,11 @@ namespace Infragistics.Win.UltraWinTree
 
                 // Precedence for edit rights is cell setting, then node setting, then the
                 // column/column-set/settings chain in AllowCellEdit.
-                if (node.Cells[this.column].AllowEdit != AllowCellEdit.Default)
+                if (node.Cells[dataColumn].AllowEdit != AllowCellEdit.Default)
                 {
                     // ReadOnly still counts as able to enter edit mode. Only Disabled and
                     // ActivateOnly prevent it here.
-                    if (node.Cells[this.column].AllowEdit == AllowCellEdit.Full || node.Cells[this.column].AllowEdit == AllowCellEdit.ReadOnly)
+                    if (node.Cells[dataColumn].AllowEdit == AllowCellEdit.Full || node.Cells[dataColumn].AllowEdit == AllowCellEdit.ReadOnly)
                         return true;
                     else
                         return false;
