@@ -72,11 +72,6 @@ namespace Infragistics.Win.UltraWinTree
 			if ( column == null )
 				throw new ArgumentNullException( "column" );
 
-			// Columns whose AllowCellEdit was never set always get the plain text editor, whatever
-			// their data type.
-			if ( !column.HasAllowCellEditPropertyBeenSet )
-				return this.EditorWithText;
-
 			EmbeddableEditorBase editor = null;
 
 			Type dataType = column.DataType;
