@@ -132,8 +132,7 @@ namespace Infragistics.Win.UltraWinTree
 			set
 			{
 				// A set is a remove followed by an insert, so it raises two change notifications.
-				// Because removal is by value, a duplicate earlier in the list may be removed
-				// instead of the item at this index.
+				// Removal is by index, so the item at this index is the one replaced.
 				this.RemoveAt( index );
 				this.InsertImageHelper( index, value );
 			}
@@ -178,9 +177,9 @@ namespace Infragistics.Win.UltraWinTree
 		/// <param name="index">Index of the item to be removed.</param>
 		public void RemoveAt( int index )
 		{
-			// Removal goes by value through Remove, so with duplicates the first equal item is
-			// removed, which may not be the one at this index.
-			this.Remove( this[ index ] );
+			// Removal goes by index, so with duplicates the item at this index is the one removed.
+			this.List.RemoveAt( index );
+			this.NotifyPropChange( PropertyIds.LeftImages, null );
 		}
 		#endregion //RemovedAt
 
