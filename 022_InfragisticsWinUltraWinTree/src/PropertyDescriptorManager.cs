@@ -26,11 +26,11 @@ namespace Infragistics.Win.UltraWinTree
 		public PropertyDescriptorCollection PropertyDescriptorCollection { get { return this.props; } }
 
 		/// <summary>
-		/// Reports whether the table was created, which happens only when PopulatePropHashtables
-		/// added at least one descriptor of that kind.
+		/// Reports whether the table holds any descriptor, which happens only when
+		/// PopulatePropHashtables added at least one descriptor of that kind.
 		/// </summary>
-		public bool HasChapteredColumns { get { return ( this.chapteredPropHash != null ); } }
-		public bool HasNonChapteredColumns { get { return ( this.nonChapteredPropHash != null ); } }
+		public bool HasChapteredColumns { get { return ( this.chapteredPropHash != null && this.chapteredPropHash.Count > 0 ); } }
+		public bool HasNonChapteredColumns { get { return ( this.nonChapteredPropHash != null && this.nonChapteredPropHash.Count > 0 ); } }
 
 		public Hashtable ChapteredPropHash 
 		{ 
