@@ -525,9 +525,10 @@ namespace Infragistics.Win.UltraWinTree
                 // Only the live collection propagates the reset to the column set. A clone resets
                 // its own copy without notifying. RemoveHelper then drops the entry whatever
                 // SetSortType did.
-                this[i].SetSortType(SortType.None, !isClone);
+                UltraTreeNodeColumn column = this[i];
+                column.SetSortType(SortType.None, !isClone);
 
-                this.RemoveHelper(this[i], false);
+                this.RemoveHelper(column, false);
 			}
 
 			// One notification for the whole clear, even when the collection is already empty.
