@@ -455,7 +455,7 @@ namespace Infragistics.Win.UltraWinTree
 
 				new ActionStateMapping( UltraTreeAction.BelowCell,
 					(long) UltraTreeState.CellInEditMode, 
-					(long) UltraTreeState.ActiveCell | 524288L ),
+					(long) UltraTreeState.ActiveCell ),
 
 				new ActionStateMapping( UltraTreeAction.EnterEditModeOnCell,
 					(long) UltraTreeState.CellInEditMode, 
