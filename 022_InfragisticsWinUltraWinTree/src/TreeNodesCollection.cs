@@ -173,12 +173,11 @@ namespace Infragistics.Win.UltraWinTree
 		/// <returns></returns>
 		private int CompareNodeAtIndex( UltraTreeNode node, System.Collections.IComparer compare, int index )
 		{
-			if ( null != compare )
-				return compare.Compare( node, this[index] );
-
-			// With no comparer, the node's own IComparable decides. Only this path flips the sign
-			// for Descending; a supplied comparer's result is used as it is.
-			int ret = ( (IComparable)node ).CompareTo( this[index] );
+			// With no comparer, the node's own IComparable decides. Either result has its sign
+			// flipped for Descending.
+			int ret = null != compare
+				? compare.Compare( node, this[index] )
+				: ( (IComparable)node ).CompareTo( this[index] );
 
 			// If the sortype if descending then flip the result.
 			//
