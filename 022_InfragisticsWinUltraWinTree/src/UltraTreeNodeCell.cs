@@ -82,7 +82,7 @@ namespace Infragistics.Win.UltraWinTree
 						this.cellValue = Infragistics.Shared.Serialization.Utils.DeserializeProperty( entry, typeof( object ), this.cellValue );
 						break;
 					case "Key":
-						this.Key = (string)Infragistics.Shared.Serialization.Utils.DeserializeProperty( entry, typeof( string ), this.Key );
+						Infragistics.Shared.Serialization.Utils.DeserializeProperty( entry, typeof( string ), null );
 						break;
 					case "Tag":
 						this.DeserializeTag( info, "Tag" );
@@ -568,7 +568,7 @@ namespace Infragistics.Win.UltraWinTree
 				Infragistics.Shared.Serialization.Utils.SerializeProperty( info, "EditorControlName", this.editorControlName );
 
 			if ( this.ShouldSerializeValue() )
-				Infragistics.Shared.Serialization.Utils.SerializeProperty( info, "Value", this.Value );
+				Infragistics.Shared.Serialization.Utils.SerializeProperty( info, "Value", this.node != null ? this.Value : this.cellValue );
 
 			if ( this.ShouldSerializeTag() )
 				this.SerializeTag( info, "Tag" );
@@ -777,6 +777,8 @@ namespace Infragistics.Win.UltraWinTree
 					case AccessibleNavigation.Right:
 					{
 						Infragistics.Win.UIElement element = this.cell.UIElement;
+						if ( element == null )
+							return null;
 						// Arrow directions move spatially among cell elements only, so other
 						// elements in between are skipped.
 						return element.Navigate( navdir, new Type[] { typeof( UltraTreeNodeCellUIElement ) } );
