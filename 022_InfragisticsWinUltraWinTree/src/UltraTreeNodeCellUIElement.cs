@@ -418,7 +418,7 @@ namespace Infragistics.Win.UltraWinTree
 			EmbeddableEditorBase embeddableEditor = null;
 			// HasCell is checked first so that laying out an empty cell does not create a cell
 			// object.
-			UltraTreeNodeCell nodeCell = node.Cells.HasCell(column) ? node.Cells[column] : null;
+			UltraTreeNodeCell nodeCell = node.Cells.HasCell(this.DataColumn) ? node.Cells[this.DataColumn] : null;
 			embeddableEditor = column.SettingsResolved.GetEditor( nodeCell );
 			Debug.Assert( embeddableEditor != null );
 
