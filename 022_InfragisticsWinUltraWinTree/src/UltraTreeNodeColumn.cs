@@ -1336,8 +1336,7 @@ namespace Infragistics.Win.UltraWinTree
 				if ( value != this.sortType )
 				{
 					// With a live control the column set performs the sort, which sets the sort
-					// type itself. Without a column set, only the value is stored. With a column
-					// set but no control, nothing changes.
+					// type itself. Without a live control, only the value is stored.
 					if ( null != this.columnSet )
 					{
 						UltraTree ultraTree = this.Control;
@@ -1347,6 +1346,8 @@ namespace Infragistics.Win.UltraWinTree
 							this.columnSet.Sort( this, value, ultraTree, false );
 							return;
 						}
+
+						this.SetSortType( value, true );
 					}
 					else
 					{
