@@ -709,16 +709,15 @@ namespace Infragistics.Win.UltraWinTree
 			if (elementSize.Width == 0 || elementSize.Height == 0)
 				return null;
 
-			// Integer division happens before the conversion to double, so the ratio is truncated;
-			// 40 by 16 gives 2, not 2.5.
-			double aspectRatio		= elementSize.Width / elementSize.Height;
+			// The ratio is computed in floating point, so 40 by 16 gives 2.5.
+			double aspectRatio		= (double)elementSize.Width / elementSize.Height;
 			// The height is capped to the header's inner height less padding above and below; a
 			// 30-pixel header with 2 pixels of padding allows at most 26.
 			elementSize.Height		= System.Math.Min(elementSize.Height, rect.Height - padding.Height * 2);
-			// When the capped height is smaller than the source image, the height is recomputed
-			// from the width and truncated ratio.
+			// When the capped height is smaller than the source image, the width is recomputed
+			// from the height and ratio.
 			if ( elementSize.Height < img.Height )
-				elementSize.Height	= (int)(elementSize.Width / aspectRatio);			
+				elementSize.Width	= (int)(elementSize.Height * aspectRatio);			
 			
 			Point imageCenter   = new Point(rect.Left + rect.Width / 2, rect.Top + rect.Height / 2 );
             int left = appData.ImageHAlign == HAlign.Left ?
