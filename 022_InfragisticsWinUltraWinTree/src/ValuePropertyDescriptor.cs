@@ -18,14 +18,14 @@ namespace Infragistics.Win.UltraWinTree
         }
 
         /// <summary>
-        /// IsReadOnly is true, yet SetValue still writes into the parent collection's data list at
+        /// IsReadOnly is false, since SetValue writes into the parent collection's data list at
         /// the node's ListIndex.
         /// </summary>
         public override bool IsReadOnly
         {
             get
             {
-                return true;
+                return false;
             }
         }        
 
