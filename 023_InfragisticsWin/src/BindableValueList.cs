@@ -82,8 +82,8 @@ namespace Infragistics.Win
 			this.ThrowIfNull(bindingContextControl, "bindingContextControl");
 
 			// Fields are assigned directly, bypassing the property setters, so no change
-			// notification is raised and no dirty flag is set during construction.
-			this.dataSource = dataSource;
+			// notification is raised during construction; the source marks the items dirty.
+			this.SetDataSource( dataSource, false );
 			this.dataMember = dataMember;
 			this.displayMember = displayMember;
 			this.valueMember = valueMember;
@@ -262,12 +262,13 @@ namespace Infragistics.Win
 			// Only component data sources are detached here, which also removes the Disposed
 			// handler added in SetDataSource.
 			base.OnDispose ();
-			if (this.DataSource is IComponent)
-				this.SetDataSource(null, false);
 
 			// Unhooks from the bound list so its ListChanged events no longer reach this disposed
 			// object.
 			this.HookDataSourceEvents( false );
+
+			if (this.DataSource is IComponent)
+				this.SetDataSource(null, false);
 		}
 
         /// <summary>
