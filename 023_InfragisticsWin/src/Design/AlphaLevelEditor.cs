@@ -52,12 +52,14 @@ namespace Infragistics.Win.Design
 
 						this.alphaLevelEditorForm.OnAlphaLevelChanged += new AlphaLevelEditorForm.OnAlphaLevelChangedEventHandler(this.OnAlphaLevelChanged );
 
+						this.selectedAlphaLevel = -1;
+
 						// Blocks until the drop-down closes; the chosen level arrives through
 						// OnAlphaLevelChanged meanwhile.
 						this.edSvc.DropDownControl( this.alphaLevelEditorForm );
 
-						// selectedAlphaLevel is never reset to -1, so a level chosen in an earlier
-						// edit on this instance is reused if none is picked now.
+						// selectedAlphaLevel is reset to -1 before each drop-down, so only a level
+						// picked now replaces the value.
 						if ( this.selectedAlphaLevel > -1 )
 							value = this.selectedAlphaLevel;
 					}
