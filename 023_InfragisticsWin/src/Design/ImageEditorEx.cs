@@ -133,9 +133,9 @@ namespace Infragistics.Win.Design
 
 			// draw the image using that image attributes
 			Rectangle destBounds;
-			// The glyph is drawn at its own size from the origin, not scaled to the given bounds.
-			destBounds = new Rectangle (0,0, image.Size.Width, image.Size.Height);
-			e.Graphics.DrawImage ( image, destBounds, 0, 0, destBounds.Width, destBounds.Height, GraphicsUnit.Pixel, imageAttr);
+			// The glyph is scaled to fit the given bounds.
+			destBounds = e.Bounds;
+			e.Graphics.DrawImage ( image, destBounds, 0, 0, image.Size.Width, image.Size.Height, GraphicsUnit.Pixel, imageAttr);
 		}
 
 		#endregion // Base overrides
