@@ -567,7 +567,7 @@ namespace Infragistics.Win
 		/// <param name="element"></param>
 		public void Initialize( UIElement element )
 		{
-			this.Initialize( new UIElement[] { element } );
+			this.Initialize( element == null ? (UIElement[]) null : new UIElement[] { element } );
 		}
 
 		/// <summary>
@@ -800,7 +800,7 @@ namespace Infragistics.Win
 		/// <seealso cref="DropIndicatorOrientation"/>
 		/// <seealso cref="DropSource"/>
 		public DragDropIndicatorManager( Point offset, UIElement element, Orientation indicatorOrientation, System.Windows.Forms.Control dropSource ) : 
-			this(offset, new UIElement[]{ element }, indicatorOrientation, dropSource )
+			this(offset, element == null ? (UIElement[]) null : new UIElement[]{ element }, indicatorOrientation, dropSource )
 		{ 
 		}
 		
