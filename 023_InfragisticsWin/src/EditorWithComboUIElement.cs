@@ -99,9 +99,9 @@ namespace Infragistics.Win
                 bool isHotTrackingEnabled = this.Owner.IsHotTrackingEnabled(this.OwnerContext );
 
                 // When hot tracking is disabled and the owner gave no active state, the button
-                // stays hidden.
+                // shows only while the editor is in edit mode.
                 if (!isHotTrackingEnabled)
-                    return false;
+                    return this.IsInEditMode;
 
                 // With hot tracking enabled, the button shows only while the mouse is over the
                 // element or the editor is in edit mode.
