@@ -310,7 +310,7 @@ namespace Infragistics.Win
 
             // The padding shrinks each side. For example, a 100x40 rect with 2x3 padding becomes
             // 96x34.
-            if ( this.Owner.GetPadding(this.OwnerContext, out padding) )
+            if ( null != this.Owner && this.Owner.GetPadding(this.OwnerContext, out padding) )
                 rectInsideBordersAndPadding.Inflate(-padding.Width, -padding.Height);
 
             imgElem.Rect = rectInsideBordersAndPadding;
