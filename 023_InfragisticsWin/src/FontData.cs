@@ -249,9 +249,9 @@ namespace Infragistics.Win
 			//
 			float newSize = baseFont.SizeInPoints;
 
-			// A set size equal to the base size is not scaled. Example: size 10, factor 1.5, base
-			// 12 gives 15, but size 12 with base 12 and factor 1.5 stays 12.
-			if ( this.sizeinpoints > 0 && this.sizeinpoints != baseFont.SizeInPoints )
+			// A set size is always scaled. Example: size 10, factor 1.5, base 12 gives 15, and
+			// size 12 with base 12 and factor 1.5 gives 18.
+			if ( ( this.sizeinpoints * scalingFactor ) > 0 )
 			{
 				// add a ratio to the size
 				//
