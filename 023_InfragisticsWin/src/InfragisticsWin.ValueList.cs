@@ -814,7 +814,7 @@ namespace Infragistics.Win
 					ValueListItem item = this.ValueListItems.GetItemFromDataValue( ref tmpIndex, dataValue );
 
 					if ( null != item )
-						this.DropDown.AddOwnerDrawItem( item, graphics, this.owner.SizeOfImages, ref appData, ref mruItemWidth );
+						dropDown.AddOwnerDrawItem( item, graphics, this.owner != null ? this.owner.SizeOfImages : System.Drawing.Size.Empty, ref appData, ref mruItemWidth );
 
 					if ( this.longestItemWidth < mruItemWidth )
 						this.longestItemWidth = mruItemWidth;
@@ -2777,9 +2777,10 @@ namespace Infragistics.Win
 				vli = this.ValueListItems[i];
 				criteria = vli.DisplayString;
 
-				// look for a match, ignoring case unless an exact match is required
+				// look for a match ignoring case, on the whole text when exact and on the prefix otherwise
 				//
-				if ( String.Compare( s, criteria, !exact, System.Globalization.CultureInfo.CurrentCulture ) == 0 )
+				if ( exact ? String.Compare( s, criteria, true, System.Globalization.CultureInfo.CurrentCulture ) == 0
+					: ( null != s && null != criteria && String.Compare( criteria, 0, s, 0, s.Length, true, System.Globalization.CultureInfo.CurrentCulture ) == 0 ) )
 					return i;
 			}
 
