@@ -711,7 +711,7 @@ namespace Infragistics.Win
 							rect.Offset(0, topDisplacement );
 
 						int bottomDisplacement = rect.Bottom - workingArea.Bottom;
-						if ( topDisplacement < bottomDisplacement )
+						if ( 0 < bottomDisplacement && topDisplacement < bottomDisplacement )
 							rect.Offset(0, -bottomDisplacement);
 					}
 
