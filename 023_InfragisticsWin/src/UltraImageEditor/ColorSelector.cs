@@ -412,7 +412,7 @@ namespace Infragistics.Win.UltraImageEditor
 					this.ultraScrollBar1.Enabled = true;
 					// The last scroll value leaves a full page visible. With 34 rows and 13 per
 					// page, the top row can go up to 21.
-					this.ultraScrollBar1.Initialize( 0, maxScrollableRow - colsPerPage, 1, colsPerPage );
+					this.ultraScrollBar1.Initialize( 0, maxScrollableRow - 1, 1, colsPerPage );
 				}
 			}
 			else if ( this.ultraScrollBar1 != null )
@@ -1157,7 +1157,7 @@ namespace Infragistics.Win.UltraImageEditor
 		{
 			if ( this.ultraScrollBar1 != null )
 			{
-				if ( this.Bounds.Contains( e.X, e.Y ) )
+				if ( this.ClientRectangle.Contains( e.X, e.Y ) )
 				{
 					// Each wheel notch moves one row. The value is kept within Minimum and
 					// MaximumDragValue, so the scroll bar is never set outside its range.
