@@ -69,9 +69,8 @@ namespace Infragistics.Win.UltraImageEditor
 				{
 					if( this.mouseDownPosition == currentMousePosition )
 					{
-						// A single click paints one pixel in the fore colour whatever button was
-						// used.
-						owner.EditImage[currentMousePosition.X, currentMousePosition.Y] = owner.DrawingForeColor.ToArgb();
+						// A single click paints one pixel in the colour of the button that was used.
+						owner.EditImage[currentMousePosition.X, currentMousePosition.Y] = ( this.drawingColor == ImageEditColorType.BackColor ? owner.DrawingBackColor : owner.DrawingForeColor ).ToArgb();
 					}
 					else
 					{
