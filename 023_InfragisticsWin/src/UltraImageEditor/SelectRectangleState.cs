@@ -216,6 +216,7 @@ namespace Infragistics.Win.UltraImageEditor
                 {
                     // restore original copy, original rect.
                     this.copyImage = this.originalCopyImage;
+                    this.workingImage = this.originalWorkingImage;
                     // Restores the pre-drag rect and copy and redraws them over workingImage.
                     this.selectRect = this.originalSelectRect;
                     this.DrawCopyOnEditImage();
@@ -678,6 +679,8 @@ namespace Infragistics.Win.UltraImageEditor
 		{
 			// The background without the selected pixels becomes the image, then the selection is
 			// dropped and committed.
+			if (this.mode == SelectionMode.NoSelection)
+				return;
 			owner.EditImage = (int[,])workingImage.Clone();
 			ResetSelection();
 		}
