@@ -355,14 +355,14 @@ namespace Infragistics.Win.UltraWinProgressBar
 				{
 					Type type = typeof( PercentSetting );
 					ConstructorInfo ctor = null;
-					Type[] argsTypes = new Type[]{};
+					Type[] argsTypes = new Type[]{ typeof( decimal ) };
 
 					ctor = type.GetConstructor( argsTypes );
 
 
 					if ( null != ctor )
 					{
-						return new InstanceDescriptor(ctor, new object[]{});
+						return new InstanceDescriptor(ctor, new object[]{ ((PercentSetting)value).Percent }, false);
 					}					
 				}
 
