@@ -254,7 +254,7 @@ namespace Infragistics.Win.UltraWinTabs
 			// on the Thumb flag matches.
 			AccessibleRole ar = AccessibleRole.SpinButton;
 
-			if ( ScrollButtonTypes.Thumb == ( this.TabManager.ScrollButtonTypesResolved | ScrollButtonTypes.Thumb ) )
+			if ( ScrollButtonTypes.Thumb == ( this.TabManager.ScrollButtonTypesResolved & ScrollButtonTypes.Thumb ) )
 			{
 				ar = AccessibleRole.ScrollBar;
 			}
