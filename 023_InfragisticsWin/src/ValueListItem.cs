@@ -124,12 +124,13 @@ namespace Infragistics.Win
 			}
 			set
 			{
-				// The notification fires before the field is assigned, so listeners reading
-				// DisplayText still see the old value.
+				// The field is assigned before the notification fires, so listeners reading
+				// DisplayText see the new value.
 				if (this.displayText != value )
+				{
+					this.displayText = value;
 					this.NotifyPropChange( ValueListPropIds.DisplayText );
-
-                this.displayText = value; 
+				}
 			}
 		}
 		#endregion DisplayText
