@@ -186,7 +186,7 @@ namespace Infragistics.Win.Xml.Schema
 			if (this.HasAttribute("ref", navToMove) == false)
 				return false;
 
-			string qname				= navToMove.GetAttribute("ref", string.Empty);
+			string qname				= this.RemoveNamespacePrefix(navToMove.GetAttribute("ref", string.Empty));
 			string seachQuery			= null;
 
 			switch (targetType)
@@ -424,9 +424,12 @@ namespace Infragistics.Win.Xml.Schema
 		/// <returns>True if the data type is primitive.</returns>
 		internal bool IsDataTypePrimitive(string typeName)
 		{
-			// A type name is treated as primitive simply because no node in the document carries
-			// that name; for example "xs:string" has no match, while a name declared in the schema
-			// does. Any node with a matching name counts, not just type definitions.
+			// A type name with the XML Schema namespace prefix is primitive; any other is treated
+			// as primitive simply because no node in the document carries its local name. Any node
+			// with a matching name counts, not just type definitions.
+			if (this.HasText(typeName) && typeName.StartsWith(this.XsdNamespacePrefix + ":"))
+				return true;
+
 			string xpath = this.CreateXPathToDataTypeDefinition(typeName);
 
 			int matchCount = this.SelectNodeSet(xpath).Count;
@@ -533,17 +536,19 @@ namespace Infragistics.Win.Xml.Schema
 		{
 			get 
 			{
-				// The prefix is looked up once and cached; after that an empty result is cached as
-				// well, so the lookup is not repeated.
+				// The prefix is looked up once and cached; a missing or empty result is replaced by
+				// a fallback prefix, so the lookup is not repeated.
 				if (this.xsdNamespacePrefix == null)
 				{
 					XPathNavigator documentNav = this.xpathDoc.CreateNavigator();
 
-					// This walks down first children until it reaches a node named schema; if none
-					// is found, the namespace scan below starts from the deepest first child
+					// This walks down first element children until it reaches a node named schema;
+					// if none is found, the namespace scan below starts from the deepest one
 					// instead.
 					while (documentNav.MoveToFirstChild())
 					{
+						while (documentNav.NodeType != XPathNodeType.Element && documentNav.MoveToNext()) {}
+
 						if (documentNav.LocalName == "schema")
 						{
 							break;
@@ -566,10 +571,10 @@ namespace Infragistics.Win.Xml.Schema
 					}
 				}
 
-				// An empty prefix makes the global-path queries start with "//:schema", which is
-				// not a valid XPath step.
-				if (this.xsdNamespacePrefix == null)
-					this.xsdNamespacePrefix = string.Empty;
+				// An empty prefix would make the global-path queries start with "//:schema", which
+				// is not a valid XPath step, so a prefix bound by SelectNodeSet is used instead.
+				if (this.HasText(this.xsdNamespacePrefix) == false)
+					this.xsdNamespacePrefix = "xs";
 
 				return this.xsdNamespacePrefix;
 			}
@@ -589,10 +594,9 @@ namespace Infragistics.Win.Xml.Schema
 		/// </summary>
 		private string CreateXPathToDataTypeDefinition(string typeName)
 		{
-			// The type name is inserted as given, so a prefixed name such as "xs:date" matches
-			// only a node whose name attribute is literally that text, and a name containing a
-			// double quote breaks the query.
-			return string.Format("//*[@name=\"{0}\"]", typeName);
+			// Any namespace prefix is removed from the type name before it is inserted, and a
+			// name containing a double quote breaks the query.
+			return string.Format("//*[@name=\"{0}\"]", this.RemoveNamespacePrefix(typeName));
 		}
 
 		/// <summary>
