@@ -172,12 +172,12 @@ namespace Infragistics.Win.Xml.Schema
         private string CreateXPathToGloballyDefinedType( string typeName, bool isSimpleType )
         {
             // Example: typeName "Price" with isSimpleType true and prefix "xs" gives
-            // //xs:schema/xs:simpleType[@name="Price"]. A prefixed type name is inserted as it
-            // stands.
+            // //xs:schema/xs:simpleType[@name="Price"]. A prefixed type name is inserted without
+            // its prefix.
             return string.Format( "//{0}:schema/{0}:{1}[@name=\"{2}\"]",
                                     XsdNamespacePrefix,
                                     isSimpleType ? "simpleType" : "complexType",
-                                    typeName );
+                                    this.RemoveNamespacePrefix( typeName ) );
         }
 
         private void ExtractAttributeConstraintAttributes( XPathNavigator nav )
@@ -686,18 +686,21 @@ namespace Infragistics.Win.Xml.Schema
                                                                                  false );
 
             // Both iterators step together on each pass, and the second advances only when the
-            // first has run out, because of short-circuit evaluation. A mismatch where element and
-            // attribute counts differ reads Current of an iterator that did not move.
-            while ( elementIterator.MoveNext() == true || attributeIterator.MoveNext() == true )
+            // first has run out, because of short-circuit evaluation. Only the iterator that moved
+            // on this pass is read.
+            bool elementMoved;
+            while ( ( elementMoved = elementIterator.MoveNext() ) == true || attributeIterator.MoveNext() == true )
             {
-                if ( elementIterator.Current.GetAttribute( "name", "" ) == this.ValueName
-                    || elementIterator.Current.GetAttribute( "ref", "" ) == this.ValueName )
+                if ( elementMoved == true
+                    && ( elementIterator.Current.GetAttribute( "name", "" ) == this.ValueName
+                    || elementIterator.Current.GetAttribute( "ref", "" ) == this.ValueName ) )
                 {
                     navToMove = elementIterator.Current.Clone();
                     return true;
                 }
-                else if ( attributeIterator.Current.GetAttribute( "name", "" ) == this.ValueName
-                            || attributeIterator.Current.GetAttribute( "ref", "" ) == this.ValueName )
+                else if ( elementMoved == false
+                            && ( attributeIterator.Current.GetAttribute( "name", "" ) == this.ValueName
+                            || attributeIterator.Current.GetAttribute( "ref", "" ) == this.ValueName ) )
                 {
                     navToMove = attributeIterator.Current.Clone();
                     return true;
