@@ -742,7 +742,7 @@ namespace Infragistics.WebUI.WebControls.Buttons
 			str.Append( " value=\"" ).Append( owner.ToHtmlString( owner.Text ) ).Append( "\"" );
 			string	accesskey = owner.AccessKey;
 			if ( accesskey.Length > 0 )
-				str.Append( " accesskey=\"" ).Append( accesskey ).Append( "\"" );
+				str.Append( " accesskey=\"" ).Append( System.Web.HttpUtility.HtmlEncode( accesskey ) ).Append( "\"" );
 			int		tabindex	= owner.TabIndex; 
 			// A non-focusable button gets tabindex -1. A tabindex of 0 is omitted, leaving the
 			// browser's default order.
