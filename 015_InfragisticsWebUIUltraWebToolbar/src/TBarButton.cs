@@ -1146,11 +1146,11 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		void System.Web.UI.IStateManager.TrackViewState() 
 		{
 			TrackViewState();
-			if (HasDefaultStyle) 
+			if (this.style != null) 
 				((IStateManager)DefaultStyle).TrackViewState();
-			if (HasSelectedStyle)
+			if (this.selectedStyle != null)
 				((IStateManager)SelectedStyle).TrackViewState();
-			if (HasHoverStyle)
+			if (this.hoverStyle != null)
 				((IStateManager)HoverStyle).TrackViewState();
             if (this._images != null)
                 ((IStateManager)this.Images).TrackViewState();
