@@ -57,7 +57,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 			{
 				// A null tag is shown as an empty string, never as null.
 				if(value != null)
-					return value;
+					return value.ToString();
 				else
 					return "";
 			}
