@@ -1055,8 +1055,10 @@ namespace Infragistics.Win.UltraWinTree
 			// If the cell is null, pass it into the GetEditor method. This will ensure the UltraTreeNodeCells
 			// correctly resolves its GetEditor for that column.
 			//
-			UltraTreeNodeCell cell = ( node.HasCells && node.Cells.HasCell( column ) )
-				? node.Cells[column]
+			UltraTreeNodeColumn dataColumn = node.GetDataColumnFromDisplayColumn( column );
+
+			UltraTreeNodeCell cell = ( node.HasCells && node.Cells.HasCell( dataColumn ) )
+				? node.Cells[dataColumn]
 				: null;
 
 			EmbeddableEditorBase editor = column.SettingsResolved.GetEditor( cell );
@@ -1065,8 +1067,6 @@ namespace Infragistics.Win.UltraWinTree
 
 			if ( cell != null )
 				owner = cell;
-
-			UltraTreeNodeColumn dataColumn = node.GetDataColumnFromDisplayColumn( column );
 
 			// Editor content width plus cell borders; the expansion indicator column also reserves
 			// indent for the node's level and one more.
