@@ -61,7 +61,7 @@ Public Class MyWebBrowser
     Private Const WM_KEYDOWN = &H100
 
     Public Sub GetContainer(ByRef ppContainer As Object) Implements IOleClientSite.GetContainer
-        ppContainer = CType(Me, Object)
+        ppContainer = Me
     End Sub
 
     Public Sub GetMoniker(ByVal dwAssign As Integer, ByVal dwWhichMoniker As Integer, ByRef ppmk As Object) Implements IOleClientSite.GetMoniker

@@ -707,7 +707,7 @@ Partial Public Class ShipperSubject
         Get
             ' Conflicts and Shipments return Nothing until the local data has been loaded.
             If _shipperDataset Is Nothing Then Return Nothing
-            Return CType(_shipperDataset.ShipmentConflicts, ShipperDataset.ShipmentConflictsDataTable)
+            Return _shipperDataset.ShipmentConflicts
 
         End Get
     End Property
@@ -817,7 +817,7 @@ Partial Public Class ShipperSubject
     Public ReadOnly Property Shipments() As ShipperDataset.ShipmentsDataTable
         Get
             If _shipperDataset Is Nothing Then Return Nothing
-            Return CType(_shipperDataset.Shipments, ShipperDataset.ShipmentsDataTable)
+            Return _shipperDataset.Shipments
         End Get
     End Property
 
@@ -1065,7 +1065,7 @@ Partial Public Class ShipperSubject
     Public Function GetConflictCount() As Integer
         Try
             Dim filterstring As String = String.Format("ConflictType<>{0}", CInt(ConflictType.ConflictNoError))
-            Return CType(Conflicts, DataTable).Select(filterstring).Length
+            Return Conflicts.Select(filterstring).Length
         Catch ex As Exception
             Throw
         End Try
@@ -1074,7 +1074,7 @@ Partial Public Class ShipperSubject
     Public Function GetShipmentCount(ByVal filterString As String) As Integer
         Try
             ' filterString is a DataTable expression. Invalid syntax throws.
-            Return CType(Shipments, DataTable).Select(filterString).Length
+            Return Shipments.Select(filterString).Length
         Catch ex As Exception
             Throw
         End Try
@@ -3027,18 +3027,18 @@ Partial Public Class ShipperSubject
                         ' Its conflict state is reset, its conflict rows are dropped, and the
                         ' HasConflicts and Conflict columns are removed before the merge.
                         With ds.Tables("Shipments")
-                            .Columns.Add("ConflictText", CType(data.Shipments.Columns(CStr("ConflictText")).DataType, Global.System.Type))
-                            .Columns.Add("ConflictType", CType(data.Shipments.Columns(CStr("ConflictType")).DataType, Global.System.Type))
+                            .Columns.Add("ConflictText", data.Shipments.Columns("ConflictText").DataType)
+                            .Columns.Add("ConflictType", data.Shipments.Columns("ConflictType").DataType)
                         End With
 
                         With ds.Tables("ShipmentConflicts")
-                            .Columns.Add("ConflictText", CType(data.ShipmentConflicts.Columns(CStr("ConflictText")).DataType, Global.System.Type))
-                            .Columns.Add("ConflictType", CType(data.ShipmentConflicts.Columns(CStr("ConflictType")).DataType, Global.System.Type))
+                            .Columns.Add("ConflictText", data.ShipmentConflicts.Columns("ConflictText").DataType)
+                            .Columns.Add("ConflictType", data.ShipmentConflicts.Columns("ConflictType").DataType)
                         End With
 
                         With ds.Tables("ShipmentUpdates")
-                            .Columns.Add("ConflictText", CType(data.ShipmentUpdates.Columns(CStr("ConflictText")).DataType, Global.System.Type))
-                            .Columns.Add("ConflictType", CType(data.ShipmentUpdates.Columns(CStr("ConflictType")).DataType, Global.System.Type))
+                            .Columns.Add("ConflictText", data.ShipmentUpdates.Columns("ConflictText").DataType)
+                            .Columns.Add("ConflictType", data.ShipmentUpdates.Columns("ConflictType").DataType)
                         End With
 
                         ' set the conflict status for all the rows to false, and the conflict text
@@ -3131,11 +3131,11 @@ Partial Public Class ShipperSubject
                         data.Merge(ds, False, MissingSchemaAction.Ignore)
                     Case Is = data.Namespace
                         ' if namespace matches the current namespace of the data set no action is needed
-                        data.Merge(CType(ds, DataSet), False, MissingSchemaAction.Ignore)
+                        data.Merge(ds, False, MissingSchemaAction.Ignore)
                     Case Else ' unknown namespace
                         ' Data in an unknown namespace is merged as it is, and columns that do not
                         ' match are dropped.
-                        data.Merge(CType(ds, DataSet), False, MissingSchemaAction.Ignore)
+                        data.Merge(ds, False, MissingSchemaAction.Ignore)
                 End Select
             End If
 

@@ -146,7 +146,7 @@ Public Class Toast
                 ' straight to Showing, and a Disappearing one fades from 1. Restarting the
                 ' timer begins the current interval again.
                 Me.Opacity = 1
-                Dim caption As String = String.Format("{0} - {1}", Application.ProductName, CStr(Title.Text))
+                Dim caption As String = String.Format("{0} - {1}", Application.ProductName, Title.Text)
                 MessageBox.Show(Message.Text, caption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 m_timer.Start()
             Catch ex As NullReferenceException
