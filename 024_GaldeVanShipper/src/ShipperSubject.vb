@@ -2090,7 +2090,7 @@ Partial Public Class ShipperSubject
             Me.m_parent.BeginInvoke(New RemoveCarrierShipmentsDelegate(AddressOf Me.RemoveShipments), New Object() {carrier})
             Return
         End If
-        Dim filter As String = String.Format("StageID = 2 AND ShipmentProcessor = '{0}'", carrier.Guid)
+        Dim filter As String = String.Format("StageID = {0} AND ShipmentProcessor = '{1}'", CInt(ShipmentStages.ShipmentReady), carrier.Guid)
         Dim shipment As ShipperDataset.ShipmentsRow
         For Each shipment In Me.Shipments.Select(filter)
             RemoveShipmentFromInbox(shipment)
