@@ -53,8 +53,7 @@ Public Class Splash
             ' Size is taken from the original image before it is replaced by the stamped copy.
             Me.Width = Me.BackgroundImage.Width
             Me.Height = Me.BackgroundImage.Height
-            Dim bmp As Bitmap = Me.AddVersionToBitmap(Me.BackgroundImage)
-            Me.BackgroundImage = bmp
+            Me.BackgroundImage = Me.AddVersionToBitmap(Me.BackgroundImage)
             Me.FadeTimer.Start()
         Catch ex As Exception
             MyExceptionManager.Publish(ex, Me)
@@ -152,8 +151,7 @@ Public Class Splash
                     Next
                 Next
 
-                Dim region As New Region(graphicsPath)
-                Return region
+                Return New Region(graphicsPath)
 
             Catch ex As Exception
                 MyExceptionManager.Publish(ex, Me)
