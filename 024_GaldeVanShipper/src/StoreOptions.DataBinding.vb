@@ -16,7 +16,7 @@ Partial Public Class StoreOptions
 
     Private Sub BindData()
         Try
-            Dim service As String
+            Dim dropShipper As String
             Dim n As Integer
 
             ' populate the service and carrier lists
@@ -55,10 +55,10 @@ Partial Public Class StoreOptions
             Me.IncludeDropShipments.DataBindings.Add("Checked", _store, "IncludeDropShipments")
             ' Saved drop shippers are added even if the list has not been loaded from the service
             ' yet, so their check marks survive until BindDropShippers reconciles them.
-            For Each service In _store.IncludeDropShippers
-                n = Me.IncludeDropShippers.FindStringExact(service)
+            For Each dropShipper In _store.IncludeDropShippers
+                n = Me.IncludeDropShippers.FindStringExact(dropShipper)
                 If n = ListBox.NoMatches Then
-                    n = Me.IncludeDropShippers.Items.Add(service)
+                    n = Me.IncludeDropShippers.Items.Add(dropShipper)
                 End If
                 ' Items.Add returns the new index, so n is valid here unless the lookup failed and
                 ' the add did not happen.
@@ -118,14 +118,14 @@ Partial Public Class StoreOptions
                     ' The loop walks backwards so RemoveAt does not shift items that have not been
                     ' visited yet. Items still offered by the service keep their check state.
                     For n = Me.IncludeDropShippers.Items.Count - 1 To 0 Step -1
-                        Dim service As String = Me.IncludeDropShippers.Items(n).ToString()
-                        If Array.IndexOf(shippers, service) = -1 Then
+                        Dim dropShipper As String = Me.IncludeDropShippers.Items(n).ToString()
+                        If Array.IndexOf(shippers, dropShipper) = -1 Then
                             Me.IncludeDropShippers.Items.RemoveAt(n)
                         End If
                     Next
-                    For Each service As String In shippers
-                        If Me.IncludeDropShippers.FindStringExact(service) = ListBox.NoMatches Then
-                            Me.IncludeDropShippers.Items.Add(service)
+                    For Each dropShipper As String In shippers
+                        If Me.IncludeDropShippers.FindStringExact(dropShipper) = ListBox.NoMatches Then
+                            Me.IncludeDropShippers.Items.Add(dropShipper)
                         End If
                     Next
                     ' This clears only the highlighted selection. Check marks are left as they
@@ -247,9 +247,9 @@ Partial Public Class StoreOptions
     Private Sub DeDataBind()
         Try
             _store.IncludeDropShippers.Clear()
-            Dim service As String
-            For Each service In Me.IncludeDropShippers.CheckedItems
-                _store.IncludeDropShippers.Add(service)
+            Dim dropShipper As String
+            For Each dropShipper In Me.IncludeDropShippers.CheckedItems
+                _store.IncludeDropShippers.Add(dropShipper)
             Next
         Catch ex As Exception
             MyExceptionManager.Publish(ex, Me)
@@ -380,10 +380,10 @@ Partial Public Class StoreOptions
     ''' </summary>
     Private Function ValidateForm() As Boolean
         Dim store As String = Me.StoreName.Text.Trim()
-        Dim name As String = Me.ServicePath.Text.Trim()
-        Dim address As String = Me.ServiceSerialNumber.Text.Trim()
+        Dim serviceUrl As String = Me.ServicePath.Text.Trim()
+        Dim serialNumber As String = Me.ServiceSerialNumber.Text.Trim()
 
-        If store <> String.Empty AndAlso name <> String.Empty AndAlso address <> String.Empty Then
+        If store <> String.Empty AndAlso serviceUrl <> String.Empty AndAlso serialNumber <> String.Empty Then
             Dim message As String = String.Empty
 
             ' CType of a Nothing option-set value gives False, so an unset option skips the

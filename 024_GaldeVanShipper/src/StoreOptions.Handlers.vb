@@ -197,16 +197,16 @@ Partial Public Class StoreOptions
     ''' DefaultService holds a service code, while the mappings grid stores service names.
     ''' </summary>
     Private Sub DefaultService_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultService.ValueChanged
-        Dim serviceGuid As String = CStr(Me.DefaultService.Value)
+        Dim serviceCode As String = CStr(Me.DefaultService.Value)
         Dim carrierGuid As String = CStr(Me.DefaultCarrier.Value)
 
-        If serviceGuid <> String.Empty Then
+        If serviceCode <> String.Empty Then
             Dim carrier As ICarrierInterface = Wrapper.Carrier(carrierGuid)
             Dim found As Boolean = False
 
             If carrier IsNot Nothing Then
                 For Each service As CarrierService In carrier.Services
-                    If serviceGuid = service.Code Then
+                    If serviceCode = service.Code Then
                         Me.ValidateForm()
                         found = True
                         Exit For
