@@ -123,16 +123,16 @@ Public Class EditShipFromAddresses
             '
             ' Add the main store address
             '
-            Dim seller As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
+            Dim item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
             ' This key is matched literally in GetShipFromAddress. Keep the two strings the same.
-            seller = Shippers.Groups(0).Items.Add("_store_", _storename)
-            seller.Settings.AppearancesSmall.Appearance = Shippers.Appearances("Store")
-            seller.ToolTipText = "Click to edit your store's main address"
+            item = Shippers.Groups(0).Items.Add("_store_", _storename)
+            item.Settings.AppearancesSmall.Appearance = Shippers.Appearances("Store")
+            item.ToolTipText = "Click to edit your store's main address"
             '
             ' And another separator
             '
-            seller = Shippers.Groups(0).Items.Add("_sep1_", "sep1")
-            seller.Settings.Style = Infragistics.Win.UltraWinExplorerBar.ItemStyle.Separator
+            item = Shippers.Groups(0).Items.Add("_sep1_", "sep1")
+            item.Settings.Style = Infragistics.Win.UltraWinExplorerBar.ItemStyle.Separator
             '
             ' Add the vendor list 
             '
@@ -140,8 +140,8 @@ Public Class EditShipFromAddresses
                 For Each vendor As String In vendors
                     ' The vendor name is both the key and the text. The key is what gets sent to
                     ' the service when the item is clicked.
-                    seller = Shippers.Groups(0).Items.Add(vendor, vendor)
-                    seller.ToolTipText = String.Format("Click to edit {0}'s address", vendor)
+                    item = Shippers.Groups(0).Items.Add(vendor, vendor)
+                    item.ToolTipText = String.Format("Click to edit {0}'s address", vendor)
                 Next
             End If
             '

@@ -1651,10 +1651,10 @@ Partial Public Class ShipperSubject
             ' if there is no data present there is no action to take
             If inboxShipments Is Nothing Then Exit Sub
             Dim local As ShipperDataset.ShipmentsRow
-            Dim shipformeditor As ShipperDataset.ShipmentsRow
+            Dim inboxShipment As ShipperDataset.ShipmentsRow
             For Each local In _shipperDataset.Shipments.Select(String.Format("StoreName='{0}' AND StageID={1}", storename, CInt(ShipmentStages.ShipmentReady)))
-                shipformeditor = inboxShipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder(local.StoreShipmentID, local.StoreName, local.ShipmentIsBackorder)
-                If shipformeditor Is Nothing Then
+                inboxShipment = inboxShipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder(local.StoreShipmentID, local.StoreName, local.ShipmentIsBackorder)
+                If inboxShipment Is Nothing Then
                     changed += 1
                     ' A Ready shipment that the carrier no longer holds has its pending edits
                     ' rejected. If it is still Ready after that, it returns to Pending as accepted
@@ -1670,24 +1670,24 @@ Partial Public Class ShipperSubject
             ' merge all other inbox shipments into the dataset
             Dim filter As String = String.Format("StoreName='{0}'", storename)
 
-            For Each shipformeditor In inboxShipments.Select(filter)
-                local = _shipperDataset.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder(shipformeditor.StoreShipmentID, shipformeditor.StoreName, shipformeditor.ShipmentIsBackorder)
+            For Each inboxShipment In inboxShipments.Select(filter)
+                local = _shipperDataset.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder(inboxShipment.StoreShipmentID, inboxShipment.StoreName, inboxShipment.ShipmentIsBackorder)
                 If local Is Nothing Then
                     ' A carrier inbox entry with no local shipment is withdrawn from the carrier.
-                    RemoveShipmentFromInbox(shipformeditor)
+                    RemoveShipmentFromInbox(inboxShipment)
                 Else
                     local.BeginEdit()
                     Dim col As DataColumn
                     For Each col In _shipperDataset.Shipments.Columns
-                        If shipformeditor.Table.Columns.Contains(col.ColumnName) _
-                        AndAlso Not shipformeditor.IsNull(col.ColumnName) Then
+                        If inboxShipment.Table.Columns.Contains(col.ColumnName) _
+                        AndAlso Not inboxShipment.IsNull(col.ColumnName) Then
                             ' The values are compared as text. A DBNull local value prints as an
                             ' empty string, so it counts as equal to an empty carrier value and is
                             ' not overwritten. Null carrier values never overwrite local data
                             ' because of the IsNull check above.
                             If local.Item(col.ColumnName).ToString <> _
-                            shipformeditor.Item(col.ColumnName).ToString Then
-                                local.Item(col.ColumnName) = shipformeditor.Item(col.ColumnName)
+                            inboxShipment.Item(col.ColumnName).ToString Then
+                                local.Item(col.ColumnName) = inboxShipment.Item(col.ColumnName)
                                 changed += 1
                             End If
                         End If
@@ -1698,7 +1698,7 @@ Partial Public Class ShipperSubject
                         local.CancelEdit()
                     End If
                 End If
-            Next shipformeditor
+            Next inboxShipment
 
         Catch ex As Exception
             Throw

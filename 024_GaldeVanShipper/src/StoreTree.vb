@@ -195,14 +195,14 @@ Public Class StoreTree
         ' Without a current view the counts and bold state are left as they are.
         If Not _subject.CurrentView Is Nothing Then
             Dim i As Integer
-            Dim authNode As StoreTreeNode
+            Dim folderNode As StoreTreeNode
             For Each node As StoreTreeNode In Tree.Nodes(0).Nodes
                 i = 0
-                For Each authNode In node.Nodes
-                    authNode.UnreadCount = _subject.GetShipmentCount(authNode.Filter)
+                For Each folderNode In node.Nodes
+                    folderNode.UnreadCount = _subject.GetShipmentCount(folderNode.Filter)
                     ' Sums the folder counts, e.g. Inbox 2, a carrier 0 and Outbox 1 give 3, so
                     ' the store shows bold and expanded.
-                    i = i + authNode.UnreadCount
+                    i = i + folderNode.UnreadCount
                 Next
                 If i > 0 Then
                     node.Override.NodeAppearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
