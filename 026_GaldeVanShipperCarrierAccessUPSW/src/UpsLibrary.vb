@@ -246,63 +246,63 @@ Public Class UPSLibrary
 			)
 		End Try
 		
-		Dim e As String
-		Dim p As String
-		Dim x As String
-		Dim r As System.IO.StreamReader = Nothing
-		Dim s As System.IO.Stream
-		Dim m As System.IO.StreamReader = Nothing
-		Dim f As System.IO.FileStream
+		Dim mappingFileName As String
+		Dim existingText As String
+		Dim newText As String
+		Dim fileReader As System.IO.StreamReader = Nothing
+		Dim resourceStream As System.IO.Stream
+		Dim resourceReader As System.IO.StreamReader = Nothing
+		Dim fileStream As System.IO.FileStream
 		Try
-			For Each e In MappingFiles
+			For Each mappingFileName In MappingFiles
 
-				mappingFile = System.IO.Path.Combine(mdir, e)
-				p = String.Empty
-				' A missing file leaves p empty, so a non-empty resource will differ and be
+				mappingFile = System.IO.Path.Combine(mdir, mappingFileName)
+				existingText = String.Empty
+				' A missing file leaves existingText empty, so a non-empty resource will differ and be
 				' written.
 				If File.Exists(mappingFile) Then
-					f = File.OpenRead(mappingFile)
+					fileStream = File.OpenRead(mappingFile)
 					Try
-						If f IsNot Nothing Then
-							r = New System.IO.StreamReader(f)
-							p = r.ReadToEnd
+						If fileStream IsNot Nothing Then
+							fileReader = New System.IO.StreamReader(fileStream)
+							existingText = fileReader.ReadToEnd
 						End If
 					Finally
-						If r IsNot Nothing Then
-							r.Close()
-							r = Nothing
+						If fileReader IsNot Nothing Then
+							fileReader.Close()
+							fileReader = Nothing
 						End If
-						If f IsNot Nothing Then
-							f.Close()
-							f = Nothing
+						If fileStream IsNot Nothing Then
+							fileStream.Close()
+							fileStream = Nothing
 						End If
 					End Try
 				End If
 			
-				x = String.Empty
-				s = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream( _
-					"GaldeVan.Shipper.CarrierAccess.UPSWorldShip." & e _
+				newText = String.Empty
+				resourceStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream( _
+					"GaldeVan.Shipper.CarrierAccess.UPSWorldShip." & mappingFileName _
 				)
 				Try
-					If s IsNot Nothing Then
-						m = New System.IO.StreamReader(s)
+					If resourceStream IsNot Nothing Then
+						resourceReader = New System.IO.StreamReader(resourceStream)
 					End If
-					x = m.ReadToEnd
+					newText = resourceReader.ReadToEnd
 				
-					If x <> p Then
-						CustomInstallerLibrary.CreateFile(s, mappingFile, Nothing)
+					If newText <> existingText Then
+						CustomInstallerLibrary.CreateFile(resourceStream, mappingFile, Nothing)
 						If Not File.Exists(mappingFile) _
 							Then Throw New IO.IOException("Could not create mapping file.")
 					End If
 				
 				Finally
-					If m IsNot Nothing Then
-						m.Close()
-						m = Nothing
+					If resourceReader IsNot Nothing Then
+						resourceReader.Close()
+						resourceReader = Nothing
 					End If
-					If s IsNot Nothing Then
-						s.Close()
-						s = Nothing
+					If resourceStream IsNot Nothing Then
+						resourceStream.Close()
+						resourceStream = Nothing
 					End If
 				End Try
 			Next
@@ -360,9 +360,9 @@ Public Class UPSLibrary
 		
 		End If
 		
-		Dim f As FileVersionInfo
+		Dim versionInfo As FileVersionInfo
 		Try
-			f = FileVersionInfo.GetVersionInfo(path)
+			versionInfo = FileVersionInfo.GetVersionInfo(path)
 		Catch ex As Exception
 			Throw New CarrierException(guid, String.Format( _
 				"UPS WorldShip® must be installed before you can enable the interface. [Can not read file version information from {0}.]", _
@@ -370,13 +370,13 @@ Public Class UPSLibrary
 			))
 		End Try
 
-		If f.ProductMajorPart < 7 Then
+		If versionInfo.ProductMajorPart < 7 Then
 			Throw New CarrierException(guid, String.Format( _
 				"UPS WorldShip® version 7 or higher must be installed before you can enable the interface. Please install UPS WorldShip® version 7 or higher. [Found version {0}.]", _
-				f.ProductVersion.Replace(","c, "."c) _
+				versionInfo.ProductVersion.Replace(","c, "."c) _
 			))
 		End If
-		Return f.ProductVersion.Replace(","c, "."c)
+		Return versionInfo.ProductVersion.Replace(","c, "."c)
 
 	End Function
 			
@@ -441,16 +441,16 @@ Public Class UPSLibrary
 		Dim mappingFile As String = String.Empty
 		
 		Try
-			Dim o As String
-			Dim p As String
-			For Each o In MappingFiles
-				mappingFile = System.IO.Path.Combine(mdir, o)
+			Dim mappingFileName As String
+			Dim oldMappingFileName As String
+			For Each mappingFileName In MappingFiles
+				mappingFile = System.IO.Path.Combine(mdir, mappingFileName)
 				If File.Exists(mappingFile) Then
 					System.IO.File.Delete(mappingFile)
 				End If
 			Next
-			For Each p In OldMappingFiles
-				mappingFile = System.IO.Path.Combine(mdir, p)
+			For Each oldMappingFileName In OldMappingFiles
+				mappingFile = System.IO.Path.Combine(mdir, oldMappingFileName)
 				If File.Exists(mappingFile) Then
 					System.IO.File.Delete(mappingFile)
 				End If
