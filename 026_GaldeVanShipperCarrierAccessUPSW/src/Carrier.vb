@@ -35,13 +35,13 @@ Public Class Carrier
 		xcarrierref.Choices.Add("Order Number", "OrderNumber")
 		xcarrierref.Choices.Add("Shipment ID", "ShipmentID")
 		xcarrierref.DefaultValue = "OrderNumber"
-		Dim r As New System.IO.StreamReader( _
+		Dim reader As New System.IO.StreamReader( _
 			System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream( _
 				"GaldeVan.Shipper.CarrierAccess.UPSWorldShip.CarrierReference.rtf" _
 			) _
 		)
-		xcarrierref.Description = r.ReadToEnd()
-		r.Close()
+		xcarrierref.Description = reader.ReadToEnd()
+		reader.Close()
 		xcarrierref.FriendlyName = "Import Key"
 		_extraFields.Add(xcarrierref)
 		
@@ -54,34 +54,34 @@ Public Class Carrier
 		xbillingoption.Choices.Add("Delivery Duty Paid", "Delivery Duty Paid")
 		xbillingoption.Choices.Add("Shipping Duty and Tax", "Shipping Duty and Tax")
 		xbillingoption.DefaultValue = "Prepaid"
-		r = New System.IO.StreamReader( _
+		reader = New System.IO.StreamReader( _
 			System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream( _
 				"GaldeVan.Shipper.CarrierAccess.UPSWorldShip.BillingOption.rtf" _
 			) _
 		)
-		xbillingoption.Description = r.ReadToEnd()
-		r.Close()
+		xbillingoption.Description = reader.ReadToEnd()
+		reader.Close()
 		xbillingoption.FriendlyName = "Billing Option"
 		_extraFields.Add(xbillingoption)
 		
-		Dim xcontenttype As New ExtraField("PackageType")
-		xcontenttype.Choices.Add("Package", "Package")
-		xcontenttype.Choices.Add("UPS Express Box", "UPS Express Box")
-		xcontenttype.Choices.Add("UPS Letter", "UPS Letter")
-		xcontenttype.Choices.Add("UPS PAK", "UPS PAK")
-		xcontenttype.Choices.Add("UPS Tube", "UPS Tube")
-		xcontenttype.Choices.Add("UPS 10 KB Box", "UPS 10 KB Box")
-		xcontenttype.Choices.Add("UPS 25 KG Box", "UPS 25 KG Box")
-		xcontenttype.DefaultValue = "Package"
-		r = New System.IO.StreamReader( _
+		Dim xpackagetype As New ExtraField("PackageType")
+		xpackagetype.Choices.Add("Package", "Package")
+		xpackagetype.Choices.Add("UPS Express Box", "UPS Express Box")
+		xpackagetype.Choices.Add("UPS Letter", "UPS Letter")
+		xpackagetype.Choices.Add("UPS PAK", "UPS PAK")
+		xpackagetype.Choices.Add("UPS Tube", "UPS Tube")
+		xpackagetype.Choices.Add("UPS 10 KB Box", "UPS 10 KB Box")
+		xpackagetype.Choices.Add("UPS 25 KG Box", "UPS 25 KG Box")
+		xpackagetype.DefaultValue = "Package"
+		reader = New System.IO.StreamReader( _
 			System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream( _
 				"GaldeVan.Shipper.CarrierAccess.UPSWorldShip.PackageType.rtf" _
 			) _
 		)
-		xcontenttype.Description = r.ReadToEnd()
-		r.Close()
-		xcontenttype.FriendlyName = "Package Type"
-		_extraFields.Add(xcontenttype)
+		xpackagetype.Description = reader.ReadToEnd()
+		reader.Close()
+		xpackagetype.FriendlyName = "Package Type"
+		_extraFields.Add(xpackagetype)
 		
 		_services = New CarrierServiceCollection
 		With _services
@@ -296,14 +296,14 @@ Public Class Carrier
 	
 		If _isActive = True Then
 			
-			Dim t As ShipperDataset.ShipmentsDataTable
+			Dim shipments As ShipperDataset.ShipmentsDataTable
 			Try
-				t = WorldShipDatalayer.Instance.GetInboxShipments(storename)
-				Dim r As ShipperDataset.ShipmentsRow
-				For Each r In t
-					r.ShipmentProcessor = Me.Guid
+				shipments = WorldShipDatalayer.Instance.GetInboxShipments(storename)
+				Dim row As ShipperDataset.ShipmentsRow
+				For Each row In shipments
+					row.ShipmentProcessor = Me.Guid
 				Next
-				Return t
+				Return shipments
 			Catch ex As DataException
 				Throw New CarrierException(Me.Guid, String.Format( _
 					"Can not read shipments from the carrier import table for {0}. The problem being reported is '{1}'.", _
@@ -378,9 +378,9 @@ Public Class Carrier
 			Throw
 		End Try
 		
-		Dim dsn1 As String
+		Dim dsn As String
 		' The DSN name comes from the "DSN.WorldShip" app setting.
-		dsn1 = System.Configuration.ConfigurationSettings.AppSettings("DSN.WorldShip")
+		dsn = System.Configuration.ConfigurationSettings.AppSettings("DSN.WorldShip")
 	
 		Try
 			Dim ODBCAccessDriver As String = "Microsoft Access Driver (*.mdb)"
@@ -393,11 +393,11 @@ Public Class Carrier
 			End If
 			Dim dsnnames As New StringCollection
 			dsnnames.AddRange(ODBCLibrary.GetDataSourceNames())
-			If dsnnames.IndexOf(dsn1) = -1 Then
+			If dsnnames.IndexOf(dsn) = -1 Then
 				Throw New CarrierException(Me.Guid, String.Format( _
 					"The ODBC DSN for {0} is not defined, which means that Shipper is not installed correctly. Please repair or re-install Shipper as soon as possible.", _
 					Me.Name, _
-					dsn1 _
+					dsn _
 				))
 			End If
 		Catch ex As ODBCLibraryException
