@@ -234,8 +234,7 @@ Public Class Carrier
 		
 		If _isActive Then
 			
-			Dim w As WorldShipDatalayer = WorldShipDatalayer.Instance
-			w.BeginUpdate()
+			WorldShipDatalayer.Instance.BeginUpdate()
 		
 		Else
 			
@@ -277,8 +276,7 @@ Public Class Carrier
 
 		If _isActive Then
 			
-			Dim w As WorldShipDatalayer = WorldShipDatalayer.Instance
-			w.EndUpdate()
+			WorldShipDatalayer.Instance.EndUpdate()
 
 		Else
 			
