@@ -186,8 +186,8 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
             ' Columns are copied to an array first because removing from Columns while enumerating
             ' it would throw. Any column absent from the ShipperDataset Shipments schema is
             ' dropped, such as the UPSBillingOption and UPSPackageType aliases.
-            Dim columns As DataColumn() = New DataColumn(DirectCast(inboxTable, DataTable).Columns.Count - 1) {}
-            DirectCast(inboxTable, DataTable).Columns.CopyTo(columns, 0)
+            Dim columns As DataColumn() = New DataColumn(inboxTable.Columns.Count - 1) {}
+            inboxTable.Columns.CopyTo(columns, 0)
             For Each column As DataColumn In columns
                 If Not temp.Shipments.Columns.Contains(column.ColumnName) Then
                     inboxTable.Columns.Remove(column)
@@ -196,7 +196,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
         End Using
         ' Marks the expanded phone and zip values as unchanged, so they are not treated as pending
         ' edits.
-        DirectCast(inboxTable, DataTable).AcceptChanges()
+        inboxTable.AcceptChanges()
 
         Return inboxTable
     End Function
@@ -221,15 +221,15 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
 
         Dim temp As New ShipperDataset
         Using temp
-            Dim columns As DataColumn() = New DataColumn(DirectCast(inboxTable, DataTable).Columns.Count - 1) {}
-            DirectCast(inboxTable, DataTable).Columns.CopyTo(columns, 0)
+            Dim columns As DataColumn() = New DataColumn(inboxTable.Columns.Count - 1) {}
+            inboxTable.Columns.CopyTo(columns, 0)
             For Each column As DataColumn In columns
                 If Not temp.Shipments.Columns.Contains(column.ColumnName) Then
                     inboxTable.Columns.Remove(column)
                 End If
             Next
         End Using
-        DirectCast(inboxTable, DataTable).AcceptChanges()
+        inboxTable.AcceptChanges()
 
         Return inboxTable
     End Function
@@ -375,15 +375,15 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
 
         Dim temp As New ShipperDataset
         Using temp
-            Dim columns As DataColumn() = New DataColumn(DirectCast(outboxTable, DataTable).Columns.Count - 1) {}
-            DirectCast(outboxTable, DataTable).Columns.CopyTo(columns, 0)
+            Dim columns As DataColumn() = New DataColumn(outboxTable.Columns.Count - 1) {}
+            outboxTable.Columns.CopyTo(columns, 0)
             For Each column As DataColumn In columns
                 If Not temp.Shipments.Columns.Contains(column.ColumnName) Then
                     outboxTable.Columns.Remove(column)
                 End If
             Next
         End Using
-        DirectCast(outboxTable, DataTable).AcceptChanges()
+        outboxTable.AcceptChanges()
 
         Return outboxTable
     End Function
