@@ -119,30 +119,30 @@ Public Class FedExLibrary
 
 	Public Shared Sub UninstallMappingFiles(ByVal guid As String)
 
-		Dim filepath As String = Path.Combine(GetIntegrationPath(guid), "Profiles")
-		Dim filepath2 As String = String.Empty
+		Dim profilespath As String = Path.Combine(GetIntegrationPath(guid), "Profiles")
+		Dim filePath As String = String.Empty
 
 		Try
 
 			For Each s As String In MappingFiles
-				filepath2 = Path.Combine(filepath, s)
+				filePath = Path.Combine(profilespath, s)
 				' Absent files are skipped, so uninstalling twice is harmless.
-				If File.Exists(filepath2) Then
-					File.Delete(filepath2)
+				If File.Exists(filePath) Then
+					File.Delete(filePath)
 				End If
 			Next
 
 			For Each s As String In OldMappingFiles
-				filepath2 = Path.Combine(filepath, s)
-				If File.Exists(filepath2) Then
-					File.Delete(filepath2)
+				filePath = Path.Combine(profilespath, s)
+				If File.Exists(filePath) Then
+					File.Delete(filePath)
 				End If
 			Next
 
 		Catch e As Exception
 			Throw New CarrierException( _
 			 guid, _
-			 String.Format("An error occurred while removing the mapping file '{0}'. [{1}]", filepath2, e.Message), _
+			 String.Format("An error occurred while removing the mapping file '{0}'. [{1}]", filePath, e.Message), _
 			 e)
 		End Try
 
