@@ -453,18 +453,18 @@ Public Class Carrier
         ' The data source name is stored in the application settings file. This
         ' helps insure that Shipper knows where the data resides.
         '
-        Dim topDSN As String = Configuration.ConfigurationSettings.AppSettings("DSN.EasyShip")
+        Dim dsnName As String = Configuration.ConfigurationSettings.AppSettings("DSN.EasyShip")
 
         Try
             ' If you cannot find the Microsoft Access ODBC driver, then you have to
             ' assume that DHL EasyShip (or the computer) is not equipped to handle ODBC
             ' in general.
             '
-            Dim targetProductName As String = "Microsoft Access Driver (*.mdb)"
+            Dim driverName As String = "Microsoft Access Driver (*.mdb)"
             Dim dataSources As New Specialized.StringCollection
             dataSources.AddRange(ODBCLibrary.GetDrivers())
 
-            If dataSources.IndexOf(targetProductName) = -1 Then
+            If dataSources.IndexOf(driverName) = -1 Then
                 Throw New CarrierException(Guid, "The ODBC driver for MS Access is not installed. Please install this driver and try again.")
             End If
 
@@ -475,8 +475,8 @@ Public Class Carrier
 
             ' AppSettings returns Nothing when the "DSN.EasyShip" key is missing. IndexOf then
             ' returns -1, so a missing setting ends up in this same "not defined" error.
-            If dataSources.IndexOf(topDSN) = -1 Then
-                Throw New CarrierException(Guid, String.Format("The ODBC DSN for {0} is not defined, which means that Shipper is not installed correctly. Please repair or re-install Shipper as soon as possible.", Name, topDSN))
+            If dataSources.IndexOf(dsnName) = -1 Then
+                Throw New CarrierException(Guid, String.Format("The ODBC DSN for {0} is not defined, which means that Shipper is not installed correctly. Please repair or re-install Shipper as soon as possible.", Name, dsnName))
             End If
         Catch ex As ODBCLibraryException
             Throw New CarrierException(Guid, String.Format("The ODBC driver for MS Access is not installed. Please install this driver and try again. [{0}]", ex.Message), ex)
