@@ -18,7 +18,7 @@ Public Class ServiceConfigurationHandler
         _xs = New XmlSerializer(GetType(ServiceConfiguration))
     End Sub
 
-    Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As XmlNode) As Object Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Create
+    Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As XmlNode) As Object Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Create
         Dim config As ServiceConfiguration = Nothing
         config = CType(_xs.Deserialize(New StringReader(configSection.ParentNode.InnerXml)), ServiceConfiguration)
         Return config
@@ -49,7 +49,7 @@ Public Class ReadOnlyCustomSectionHandler
         _xs = New XmlSerializer(GetType(ServiceConfiguration))
     End Sub
 
-    Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As XmlNode) As Object Implements IConfigurationSectionHandler.Create
+    Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As XmlNode) As Object Implements IConfigurationSectionHandler.Create
         Dim config As ServiceConfiguration = Nothing
         config = CType(_xs.Deserialize(New StringReader(configSection.InnerXml)), ServiceConfiguration)
         Return config
