@@ -19,9 +19,7 @@ Public Class ServiceConfigurationHandler
     End Sub
 
     Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As XmlNode) As Object Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Create
-        Dim config As ServiceConfiguration = Nothing
-        config = CType(_xs.Deserialize(New StringReader(configSection.ParentNode.InnerXml)), ServiceConfiguration)
-        Return config
+        Return CType(_xs.Deserialize(New StringReader(configSection.ParentNode.InnerXml)), ServiceConfiguration)
     End Function
 
     Public Function Serialize(ByVal value As Object) As XmlNode Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Serialize
@@ -50,9 +48,7 @@ Public Class ReadOnlyCustomSectionHandler
     End Sub
 
     Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As XmlNode) As Object Implements IConfigurationSectionHandler.Create
-        Dim config As ServiceConfiguration = Nothing
-        config = CType(_xs.Deserialize(New StringReader(configSection.InnerXml)), ServiceConfiguration)
-        Return config
+        Return CType(_xs.Deserialize(New StringReader(configSection.InnerXml)), ServiceConfiguration)
     End Function
 
 End Class
