@@ -139,8 +139,8 @@ Partial Public Class UserEditor
             For Each _item As String In user.Filters
                 _item = _item.Trim
                 If _item <> String.Empty Then
-                    Dim _item2 As String = _item.Substring(0, 1)
-                    If _item2 = "+" Then
+                    Dim _sign As String = _item.Substring(0, 1)
+                    If _sign = "+" Then
                         If _item.Length = 1 Then
                             'this should never happen,...
                             IncludeDirect.Selected = True
@@ -161,7 +161,7 @@ Partial Public Class UserEditor
                                 End If
                             End If
                         End If
-                    ElseIf _item2 = "-" Then
+                    ElseIf _sign = "-" Then
                         If _item.Length = 1 Then
                             'This should never happen,...
                             IncludeDirect.Selected = False
