@@ -132,8 +132,8 @@ Public Class StoreFrontAccess
 				xmlDoc.Load(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
 				Dim xmlNode As XmlNode = xmlDoc.SelectSingleNode("//StoreFrontConfiguration/add[@key='StoreFront.DataAccess.ConnectionString']")
 				If Not (xmlNode Is Nothing) Then
-					_connectionString = CStr(xmlNode.Attributes("value").Value.Replace("[MapPath]", _
-					 Path.GetDirectoryName(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile) & Path.DirectorySeparatorChar))
+					_connectionString = xmlNode.Attributes("value").Value.Replace("[MapPath]", _
+					 Path.GetDirectoryName(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile) & Path.DirectorySeparatorChar)
 				Else
 					Throw New ApplicationException("Can not find StoreFront connection string.")
 				End If
