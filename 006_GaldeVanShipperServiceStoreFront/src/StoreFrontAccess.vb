@@ -75,16 +75,16 @@ Public Class StoreFrontAccess
 	Public Shared Function SetPassword(ByVal username As String, ByVal oldpass As String, ByVal newpass As String) As Integer
 		Dim retvalue As Integer
 		Try
-			Dim p1 As OleDbParameter = New OleDbParameter("", username)
-			Dim p3 As OleDbParameter = New OleDbParameter("", oldpass)
-			Dim p2 As OleDbParameter = New OleDbParameter("", newpass)
+			Dim usernameParam As OleDbParameter = New OleDbParameter("", username)
+			Dim oldPassParam As OleDbParameter = New OleDbParameter("", oldpass)
+			Dim newPassParam As OleDbParameter = New OleDbParameter("", newpass)
 			retvalue = OleDbHelper.ExecuteNonQuery( _
 				 ConnectionString _
 				, CommandType.Text _
 				, "update Customers set Pass = ? where EMail = ? and Pass = ?" _
-				, p2 _
-				, p1 _
-				, p3 _
+				, newPassParam _
+				, usernameParam _
+				, oldPassParam _
 			)
 		Catch ex As OleDbException
 			Throw New ApplicationException( _
@@ -101,14 +101,14 @@ Public Class StoreFrontAccess
 	'check for Username/Password combination
 	Public Shared Function GetPassword(ByVal username As String, ByVal password As String) As String
 		Try
-			Dim p1 As OleDbParameter = New OleDbParameter("", username)
-			Dim p2 As OleDbParameter = New OleDbParameter("", password)
+			Dim usernameParam As OleDbParameter = New OleDbParameter("", username)
+			Dim passwordParam As OleDbParameter = New OleDbParameter("", password)
 			Return CType(OleDbHelper.ExecuteScalar( _
 				 ConnectionString _
 				, CommandType.Text _
 				, "select Pass from Customers where EMail = ? and Pass = ?" _
-				, p1 _
-				, p2 _
+				, usernameParam _
+				, passwordParam _
 				), String _
 			)
 		Catch ex As System.Exception
