@@ -45,12 +45,12 @@ Partial Public Class StoreDatalayer
         ' Logging in with the old password proves it is correct before any change. A rejected
         ' login throws, so the method either returns True or throws.
         If token.TokenRejected Then Throw New ArgumentException(String.Format("'{0}' is not authorized to use BVC2004 web services.", username))
-        Dim acount As BVC2004Services2.UserAccount
-        acount = BVC2004ServiceAccess.MembershipServices_GetUser(token, username)
+        Dim account As BVC2004Services2.UserAccount
+        account = BVC2004ServiceAccess.MembershipServices_GetUser(token, username)
         ' The new hash uses the account's existing salt, so the stored salt stays valid for
         ' later logins.
-        acount.Password = Config.Authentication.GetPasswordHash(acount.Salt, newPassword)
-        BVC2004ServiceAccess.MembershipServices_UpdateUser(token, acount)
+        account.Password = Config.Authentication.GetPasswordHash(account.Salt, newPassword)
+        BVC2004ServiceAccess.MembershipServices_UpdateUser(token, account)
         Return True
     End Function
     Public Shared Function GetBVC2004WebSetting(ByVal name As String) As String
@@ -182,12 +182,12 @@ Partial Public Class StoreDatalayer
                     If ds.Tables.Count > 0 Then
                         For Each row As DataRow In ds.Tables(0).Rows
                             If String.Compare(name, row("DisplayName").ToString, True, System.Globalization.CultureInfo.CurrentCulture) = 0 Then
-                                Dim man As Manufacturer
-                                man = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(row("ID"), Integer))
-                                address = man.Address
+                                Dim manufacturer As Manufacturer
+                                manufacturer = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(row("ID"), Integer))
+                                address = manufacturer.Address
                                 result = New ShippingAddress
-                                result.Key = "M." & man.ID
-                                result.EmailAddress = man.EmailAddress
+                                result.Key = "M." & manufacturer.ID
+                                result.EmailAddress = manufacturer.EmailAddress
                                 Exit For
                             End If
                         Next
@@ -447,12 +447,12 @@ Partial Public Class StoreDatalayer
                 BVC2004ServiceAccess.Vendors_Update(token, vendor)
             Case "M", "m"
                 If keyParts.Length < 2 Then Throw New ArgumentException("Invalid address key.")
-                Dim man As BVC2004Services2.Manufacturer
-                man = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(keyParts(1), Integer))
-                newAddress.WebSiteURL = man.Address.WebSiteURL
-                man.Address = newAddress
-                man.EmailAddress = address.EmailAddress
-                BVC2004ServiceAccess.Manufacturers_Update(token, man)
+                Dim manufacturer As BVC2004Services2.Manufacturer
+                manufacturer = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(keyParts(1), Integer))
+                newAddress.WebSiteURL = manufacturer.Address.WebSiteURL
+                manufacturer.Address = newAddress
+                manufacturer.EmailAddress = address.EmailAddress
+                BVC2004ServiceAccess.Manufacturers_Update(token, manufacturer)
             Case Else
                 Throw New ArgumentException("Invalid address key.")
         End Select
