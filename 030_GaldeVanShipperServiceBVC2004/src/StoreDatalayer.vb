@@ -1452,7 +1452,7 @@ Partial Public Class StoreDatalayer
                         ' we've just discovered the shipment when it's already voided
                         Throw New OrderCancelledException(shipment)
                     End If
-                Case -1, 999
+                Case BVC_OrderStatus.Cancelled, 999
                     If shipment.ShipmentIsVoid Then
                         ' void; don't need to do anything
                     Else
@@ -1460,7 +1460,7 @@ Partial Public Class StoreDatalayer
                     End If
                 ' Only these two status codes lead to the package comparison. Every other
                 ' status throws below and becomes an UnknownError conflict.
-                Case 3, 2
+                Case BVC_OrderStatus.Completed, BVC_OrderStatus.InProcess
                     ' check on shipping status
                     Dim package As BVC2004Services2.Package
                     package = BVC2004ServiceAccess.Packages_GetPackageByID(token, Convert.ToInt32(shipment.StoreShipmentID))
@@ -1525,7 +1525,7 @@ Partial Public Class StoreDatalayer
                             End If
                         End If
                     End If
-                Case 1
+                Case BVC_OrderStatus.ShoppingCart
                     Throw New ApplicationException(String.Format("Invalid order status for package {0}", shipment.StoreShipmentID))
                 Case Else
                     Throw New ApplicationException(String.Format("Invalid order status for package {0}", shipment.StoreShipmentID))
