@@ -1184,7 +1184,7 @@ Partial Public Class StoreDatalayer
         mi = String.Empty
         Dim parts() As String
         If Not row.IsNull("ShipToAttention") Then
-            parts = CType(row("ShipToAttention").ToString, String).Split(CType(" ", Char))
+            parts = row("ShipToAttention").ToString.Split(CType(" ", Char))
         End If
         ' The attention line is split on single spaces. "First M. Last" gives first "First",
         ' middle "M" (dot removed) and last "Last". Two words give first and last. Words past
@@ -1252,7 +1252,7 @@ Partial Public Class StoreDatalayer
             ' Reading the Original version of an added row throws, and any exception here
             ' reports "not equal". Such a row therefore never updates an address book entry.
             If Not row.IsNull(row.Table.Columns("ShipToAttention"), DataRowVersion.Original) Then
-                parts = CType(row("ShipToAttention", DataRowVersion.Original).ToString, String).Split(CType(" ", Char))
+                parts = row("ShipToAttention", DataRowVersion.Original).ToString.Split(CType(" ", Char))
             End If
             If parts.Length > 0 Then firstname = parts(0)
             If parts.Length > 1 Then lastname = parts(1)
