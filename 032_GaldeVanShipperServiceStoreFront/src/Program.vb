@@ -358,7 +358,7 @@ Partial Public Class StoreDatalayer
 
         If Not password.Equals(user.Password) Then Return False
 
-        If user.Role.Tasks.IndexOf(Convert.ToInt32(9)) = -1 Then Return False
+        If user.Role.Tasks.IndexOf(Convert.ToInt32(StoreFrontAccess.Tasks.ManageAdministrators)) = -1 Then Return False
 
         Return True
 
@@ -376,8 +376,8 @@ Partial Public Class StoreDatalayer
         If Not password.Equals(user.Password) Then Return False
 
         ' Both task 4 and task 2 must be in the role.
-        If user.Role.Tasks.IndexOf(Convert.ToInt32(4)) = -1 Then Return False
-        If user.Role.Tasks.IndexOf(Convert.ToInt32(2)) = -1 Then Return False
+        If user.Role.Tasks.IndexOf(Convert.ToInt32(StoreFrontAccess.Tasks.Customers)) = -1 Then Return False
+        If user.Role.Tasks.IndexOf(Convert.ToInt32(StoreFrontAccess.Tasks.Orders)) = -1 Then Return False
 
         Return True
     End Function
