@@ -592,15 +592,15 @@ Partial Public Class StoreDatalayer
     Private Shared Sub AddShipFromAddresses(ByVal data As ShipperDataset)
         Dim addressList As New Specialized.HybridDictionary
         Dim address As ShippingAddress
-        Dim w As ShipperDataset.ShipmentsRow
+        Dim shipment As ShipperDataset.ShipmentsRow
         Dim dropshippers As DataRow()
         Dim filter As String
         Dim dropshipperID As String
 
-        For Each w In data.Shipments
+        For Each shipment In data.Shipments
 
             filter = String.Format("StoreName='{0}' AND StoreShipmentID='{1}'", _
-                w.StoreName, w.StoreShipmentID)
+                shipment.StoreName, shipment.StoreShipmentID)
             ' The ship-from address comes from the DropShipper of the first item with this
             ' shipment's store name and id.
             dropshippers = data.Items.Select(filter)
@@ -620,17 +620,17 @@ Partial Public Class StoreDatalayer
             End If
 
             If Not address Is Nothing Then
-                w.ShipFromCompany = address.CompanyName
-                w.ShipFromAttention = address.GetFullName
-                w.ShipFromAddress1 = address.Street1
-                w.ShipFromAddress2 = address.Street2
-                w.ShipFromCity = address.City
-                w.ShipFromState = address.State
-                w.ShipFromZip = address.PostalCode
-                w.ShipFromCountry = address.Country
-                w.ShipFromPhone = address.PhoneNumber
-                w.ShipFromFax = address.FaxNumber
-                w.ShipFromEmail = address.EmailAddress
+                shipment.ShipFromCompany = address.CompanyName
+                shipment.ShipFromAttention = address.GetFullName
+                shipment.ShipFromAddress1 = address.Street1
+                shipment.ShipFromAddress2 = address.Street2
+                shipment.ShipFromCity = address.City
+                shipment.ShipFromState = address.State
+                shipment.ShipFromZip = address.PostalCode
+                shipment.ShipFromCountry = address.Country
+                shipment.ShipFromPhone = address.PhoneNumber
+                shipment.ShipFromFax = address.FaxNumber
+                shipment.ShipFromEmail = address.EmailAddress
 
             End If
 
@@ -1724,7 +1724,7 @@ Partial Public Class StoreDatalayer
         Dim backorderflag As OleDbParameter
         Dim carrier As OleDbParameter
         Dim carrierCode As String
-        Dim company As String
+        Dim carrierPattern As String
         Dim conn As OleDbConnection
         Dim firstName As String
         Dim lastName As String
@@ -1881,12 +1881,12 @@ Partial Public Class StoreDatalayer
                     ' as a substring, and the first code returned is used. With no match, the
                     ' client's carrier text is stored as is.
                     carrierCode = shipment.ShipmentCarrier
-                    company = String.Format("%{0}%", carrierCode)
+                    carrierPattern = String.Format("%{0}%", carrierCode)
 
                     carrier.Value = OleDbHelper.ExecuteScalar(GetConnectionString, CommandType.Text, "select Code from ShippingCarriers" & _
                         " where Name = ? or Code = ? or Name like ? or Code like ?", _
                         New OleDbParameter("", carrierCode), New OleDbParameter("", carrierCode), _
-                        New OleDbParameter("", company), New OleDbParameter("", company))
+                        New OleDbParameter("", carrierPattern), New OleDbParameter("", carrierPattern))
 
                     If carrier.Value Is Nothing OrElse carrier.Value Is System.Convert.DBNull Then
                         carrier.Value = shipment.ShipmentCarrier
@@ -2094,8 +2094,8 @@ Partial Public Class StoreDatalayer
                 ' HttpContext.Current must be set here, because the current request's folder
                 ' path is passed to EmailHelper.
                 Dim AppPath As String = HttpContext.Current.Request.MapPath(".")
-                Dim SendCustomerConfirmation As New EmailHelper
-                SendCustomerConfirmation.SendEmail(New Object() {shipment.StoreShipmentID, False, AppPath})
+                Dim helper As New EmailHelper
+                helper.SendEmail(New Object() {shipment.StoreShipmentID, False, AppPath})
             End If
 
             '----------------------------------------------------------------------------------
