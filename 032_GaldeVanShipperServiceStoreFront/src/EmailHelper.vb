@@ -121,10 +121,10 @@ Public Class EmailHelper
 
             ' The lazy match with Singleline lets a token span line breaks and ends it at the
             ' first closing brace.
-            Dim subjectRE As New Regex("{(?<token>.+?)}", RegexOptions.Compiled Or RegexOptions.Singleline)
+            Dim tokenRegex As New Regex("{(?<token>.+?)}", RegexOptions.Compiled Or RegexOptions.Singleline)
 
-            Dim subjectOUT As String = subjectRE.Replace(subject, New MatchEvaluator(AddressOf EmailEvaluator))
-            Dim bodyOUT As String = subjectRE.Replace(body, New MatchEvaluator(AddressOf EmailEvaluator))
+            Dim subjectOUT As String = tokenRegex.Replace(subject, New MatchEvaluator(AddressOf EmailEvaluator))
+            Dim bodyOUT As String = tokenRegex.Replace(body, New MatchEvaluator(AddressOf EmailEvaluator))
 
             Me.SendStoreFrontEmail(subjectOUT, bodyOUT, format)
         Catch ex As Exception
