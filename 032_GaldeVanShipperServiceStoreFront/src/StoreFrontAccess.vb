@@ -222,8 +222,8 @@ Public Class StoreFrontAccess
     Private Shared Function GetAdminRole(ByVal uid As Int64) As AdminRole
         Dim ds As DataSet = Nothing
         Try
-            Dim roleIdParam As New OleDbParameter("@Uid", uid)
-            ds = OleDbHelper.ExecuteDataset(ConnectionString, CommandType.Text, "SELECT * FROM UserRoles r INNER JOIN Administrators a ON a.RoleID = r.Uid WHERE a.Uid = ?", roleIdParam)
+            Dim uidParam As New OleDbParameter("@Uid", uid)
+            ds = OleDbHelper.ExecuteDataset(ConnectionString, CommandType.Text, "SELECT * FROM UserRoles r INNER JOIN Administrators a ON a.RoleID = r.Uid WHERE a.Uid = ?", uidParam)
             Dim role As New AdminRole
 
             'now pulling role's values and assigning them to the role object
