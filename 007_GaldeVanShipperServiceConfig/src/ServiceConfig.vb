@@ -18,10 +18,8 @@ Public Class ServiceConfigurationHandler
         _xs = New XmlSerializer(GetType(ServiceConfiguration))
     End Sub
 
-    Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As XmlNode) As Object Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Create
-        Dim config As ServiceConfiguration = Nothing
-        config = CType(_xs.Deserialize(New StringReader(configSection.ParentNode.InnerXml)), ServiceConfiguration)
-        Return config
+    Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As XmlNode) As Object Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Create
+        Return CType(_xs.Deserialize(New StringReader(configSection.ParentNode.InnerXml)), ServiceConfiguration)
     End Function
 
     Public Function Serialize(ByVal value As Object) As XmlNode Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Serialize
@@ -49,10 +47,8 @@ Public Class ReadOnlyCustomSectionHandler
         _xs = New XmlSerializer(GetType(ServiceConfiguration))
     End Sub
 
-    Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As XmlNode) As Object Implements IConfigurationSectionHandler.Create
-        Dim config As ServiceConfiguration = Nothing
-        config = CType(_xs.Deserialize(New StringReader(configSection.InnerXml)), ServiceConfiguration)
-        Return config
+    Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As XmlNode) As Object Implements IConfigurationSectionHandler.Create
+        Return CType(_xs.Deserialize(New StringReader(configSection.InnerXml)), ServiceConfiguration)
     End Function
 
 End Class

@@ -45,12 +45,12 @@ Partial Public Class StoreDatalayer
         ' Logging in with the old password proves it is correct before any change. A rejected
         ' login throws, so the method either returns True or throws.
         If token.TokenRejected Then Throw New ArgumentException(String.Format("'{0}' is not authorized to use BVC2004 web services.", username))
-        Dim acount As BVC2004Services2.UserAccount
-        acount = BVC2004ServiceAccess.MembershipServices_GetUser(token, username)
+        Dim account As BVC2004Services2.UserAccount
+        account = BVC2004ServiceAccess.MembershipServices_GetUser(token, username)
         ' The new hash uses the account's existing salt, so the stored salt stays valid for
         ' later logins.
-        acount.Password = Config.Authentication.GetPasswordHash(acount.Salt, newPassword)
-        BVC2004ServiceAccess.MembershipServices_UpdateUser(token, acount)
+        account.Password = Config.Authentication.GetPasswordHash(account.Salt, newPassword)
+        BVC2004ServiceAccess.MembershipServices_UpdateUser(token, account)
         Return True
     End Function
     Public Shared Function GetBVC2004WebSetting(ByVal name As String) As String
@@ -182,12 +182,12 @@ Partial Public Class StoreDatalayer
                     If ds.Tables.Count > 0 Then
                         For Each row As DataRow In ds.Tables(0).Rows
                             If String.Compare(name, row("DisplayName").ToString, True, System.Globalization.CultureInfo.CurrentCulture) = 0 Then
-                                Dim man As Manufacturer
-                                man = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(row("ID"), Integer))
-                                address = man.Address
+                                Dim manufacturer As Manufacturer
+                                manufacturer = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(row("ID"), Integer))
+                                address = manufacturer.Address
                                 result = New ShippingAddress
-                                result.Key = "M." & man.ID
-                                result.EmailAddress = man.EmailAddress
+                                result.Key = "M." & manufacturer.ID
+                                result.EmailAddress = manufacturer.EmailAddress
                                 Exit For
                             End If
                         Next
@@ -447,12 +447,12 @@ Partial Public Class StoreDatalayer
                 BVC2004ServiceAccess.Vendors_Update(token, vendor)
             Case "M", "m"
                 If keyParts.Length < 2 Then Throw New ArgumentException("Invalid address key.")
-                Dim man As BVC2004Services2.Manufacturer
-                man = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(keyParts(1), Integer))
-                newAddress.WebSiteURL = man.Address.WebSiteURL
-                man.Address = newAddress
-                man.EmailAddress = address.EmailAddress
-                BVC2004ServiceAccess.Manufacturers_Update(token, man)
+                Dim manufacturer As BVC2004Services2.Manufacturer
+                manufacturer = BVC2004ServiceAccess.Manufacturers_GetManufacturer(token, CType(keyParts(1), Integer))
+                newAddress.WebSiteURL = manufacturer.Address.WebSiteURL
+                manufacturer.Address = newAddress
+                manufacturer.EmailAddress = address.EmailAddress
+                BVC2004ServiceAccess.Manufacturers_Update(token, manufacturer)
             Case Else
                 Throw New ArgumentException("Invalid address key.")
         End Select
@@ -1184,7 +1184,7 @@ Partial Public Class StoreDatalayer
         mi = String.Empty
         Dim parts() As String
         If Not row.IsNull("ShipToAttention") Then
-            parts = CType(row("ShipToAttention").ToString, String).Split(CType(" ", Char))
+            parts = row("ShipToAttention").ToString.Split(CType(" ", Char))
         End If
         ' The attention line is split on single spaces. "First M. Last" gives first "First",
         ' middle "M" (dot removed) and last "Last". Two words give first and last. Words past
@@ -1252,7 +1252,7 @@ Partial Public Class StoreDatalayer
             ' Reading the Original version of an added row throws, and any exception here
             ' reports "not equal". Such a row therefore never updates an address book entry.
             If Not row.IsNull(row.Table.Columns("ShipToAttention"), DataRowVersion.Original) Then
-                parts = CType(row("ShipToAttention", DataRowVersion.Original).ToString, String).Split(CType(" ", Char))
+                parts = row("ShipToAttention", DataRowVersion.Original).ToString.Split(CType(" ", Char))
             End If
             If parts.Length > 0 Then firstname = parts(0)
             If parts.Length > 1 Then lastname = parts(1)
@@ -1452,7 +1452,7 @@ Partial Public Class StoreDatalayer
                         ' we've just discovered the shipment when it's already voided
                         Throw New OrderCancelledException(shipment)
                     End If
-                Case -1, 999
+                Case BVC_OrderStatus.Cancelled, 999
                     If shipment.ShipmentIsVoid Then
                         ' void; don't need to do anything
                     Else
@@ -1460,7 +1460,7 @@ Partial Public Class StoreDatalayer
                     End If
                 ' Only these two status codes lead to the package comparison. Every other
                 ' status throws below and becomes an UnknownError conflict.
-                Case 3, 2
+                Case BVC_OrderStatus.Completed, BVC_OrderStatus.InProcess
                     ' check on shipping status
                     Dim package As BVC2004Services2.Package
                     package = BVC2004ServiceAccess.Packages_GetPackageByID(token, Convert.ToInt32(shipment.StoreShipmentID))
@@ -1525,7 +1525,7 @@ Partial Public Class StoreDatalayer
                             End If
                         End If
                     End If
-                Case 1
+                Case BVC_OrderStatus.ShoppingCart
                     Throw New ApplicationException(String.Format("Invalid order status for package {0}", shipment.StoreShipmentID))
                 Case Else
                     Throw New ApplicationException(String.Format("Invalid order status for package {0}", shipment.StoreShipmentID))
