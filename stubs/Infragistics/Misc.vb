@@ -116,12 +116,12 @@ Namespace Infragistics.Win.Misc
             End If
             Dim flags As TextFormatFlags = TextFormatFlags.WordBreak
             If AutoEllipsis Then flags = flags Or TextFormatFlags.EndEllipsis
-            Dim col2 As Integer = CInt(Math.Log(CInt(TextAlign), 2)) Mod 4
-            Dim row2 As Integer = CInt(Math.Log(CInt(TextAlign), 2)) \ 4
-            If col2 = 1 Then flags = flags Or TextFormatFlags.HorizontalCenter
-            If col2 = 2 Then flags = flags Or TextFormatFlags.Right
-            If row2 = 1 Then flags = flags Or TextFormatFlags.VerticalCenter
-            If row2 = 2 Then flags = flags Or TextFormatFlags.Bottom
+            Dim textCol As Integer = CInt(Math.Log(CInt(TextAlign), 2)) Mod 4
+            Dim textRow As Integer = CInt(Math.Log(CInt(TextAlign), 2)) \ 4
+            If textCol = 1 Then flags = flags Or TextFormatFlags.HorizontalCenter
+            If textCol = 2 Then flags = flags Or TextFormatFlags.Right
+            If textRow = 1 Then flags = flags Or TextFormatFlags.VerticalCenter
+            If textRow = 2 Then flags = flags Or TextFormatFlags.Bottom
             TextRenderer.DrawText(e.Graphics, Text, f, textArea, If(Enabled, color, SystemColors.GrayText), flags)
         End Sub
 
