@@ -733,7 +733,6 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Controls.Remove(c)
                 c.Dispose()
             Next
-            Dim extent As Integer = 0
             For Each bar As UltraToolbar In toolbars
                 Dim strip As ToolStrip = If(bar.IsMainMenuBar, New MenuStrip, New ToolStrip)
                 strip.Tag = bar
