@@ -163,7 +163,7 @@ Namespace Infragistics.WebUI.UltraWebListbar
 
         Friend Function LoadGroupControl(ByVal g As Group) As Control
             If String.IsNullOrEmpty(g.UserControlUrl) OrElse Page Is Nothing Then Return Nothing
-            Dim template As TemplateControl = If(TemplateControl, CType(Page, TemplateControl))
+            Dim template As TemplateControl = If(TemplateControl, Page)
             Dim c As Control = template.LoadControl(g.UserControlUrl)
             c.ID = "Group_" & If(g.Key, _groups.IndexOf(g).ToString())
             Controls.Add(c)
