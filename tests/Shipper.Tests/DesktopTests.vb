@@ -255,8 +255,8 @@ Public Class DesktopJobs
         Pump(Function() FindToast() IsNot Nothing)
         Dim shown As Toast = FindToast()
         Assert.NotNull(shown)
-        Assert.Contains(Store, CStr(shown.Title.Text))
-        Assert.Contains("serial number", CStr(shown.Message.Text))
+        Assert.Contains(Store, shown.Title.Text)
+        Assert.Contains("serial number", shown.Message.Text)
         Close()
     End Sub
 
@@ -309,8 +309,8 @@ Public Class DesktopJobs
         Pump(Function() FindToast() IsNot Nothing)
         Dim toasts As New List(Of Toast)(Application.OpenForms.OfType(Of Toast)())
         Assert.Equal(1, toasts.Count)
-        Assert.Contains(Store, CStr(toasts(0).Title.Text))
-        Assert.Contains("You are not licensed to run Shipper Service.", CStr(toasts(0).Message.Text))
+        Assert.Contains(Store, toasts(0).Title.Text)
+        Assert.Contains("You are not licensed to run Shipper Service.", toasts(0).Message.Text)
         Assert.Equal("Inbox (2)", Folder("Inbox").Text)
         Assert.Equal(CInt(ShipmentStages.Inbox), _window.Subject.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder("1", Store, False).StageID)
         Close()
