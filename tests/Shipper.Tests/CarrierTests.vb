@@ -3,6 +3,7 @@ Imports System.Data.Odbc
 Imports System.IO
 Imports System.Xml
 Imports GaldeVan.Shipper.CarrierAccess
+Imports GaldeVan.Shipper.Config
 Imports GaldeVan.Shipper.DataAccess.ShipperService
 
 ''' <summary>
@@ -44,7 +45,7 @@ Public Class CarrierJobs
         s.StoreName = store
         s.StoreShipmentID = "1001"
         s.ShipmentIsBackorder = False
-        s.StageID = 2
+        s.StageID = ShipmentStages.ShipmentReady
         s.OrderNumber = "ORD-77"
         s.ShipToCompany = "Acme Corp"
         s.ShipToAttention = "Jane Roe"

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports GaldeVan.Shipper.Config
 Imports GaldeVan.Shipper.DataAccess
 Imports GaldeVan.Shipper.DataAccess.ShipperService
 Imports Svc = GaldeVan.ShipperService
@@ -75,7 +76,7 @@ Public Class DataAccessTests
         Dim ds As New ShipperDataset()
         Dim s As ShipperDataset.ShipmentsRow = Shipment(ds, "Shop", "1")
         Assert.False(ShipperDatasetLibrary.ValidateShipmentsRow(s, "Shop"))
-        s.StageID = 4
+        s.StageID = ShipmentStages.ShipmentShipped
         Assert.True(ShipperDatasetLibrary.ValidateShipmentsRow(s, "SHOP"))
         Assert.False(ShipperDatasetLibrary.ValidateShipmentsRow(s, "Other shop"))
         s.StageID = 3
@@ -104,7 +105,7 @@ Public Class DataAccessTests
         s.OrderNumber = "1001"
         Dim filled As Integer = ShipperDatasetLibrary.BackfillShipmentsRow(s)
         Assert.True(filled > 0)
-        Assert.Equal(1, s.StageID)
+        Assert.Equal(CInt(ShipmentStages.ShipmentPending), s.StageID)
         Assert.Equal("1001", s.OrderNumber)
         Assert.Equal(String.Empty, s.ShipToCompany)
         Assert.Equal(ConflictType.NoConflict, CType(s.ConflictType, ConflictType))

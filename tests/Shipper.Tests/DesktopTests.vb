@@ -127,7 +127,7 @@ Public Class DesktopJobs
             row.ShipToCity = "Springfield"
             row.ShipmentWeight = 2.5
             row.ShipmentValue = 40D
-            row.ConflictType = 0
+            row.ConflictType = ConflictType.NoConflict
             data.Shipments.AddShipmentsRow(row)
         Next
         data.AcceptChanges()
