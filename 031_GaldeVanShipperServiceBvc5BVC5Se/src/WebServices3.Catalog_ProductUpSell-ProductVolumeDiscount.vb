@@ -11,13 +11,13 @@ Partial Public Class WebServices3
     Public Function EndPayment_AvailablePayments_EnabledMethods(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As PaymentMethod()
         ' EndInvoke rethrows any fault or transport error from the call. When that happens,
         ' the token argument keeps the value the caller passed in.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
+        Dim results() As Object = Me.EndInvoke(asyncResult)
         ' Slot 1 of the reply holds the token the service sends back, and slot 0 holds the
         ' return value. Every operation in this class reads them in this order.
-        token = CType(_args(1),AuthenticationToken)
+        token = CType(results(1),AuthenticationToken)
         ' The cast fails if the asyncResult came from a Begin call of another operation,
         ' because slot 0 then holds a different type.
-        Return CType(_args(0),PaymentMethod())
+        Return CType(results(0),PaymentMethod())
     End Function
     
     '''<remarks/>
@@ -86,9 +86,9 @@ Partial Public Class WebServices3
     Public Function EndCatalog_ProductUpSell_Insert_Multiple(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As Boolean
         ' asyncResult must come from BeginCatalog_ProductUpSell_Insert_Multiple, or the casts
         ' below fail.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
-        token = CType(_args(1),AuthenticationToken)
-        Return CType(_args(0),Boolean)
+        Dim results() As Object = Me.EndInvoke(asyncResult)
+        token = CType(results(1),AuthenticationToken)
+        Return CType(results(0),Boolean)
     End Function
     
     '''<remarks/>
@@ -143,9 +143,9 @@ Partial Public Class WebServices3
     Public Function EndCatalog_ProductUpSell_DeleteByProductId(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As Boolean
         ' EndInvoke blocks until the call completes if it has not finished yet, and rethrows
         ' its error.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
-        token = CType(_args(1),AuthenticationToken)
-        Return CType(_args(0),Boolean)
+        Dim results() As Object = Me.EndInvoke(asyncResult)
+        token = CType(results(1),AuthenticationToken)
+        Return CType(results(0),Boolean)
     End Function
     
     '''<remarks/>
@@ -195,9 +195,9 @@ Partial Public Class WebServices3
     Public Function EndCatalog_ProductVolumeDiscount_FindByBvin(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As ProductVolumeDiscount
         ' Pair this only with the IAsyncResult from
         ' BeginCatalog_ProductVolumeDiscount_FindByBvin.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
-        token = CType(_args(1),AuthenticationToken)
-        Return CType(_args(0),ProductVolumeDiscount)
+        Dim results() As Object = Me.EndInvoke(asyncResult)
+        token = CType(results(1),AuthenticationToken)
+        Return CType(results(0),ProductVolumeDiscount)
     End Function
     
     '''<remarks/>
@@ -249,9 +249,9 @@ Partial Public Class WebServices3
     '''<remarks/>
     Public Function EndCatalog_ProductVolumeDiscount_FindByProductId(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As ProductVolumeDiscount()
         ' Exceptions from the remote call surface here, before the token is assigned.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
-        token = CType(_args(1),AuthenticationToken)
-        Return CType(_args(0),ProductVolumeDiscount())
+        Dim results() As Object = Me.EndInvoke(asyncResult)
+        token = CType(results(1),AuthenticationToken)
+        Return CType(results(0),ProductVolumeDiscount())
     End Function
     
     '''<remarks/>
@@ -298,9 +298,9 @@ Partial Public Class WebServices3
     Public Function EndCatalog_ProductVolumeDiscount_FindByQtyAndProductId(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As ProductVolumeDiscount
         ' asyncResult must come from BeginCatalog_ProductVolumeDiscount_FindByQtyAndProductId,
         ' or the cast of slot 0 fails.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
-        token = CType(_args(1),AuthenticationToken)
-        Return CType(_args(0),ProductVolumeDiscount)
+        Dim results() As Object = Me.EndInvoke(asyncResult)
+        token = CType(results(1),AuthenticationToken)
+        Return CType(results(0),ProductVolumeDiscount)
     End Function
     
     '''<remarks/>
@@ -345,9 +345,9 @@ Partial Public Class WebServices3
     '''<remarks/>
     Public Function EndCatalog_ProductVolumeDiscount_Insert(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As Boolean
         ' The refreshed token is available only after this call returns without throwing.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
-        token = CType(_args(1),AuthenticationToken)
-        Return CType(_args(0),Boolean)
+        Dim results() As Object = Me.EndInvoke(asyncResult)
+        token = CType(results(1),AuthenticationToken)
+        Return CType(results(0),Boolean)
     End Function
     
     '''<remarks/>
@@ -394,9 +394,9 @@ Partial Public Class WebServices3
     Public Function EndCatalog_ProductVolumeDiscount_Update(ByVal asyncResult As System.IAsyncResult, ByRef token As AuthenticationToken) As Boolean
         ' A fault raised by the service during the update is rethrown here, and the token
         ' argument is then not updated.
-        Dim _args() As Object = Me.EndInvoke(asyncResult)
-        token = CType(_args(1),AuthenticationToken)
-        Return CType(_args(0),Boolean)
+        Dim results() As Object = Me.EndInvoke(asyncResult)
+        token = CType(results(1),AuthenticationToken)
+        Return CType(results(0),Boolean)
     End Function
     
     '''<remarks/>
