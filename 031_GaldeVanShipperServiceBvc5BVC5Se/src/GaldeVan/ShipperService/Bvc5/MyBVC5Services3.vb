@@ -17,10 +17,9 @@ Public Class MyBVC5Services3
         request.KeepAlive = False
         ' 300000 ms is five minutes for each request.
         request.Timeout = 300000
-        Dim rvcb As New System.Net.Security.RemoteCertificateValidationCallback(AddressOf MyCertificateValidation)
         ' This callback is shared by the whole process, so each request replaces the validation
         ' for every HTTPS connection in the application domain.
-        System.Net.ServicePointManager.ServerCertificateValidationCallback = rvcb
+        System.Net.ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf MyCertificateValidation)
         Return request
     End Function
 

@@ -17,10 +17,9 @@ Public Class MyMissingBVC5Services3
         request.KeepAlive = False
         ' 120000 ms is two minutes for each request.
         request.Timeout = 120000
-        Dim rvcb As New System.Net.Security.RemoteCertificateValidationCallback(AddressOf MyCertificateValidation)
         ' Shared process-wide with the other proxy, so whichever proxy created the last request
         ' sets the callback. Both accept only certificates without errors.
-        System.Net.ServicePointManager.ServerCertificateValidationCallback = rvcb
+        System.Net.ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf MyCertificateValidation)
         Return request
     End Function
 
