@@ -11,9 +11,8 @@ Imports Infragistics.Shared
 Friend NotInheritable Class StyleUtils
 
 	''' <summary>
-	''' Slot offsets within each six-entry row of the ROLES table. GetRolesHelper and
-	''' GetSortedRoleNamesForCaching use the literals 0 to 5 and step 6 instead of these
-	''' constants, so a change to the row layout must be made there as well.
+	''' Slot offsets within each six-entry row of the ROLES table, as read by GetRolesHelper and
+	''' GetSortedRoleNamesForCaching.
 	''' </summary>
 	Friend Const ROLES_STEP As Integer = 6
 	Friend Const ROLES_ROLE_ENUM As Integer = 0
@@ -847,10 +846,10 @@ End Function
    ''' The array is indexed by Role value, not by row position.
    ''' </summary>
    Friend Shared Function GetSortedRoleNamesForCaching() As String()
-	Dim names(ROLES.Length \ 6 - 1) As String
-	For index As Integer = 0 To ROLES.Length - 1 Step 6
+	Dim names(ROLES.Length \ ROLES_STEP - 1) As String
+	For index As Integer = 0 To ROLES.Length - 1 Step ROLES_STEP
 		Dim role As Role = CType(ROLES(index), Role)
-           Dim strRole As String = TranslateTableRoleName(CStr(ROLES(index + 1)))
+           Dim strRole As String = TranslateTableRoleName(CStr(ROLES(index + ROLES_ROLE_NAME)))
 		Dim guiRole As Integer = CInt(role)
 
 		' Values outside the array are skipped. If two rows share a role value, only the first
@@ -880,16 +879,16 @@ End Function ' GetSortedRoleNamesForCaching
        Dim index As Integer = 0
 
        While index < ROLES.Length
-           Dim component As ComponentType = CType(ROLES(4 + index), ComponentType)
+           Dim component As ComponentType = CType(ROLES(ROLES_ASSOCIATED_COMPONENTS + index), ComponentType)
 
            ' The match is a bitwise overlap, so a row marked AllGrids (7) is included for Combo
            ' (2), and a row marked All (15) is included for ColumnChooser (8).
            If (matchComponent And component) <> 0 Then
-               Dim guiRole As Role = CType(ROLES(0 + index), Role)
-               Dim role As String = TranslateTableRoleName(CStr(ROLES(1 + index)))
-               Dim baseRole As String = CStr(ROLES(2 + index))
-               Dim states As RoleState() = CType(ROLES(3 + index), RoleState())
-               Dim props As SupportedRoleProperties = CType(ROLES(5 + index), SupportedRoleProperties)
+               Dim guiRole As Role = CType(ROLES(ROLES_ROLE_ENUM + index), Role)
+               Dim role As String = TranslateTableRoleName(CStr(ROLES(ROLES_ROLE_NAME + index)))
+               Dim baseRole As String = CStr(ROLES(ROLES_BASE_ROLE_NAME + index))
+               Dim states As RoleState() = CType(ROLES(ROLES_STATES + index), RoleState())
+               Dim props As SupportedRoleProperties = CType(ROLES(ROLES_SUPPORTED_PROPS + index), SupportedRoleProperties)
                ' The role's supported states are the OR of its listed states. For example,
                ' GroupByRow lists 1 and 2, giving 3. An empty list would give 0.
                Dim supportedStates As RoleState = CType(0, RoleState)          ' 12/17/04 - OBE 6774 - cast
@@ -913,7 +912,7 @@ End Function ' GetSortedRoleNamesForCaching
                End If
            End If
 
-           index += 6
+           index += ROLES_STEP
        End While
 
        roleDefs = If(listDefs IsNot Nothing, DirectCast(listDefs.ToArray(GetType(UIRoleDefinition)), UIRoleDefinition()), Nothing)
