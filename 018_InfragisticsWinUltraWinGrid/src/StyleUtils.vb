@@ -203,9 +203,9 @@ End Sub
        ' Unlike GetComponentRole, this dereferences layout, its grid and the component role
        ' without checks, so all three must be non-null. resOrder is assigned before the role
        ' lookup.
-       Dim role2 As Infragistics.Win.AppStyling.ComponentRole = layout.Grid.ComponentRole
-       resOrder = role2.GetResolutionOrderInfo()
-       Return role2.GetRole(CInt(role))
+       Dim compRole As Infragistics.Win.AppStyling.ComponentRole = layout.Grid.ComponentRole
+       resOrder = compRole.GetResolutionOrderInfo()
+       Return compRole.GetRole(CInt(role))
    End Function
 
    ' BR08611 - added methods
