@@ -157,7 +157,7 @@ Public Class AppearanceManager
 
         ' Notification happens only when the reference changes. Setting the same instance
         ' again raises nothing.
-        If Not (CObj(appearance) Is Me.AppearanceHolders(index).Appearance) Then
+        If Not (appearance Is Me.AppearanceHolders(index).Appearance) Then
             Me.AppearanceHolders(index).Collection = Me.Appearances
             Me.AppearanceHolders(index).Appearance = appearance
 

@@ -310,8 +310,7 @@ Friend Class RowAutoSizeLayoutManagerHolder
                 ' either array.
                 Array.Copy(bandRowLayoutManager.ColumnWidths, autoSizeRowLayoutManager.ColumnWidths, Math.Min(bandRowLayoutManager.ColumnWidths.Length, autoSizeRowLayoutManager.ColumnWidths.Length))
             End If
-            Dim preferredSize As Size = Me.m_rowLayoutManager.CalculatePreferredSize(band.GetCachedLayoutContainerCalcSize(), Nothing)
-            Me.cachedRowLayoutPreferredSize = preferredSize
+            Me.cachedRowLayoutPreferredSize = Me.m_rowLayoutManager.CalculatePreferredSize(band.GetCachedLayoutContainerCalcSize(), Nothing)
         End If
     End Sub
 
