@@ -966,16 +966,16 @@ namespace Infragistics.WebUI.UltraWebToolbar
                             {
                                 hur1.parent = base.Owner;
                             }
-                            // Stage 2 is the same value SaveViewState gives to TBCustom items that
+                            // PostInit is the same stage SaveViewState gives to TBCustom items that
                             // have no stage.
-                            hur1.InitializeLifetime(2);
+                            hur1.InitializeLifetime((int)InitLifecycle.PostInit);
                         }
                         else
                         {
                             Infragistics.WebUI.UltraWebToolbar.TBCustom hur2 = o4 as Infragistics.WebUI.UltraWebToolbar.TBCustom;
                             if (hur2 != null)
                             {
-                                hur2.InitializeLifetime(2);
+                                hur2.InitializeLifetime((int)InitLifecycle.PostInit);
                             }
                         }
                         
@@ -1086,7 +1086,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
                             // every time.
                             o3.SetDirty() ;
                             if (o3.LifeStage == InitLifecycle.Unknown)
-                                o3.InitializeLifetime(2);
+                                o3.InitializeLifetime((int)InitLifecycle.PostInit);
 
                             if ( StateManager.IsDynamic(o3) )
                             {

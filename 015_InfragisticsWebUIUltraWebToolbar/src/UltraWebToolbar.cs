@@ -1767,7 +1767,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 
             this.HasNotInitialized = false;
 
-            this.Items.InitializeLifetime(1);
+            this.Items.InitializeLifetime((int)InitLifecycle.PreInit);
             this.cssStrings = null;
             this.SetIsAppStyling(AppStylingStatus.Unknown);
 
