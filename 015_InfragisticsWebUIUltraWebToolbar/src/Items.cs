@@ -856,21 +856,21 @@ namespace Infragistics.WebUI.UltraWebToolbar
             int j = 0;
             int sz2 = ((ICollection)this.List).Count;
             object o;
-            Infragistics.WebUI.UltraWebToolbar.TBObject o2;
-            Infragistics.WebUI.UltraWebToolbar.TBCustom o3;
+            Infragistics.WebUI.UltraWebToolbar.TBObject tbo;
+            Infragistics.WebUI.UltraWebToolbar.TBCustom tbc;
 
             for ( ; j < sz2 ; j++ )
             {
                 o = this.List[j] ;
-                o2 = (o as Infragistics.WebUI.UltraWebToolbar.TBObject) ;
-                if (o2 != null)
+                tbo = (o as Infragistics.WebUI.UltraWebToolbar.TBObject) ;
+                if (tbo != null)
                 {
                     try
                     {
                         // Each surviving item gets a fresh proof id mapped to its present index. A
                         // duplicate add that throws InvalidOperationException is swallowed.
-                        o2.ProofID = System.Guid.NewGuid() ;
-                        this.sm.PHT.Add(o2.ProofID, j) ;
+                        tbo.ProofID = System.Guid.NewGuid() ;
+                        this.sm.PHT.Add(tbo.ProofID, j) ;
                     }
                     catch (InvalidOperationException)
                     {
@@ -879,14 +879,14 @@ namespace Infragistics.WebUI.UltraWebToolbar
                 }
                 else
                 {
-                    o3 = (o as Infragistics.WebUI.UltraWebToolbar.TBCustom) ;
+                    tbc = (o as Infragistics.WebUI.UltraWebToolbar.TBCustom) ;
 
-                    if ( o3 != null )
+                    if ( tbc != null )
                     {
                         try
                         {
-                            o3.ProofID = System.Guid.NewGuid() ;
-                            this.sm.PHT.Add(o3.ProofID, j) ;
+                            tbc.ProofID = System.Guid.NewGuid() ;
+                            this.sm.PHT.Add(tbc.ProofID, j) ;
                         }
                         catch ( InvalidOperationException ) 
                         {
@@ -953,29 +953,29 @@ namespace Infragistics.WebUI.UltraWebToolbar
                 for ( ; g < sg ; g++ )
                 {
                     System.Web.UI.Pair p = (System.Web.UI.Pair)dynMods[g] ;
-                    IStateManager o4 = tnf.Expand(p.First as string) as IStateManager;
-                    if ( o4 != null )
+                    IStateManager restored = tnf.Expand(p.First as string) as IStateManager;
+                    if ( restored != null )
                     {
-                        o4.LoadViewState(p.Second) ;
+                        restored.LoadViewState(p.Second) ;
 
                         // We should set the parent, even if the parent is going to be changed afterwards.
-                        Infragistics.WebUI.UltraWebToolbar.TBObject hur1 = o4 as Infragistics.WebUI.UltraWebToolbar.TBObject;
-                        if (hur1 != null)
+                        Infragistics.WebUI.UltraWebToolbar.TBObject restoredObject = restored as Infragistics.WebUI.UltraWebToolbar.TBObject;
+                        if (restoredObject != null)
                         {
                             if (this.Owner != null && typeof(UltraWebToolbar) == this.Owner.GetType())
                             {
-                                hur1.parent = base.Owner;
+                                restoredObject.parent = base.Owner;
                             }
                             // PostInit is the same stage SaveViewState gives to TBCustom items that
                             // have no stage.
-                            hur1.InitializeLifetime((int)InitLifecycle.PostInit);
+                            restoredObject.InitializeLifetime((int)InitLifecycle.PostInit);
                         }
                         else
                         {
-                            Infragistics.WebUI.UltraWebToolbar.TBCustom hur2 = o4 as Infragistics.WebUI.UltraWebToolbar.TBCustom;
-                            if (hur2 != null)
+                            Infragistics.WebUI.UltraWebToolbar.TBCustom restoredCustom = restored as Infragistics.WebUI.UltraWebToolbar.TBCustom;
+                            if (restoredCustom != null)
                             {
-                                hur2.InitializeLifetime((int)InitLifecycle.PostInit);
+                                restoredCustom.InitializeLifetime((int)InitLifecycle.PostInit);
                             }
                         }
                         
@@ -983,9 +983,9 @@ namespace Infragistics.WebUI.UltraWebToolbar
                         int idx = -1;
                         // A restored TBCustom whose key matches an existing one is not inserted
                         // again; the last matching index is the one used.
-                        if (o4 is Infragistics.WebUI.UltraWebToolbar.TBCustom)
+                        if (restored is Infragistics.WebUI.UltraWebToolbar.TBCustom)
                         {
-                            Infragistics.WebUI.UltraWebToolbar.TBCustom newCustom = o4 as Infragistics.WebUI.UltraWebToolbar.TBCustom;
+                            Infragistics.WebUI.UltraWebToolbar.TBCustom newCustom = restored as Infragistics.WebUI.UltraWebToolbar.TBCustom;
                             for (int x = 0, xs = this.InnerList.Count; x < xs; x++)
                             {
                                 Infragistics.WebUI.UltraWebToolbar.TBCustom c = this.InnerList[x] as Infragistics.WebUI.UltraWebToolbar.TBCustom;
@@ -1002,7 +1002,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 
                         if (idx == -1) // this indicates that no existing have been found, therefore, it needs to be inserted.
                         {
-                            base.List.Insert(Ins, o4);
+                            base.List.Insert(Ins, restored);
                         }
                         else
                         {
@@ -1065,32 +1065,32 @@ namespace Infragistics.WebUI.UltraWebToolbar
                 for ( ; i < sz ; i++ )
                 {
                     o = this.List[i];
-                    Infragistics.WebUI.UltraWebToolbar.TBObject o2 = o as Infragistics.WebUI.UltraWebToolbar.TBObject;
+                    Infragistics.WebUI.UltraWebToolbar.TBObject tbo = o as Infragistics.WebUI.UltraWebToolbar.TBObject;
 
-                    if ( null != o2 ) 
+                    if ( null != tbo ) 
                     {
-                        if ( StateManager.IsDynamic(o2))
+                        if ( StateManager.IsDynamic(tbo))
                         {
-                            System.Web.UI.Pair p = new System.Web.UI.Pair(tnf.Collapse(o2.GetType()), ((IStateManager)o2).SaveViewState()) ;
+                            System.Web.UI.Pair p = new System.Web.UI.Pair(tnf.Collapse(tbo.GetType()), ((IStateManager)tbo).SaveViewState()) ;
                             dynamicModifications.Add(p) ;
                             dynamicIndex.Add(i) ;
                         }
                     }
                     else 
                     {
-                        Infragistics.WebUI.UltraWebToolbar.TBCustom o3 = o as Infragistics.WebUI.UltraWebToolbar.TBCustom ;
+                        Infragistics.WebUI.UltraWebToolbar.TBCustom tbc = o as Infragistics.WebUI.UltraWebToolbar.TBCustom ;
 
-                        if ( o3 != null )
+                        if ( tbc != null )
                         {
                             // Custom items are always marked dirty, so their full state is written
                             // every time.
-                            o3.SetDirty() ;
-                            if (o3.LifeStage == InitLifecycle.Unknown)
-                                o3.InitializeLifetime((int)InitLifecycle.PostInit);
+                            tbc.SetDirty() ;
+                            if (tbc.LifeStage == InitLifecycle.Unknown)
+                                tbc.InitializeLifetime((int)InitLifecycle.PostInit);
 
-                            if ( StateManager.IsDynamic(o3) )
+                            if ( StateManager.IsDynamic(tbc) )
                             {
-                                System.Web.UI.Pair p = new System.Web.UI.Pair(tnf.Collapse(o3.GetType()), ((IStateManager)o3).SaveViewState());
+                                System.Web.UI.Pair p = new System.Web.UI.Pair(tnf.Collapse(tbc.GetType()), ((IStateManager)tbc).SaveViewState());
                                 dynamicModifications.Add(p);
                                 dynamicIndex.Add(i);
                             }
@@ -1105,21 +1105,21 @@ namespace Infragistics.WebUI.UltraWebToolbar
                 {
                     if ( itemCollection[j] is Infragistics.WebUI.UltraWebToolbar.TBObject && this.Contains((Infragistics.WebUI.UltraWebToolbar.TBObject)itemCollection[j]) )
                     {
-                        Infragistics.WebUI.UltraWebToolbar.TBObject o2 = (Infragistics.WebUI.UltraWebToolbar.TBObject)itemCollection[j];
-                        int staticIndex = o2.ParentTxn ;
-                        string key = o2.Key ;
+                        Infragistics.WebUI.UltraWebToolbar.TBObject tbo = (Infragistics.WebUI.UltraWebToolbar.TBObject)itemCollection[j];
+                        int staticIndex = tbo.ParentTxn ;
+                        string key = tbo.Key ;
                         // The key is set to a placeholder and back to mark the item dirty, so
                         // SaveViewState writes its full state.
-                        o2.Key = "Dirty!" ;
-                        o2.Key = key ;
-                        if ( o2.LifeStage == InitLifecycle.PreInit ) 
+                        tbo.Key = "Dirty!" ;
+                        tbo.Key = key ;
+                        if ( tbo.LifeStage == InitLifecycle.PreInit ) 
                         {
                             // The insert position is clamped to the current count, so slot
                             // |ParentTxn|-1 can't go past the end. For example, ParentTxn -3 with
                             // one entry inserts at 1.
                             this.sm.StaticRehydrates.Insert(
-                                Math.Min(sm.StaticRehydrates.Count, Math.Abs(o2.ParentTxn)-1), 
-                                ((IStateManager)o2).SaveViewState());
+                                Math.Min(sm.StaticRehydrates.Count, Math.Abs(tbo.ParentTxn)-1), 
+                                ((IStateManager)tbo).SaveViewState());
 
                             if ( initializedReorderList )
                             {
@@ -1132,7 +1132,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
                                 
                                 // Calculates the target static index of the TBObject.
                                 // NOT THE SAME as object's ActualPosition.
-                                pdsReorderList[c2] = this.StaticIndexOf(o2) ;
+                                pdsReorderList[c2] = this.StaticIndexOf(tbo) ;
                                 c2++ ;
                             }
                         }
