@@ -1612,8 +1612,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
             }
 
             object rpSaved = ((IStateManager)rp).SaveViewState();
-            Style tmp1 = ControlStyle;
-            object tmp = ((IStateManager)tmp1).SaveViewState();
+            object tmp = ((IStateManager)ControlStyle).SaveViewState();
 
             if (itemsView != null || rpSaved != null || tmp != null)
             {
