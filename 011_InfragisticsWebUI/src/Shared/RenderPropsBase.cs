@@ -245,8 +245,7 @@ namespace Infragistics.WebUI.Shared
         [EditorBrowsable(EditorBrowsableState.Never)]
         public virtual object SaveViewState()
         {
-            object obj2 = ((IStateManager)this.ViewState).SaveViewState();
-            return obj2;
+            return ((IStateManager)this.ViewState).SaveViewState();
         }
 
         [EditorBrowsable(EditorBrowsableState.Never)]

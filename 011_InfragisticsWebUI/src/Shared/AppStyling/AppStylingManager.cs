@@ -508,7 +508,7 @@ namespace Infragistics.WebUI.Shared.AppStyling
 				object obj1 = type.InvokeMember("ActiveDocument", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.GetProperty, null, envDte, new object[0]);
 				if ( obj1 != null )
 				{
-					object obj2 = obj1.GetType().InvokeMember("Path", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.GetProperty, null, (object) obj1, new object[0]);
+					object obj2 = obj1.GetType().InvokeMember("Path", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.GetProperty, null, obj1, new object[0]);
 
 					filename = obj2 as string;
 					if ( filename == null || filename.Length == 0 )
