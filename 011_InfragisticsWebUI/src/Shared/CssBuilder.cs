@@ -133,7 +133,7 @@ namespace Infragistics.WebUI.Shared
 
 			builder = new CssBuilder(page, design);
 
-			int length2 = len;
+			int oldLength = len;
 			int index; 
 
 			// Static entries older than five hours are discarded below by resetting the cache.
@@ -148,16 +148,16 @@ namespace Infragistics.WebUI.Shared
 				else
 				{
 					int n = allCssBuilders.Length;
-					CssBuilder[] array2 = new CssBuilder[n + 1];
+					CssBuilder[] newBuilders = new CssBuilder[n + 1];
 					
-					array2[n] = builder;
+					newBuilders[n] = builder;
 
 					while (n-- > 0)
 					{
-						array2[n] = allCssBuilders[n];
+						newBuilders[n] = allCssBuilders[n];
 					}
 
-					allCssBuilders = array2;
+					allCssBuilders = newBuilders;
 				}
 
 				context.Items[RegistrationKey] = allCssBuilders;
@@ -182,7 +182,7 @@ namespace Infragistics.WebUI.Shared
 
 			// When exactly one entry was removed, the freed last slot takes the new builder
 			// without reallocating.
-			if (length2 - len == 1)
+			if (oldLength - len == 1)
 			{
 				staticArray[len] = builder;
 				return builder;
@@ -196,26 +196,26 @@ namespace Infragistics.WebUI.Shared
 				staticTime = DateTime.Now;
 			}
 
-			CssBuilder[] array1;
+			CssBuilder[] newStaticArray;
 			if (len == 0)
 			{
-				array1 = new CssBuilder[1] { builder };
+				newStaticArray = new CssBuilder[1] { builder };
 			}
 			else
 			{
 				int m2 = len;
 					
-				array1 = new CssBuilder[m2 + 1];
+				newStaticArray = new CssBuilder[m2 + 1];
 					
-				array1[m2] = builder;
+				newStaticArray[m2] = builder;
 
 				while (m2-- > 0)
 				{
-					array1[m2] = staticArray[m2];
+					newStaticArray[m2] = staticArray[m2];
 				}
 			}
 
-			staticArray = array1;
+			staticArray = newStaticArray;
 			return builder;
 		}
 		

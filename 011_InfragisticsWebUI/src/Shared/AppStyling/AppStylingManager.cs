@@ -505,12 +505,12 @@ namespace Infragistics.WebUI.Shared.AppStyling
 			if ( AppStylingManagerDesign.GetDTE(provider) != null )
 			{
 				Type type = envType;
-				object obj1 = type.InvokeMember("ActiveDocument", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.GetProperty, null, envDte, new object[0]);
-				if ( obj1 != null )
+				object activeDocument = type.InvokeMember("ActiveDocument", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.GetProperty, null, envDte, new object[0]);
+				if ( activeDocument != null )
 				{
-					object obj2 = obj1.GetType().InvokeMember("Path", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.GetProperty, null, obj1, new object[0]);
+					object documentPath = activeDocument.GetType().InvokeMember("Path", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.GetProperty, null, activeDocument, new object[0]);
 
-					filename = obj2 as string;
+					filename = documentPath as string;
 					if ( filename == null || filename.Length == 0 )
 						return string.Empty;
 					return filename;
