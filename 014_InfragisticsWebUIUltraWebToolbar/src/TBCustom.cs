@@ -47,7 +47,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 			// A new item starts in the unknown lifetime stage, with no transaction and no proof ID
 			// until a collection assigns them.
 			this.il = InitLifecycle.Unknown;
-			this.parentTxn = 0;
+			this.parentTxn = TBObject.TXN_UNATTACHED;
 			this.proofID = Guid.Empty;
 		}
 
@@ -60,7 +60,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 			Controls.Add(custom);
 
 			this.il = InitLifecycle.Unknown;
-			this.parentTxn = 0;
+			this.parentTxn = TBObject.TXN_UNATTACHED;
 			this.proofID = Guid.Empty;
 		}
 

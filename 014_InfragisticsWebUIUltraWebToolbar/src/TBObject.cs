@@ -66,7 +66,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		/// </summary>
 		public TBObject()
 		{
-            this.parentTxn = 0;
+            this.parentTxn = TXN_UNATTACHED;
             this.proofID = System.Guid.Empty;
             this.stateObj = StatefulDictionary.Create();            
 		}
