@@ -42,7 +42,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		{
 			if (button.LifeStage == InitLifecycle.Unknown)
 				button.InitializeLifetime((int)_il);
-			if (button.ParentTxn == 0)
+			if (button.ParentTxn == TBObject.TXN_UNATTACHED)
 				button.ParentTxn = Count;
 			InnerList.Add(button);
 			button.parent = this.Parent;
@@ -101,7 +101,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		{
 			if (btn.LifeStage ==InitLifecycle.Unknown)
 				btn.InitializeLifetime((int)_il);
-			if (btn.ParentTxn == 0)
+			if (btn.ParentTxn == TBObject.TXN_UNATTACHED)
 				btn.ParentTxn = index+1;
 			InnerList.Insert(index, btn);
 			btn.parent = parent; 

@@ -259,9 +259,9 @@ namespace Infragistics.WebUI.UltraWebToolbar
 			tbo.parent = this.toolBar;
 			if  (tbo.LifeStage == InitLifecycle.Unknown)
 				tbo.InitializeLifetime((int)this._il);
-			// A ParentTxn of 0 means unassigned. Count before the add is the 1-based position it
+			// TXN_UNATTACHED (0) means unassigned. Count before the add is the 1-based position it
 			// will get only if it isn't first; the first item of an empty list keeps 0.
-			if (tbo.ParentTxn == 0)
+			if (tbo.ParentTxn == TBObject.TXN_UNATTACHED)
 				tbo.ParentTxn = this.Count ;
 			base.List.Add (tbo);
 			// Items added after tracking has started must track at once, or their later changes
@@ -580,7 +580,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 			tbObj.parent = this.toolBar;
 			if  (tbObj.LifeStage == InitLifecycle.Unknown)
 				tbObj.InitializeLifetime((int)this._il);
-			if (tbObj.ParentTxn == 0)
+			if (tbObj.ParentTxn == TBObject.TXN_UNATTACHED)
 				tbObj.ParentTxn = index + 1;	
 			this.List.Insert(index, tbObj);
 		}
@@ -608,7 +608,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		{
 			if  (custom.LifeStage == InitLifecycle.Unknown)
 				custom.InitializeLifetime((int)this._il);
-			if (custom.ParentTxn == 0)
+			if (custom.ParentTxn == TBObject.TXN_UNATTACHED)
 				custom.ParentTxn = index + 1;	
 			this.List.Insert (index, custom);
 		}
