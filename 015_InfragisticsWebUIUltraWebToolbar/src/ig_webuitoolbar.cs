@@ -113,8 +113,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 	{
 
 		/// <summary>
-		/// Short keys into the state bag. TabIndex and AccessKey in TBFocusable read and write the
-		/// literal "A" and "B", so renaming these requires changing those too.
+		/// Short keys into the state bag; TabIndex and AccessKey in TBFocusable use the first two.
 		/// </summary>
 		internal const string TabIndexID = "A";
 		internal const string AccessKeyID = "B";
@@ -791,14 +790,14 @@ namespace Infragistics.WebUI.UltraWebToolbar
 			{
 				// -2 means no tab index was set on the item. TabIndex0 then falls back to the
 				// toolbar's.
-				object v = ViewState[ "A" ];
+				object v = ViewState[ TBObject.TabIndexID ];
 				if ( v is int )
 					return (int)v;
 				return -2; 
 			} 
 			set
 			{
-				ViewState[ "A" ] = value;
+				ViewState[ TBObject.TabIndexID ] = value;
 			} 
 		}
 		
@@ -814,7 +813,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 		{ 
 			get 
 			{
-				object v = ViewState[ "B" ];
+				object v = ViewState[ TBObject.AccessKeyID ];
 				if ( !(v is string) )
 					return string.Empty;
 				return (string)v; 
@@ -825,7 +824,7 @@ namespace Infragistics.WebUI.UltraWebToolbar
 				// empty string.
 				if ( value != null && value.Length > 1 )
 					throw new ArgumentException( "Value should contain no more than 1 letter." );
-				ViewState[ "B" ] = value;
+				ViewState[ TBObject.AccessKeyID ] = value;
 			} 
 		}
 
