@@ -2781,9 +2781,9 @@ namespace Infragistics.Win.UltraWinToolbars
 		{
 			get
 			{
-				// 0 is the "not cached" marker (CachedValueIsNotSet). Outside a resize, the width
+				// CachedValueIsNotSet is the "not cached" marker. Outside a resize, the width
 				// is recalculated on every call.
-				if (0 != this.cachedMinimumHeaderWidth)
+				if (CachedValueIsNotSet != this.cachedMinimumHeaderWidth)
 					return this.cachedMinimumHeaderWidth;
 
 				return this.CalculateMinimumHeaderToolbarWidth();
