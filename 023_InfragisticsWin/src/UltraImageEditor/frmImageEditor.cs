@@ -711,7 +711,7 @@ namespace Infragistics.Win.UltraImageEditor
 												// Each tag sets the size below; the two unpressed
 												// size buttons are cleared so the three toggle
 												// buttons act as one radio group.
-												int size = 1;
+												int size = BRUSH_SIZE_SMALL;
 												if (tag.Equals("SmallBrush"))
 												{
 													size = BRUSH_SIZE_SMALL;
