@@ -815,7 +815,7 @@ Public Class ShipperConfigurationHandler
 		End Try
 	End Sub
 
-	Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
+	Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
 		Dim document As ShipperConfiguration = Nothing
 		' The XML read here is the parent node's inner XML, which includes the section element
 		' itself. ReadOnlyCustomSectionHandler reads only the section's inner XML, so the two
@@ -854,7 +854,7 @@ Public Class ReadOnlyCustomSectionHandler
         _xs = New XmlSerializer(GetType(ShipperConfiguration))
     End Sub
 
-    Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
+    Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
         Dim document As ShipperConfiguration = Nothing
         document = DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.InnerXml)), ShipperConfiguration)
         Return document
