@@ -816,12 +816,10 @@ Public Class ShipperConfigurationHandler
 	End Sub
 
 	Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
-		Dim document As ShipperConfiguration = Nothing
 		' The XML read here is the parent node's inner XML, which includes the section element
 		' itself. ReadOnlyCustomSectionHandler reads only the section's inner XML, so the two
 		' handlers expect different nesting.
-		document = DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.ParentNode.InnerXml)), ShipperConfiguration)
-		Return document
+		Return DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.ParentNode.InnerXml)), ShipperConfiguration)
 	End Function
 
 	Public Function Serialize(ByVal value As Object) As System.Xml.XmlNode Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Serialize
@@ -855,8 +853,6 @@ Public Class ReadOnlyCustomSectionHandler
     End Sub
 
     Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
-        Dim document As ShipperConfiguration = Nothing
-        document = DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.InnerXml)), ShipperConfiguration)
-        Return document
+        Return DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.InnerXml)), ShipperConfiguration)
     End Function
 End Class

@@ -28,8 +28,7 @@ Public Class DatabaseUtilities
         ' Same-type values compare as trimmed, case-insensitive strings, so " Acme " equals
         ' "ACME".
         If field1.GetType Is field2.GetType Then
-            Dim value1 As Type = field1.GetType
-            If value1 Is GetType(DBNull) Then
+            If field1.GetType Is GetType(DBNull) Then
                 Return True
             Else
                 If String.Compare(field1.ToString.Trim, field2.ToString.Trim, True) = 0 Then

@@ -20,8 +20,7 @@ Public Class MessageCompressionExtension
     Public Overrides Function GetInitializer(ByVal serviceType As Type) As Object
         ' Comma-separated local names, matched exactly and case-sensitively with no trimming, so
         ' "A, B" yields " B".
-        Dim messageList As String = ConfigurationSettings.AppSettings("MessageCompressionExtension.Messages")
-        Return messageList
+        Return ConfigurationSettings.AppSettings("MessageCompressionExtension.Messages")
     End Function
 
     Public Overrides Sub Initialize(ByVal initializer As Object)

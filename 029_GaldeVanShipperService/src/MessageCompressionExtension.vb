@@ -15,8 +15,7 @@ Public Class MessageCompressionExtension
     ''' </summary>
     Public Overrides Function GetInitializer(ByVal serviceType As Type) As Object
 
-        Dim messages As String = ConfigurationSettings.AppSettings("MessageCompressionExtension.Messages")
-        Return messages
+        Return ConfigurationSettings.AppSettings("MessageCompressionExtension.Messages")
 
     End Function
 

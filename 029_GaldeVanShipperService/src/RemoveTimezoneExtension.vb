@@ -16,9 +16,7 @@ Public Class RemoveTimezoneExtension
 
         Dim messages As String = ConfigurationSettings.AppSettings("RemoveTimezoneExtension.Messages")
         Dim localNames As String = ConfigurationSettings.AppSettings("RemoveTimezoneExtension.LocalNames")
-        Dim initializers As String() = New String(){messages, localNames}
-
-        Return initializers
+        Return New String(){messages, localNames}
 
     End Function
 
