@@ -185,7 +185,7 @@ Partial Public Class StringCollection
     Protected Function IListAdd(ByVal value As Object) As Integer
         Return Add(CStr(value))
     End Function
-    Private Function IStringList_Add(ByVal value As Object) As Integer Implements System.Collections.IList.Add
+    Private Function IList_Add(ByVal value As Object) As Integer Implements System.Collections.IList.Add
         Return IListAdd(value)
     End Function
 
@@ -286,7 +286,7 @@ Partial Public Class StringCollection
     Protected Function IListContains(ByVal value As Object) As Boolean
         Return Contains(CStr(value))
     End Function
-    Private Function IStringList_Contains(ByVal value As Object) As Boolean Implements System.Collections.IList.Contains
+    Private Function IList_Contains(ByVal value As Object) As Boolean Implements System.Collections.IList.Contains
         Return Me.IListContains(value)
     End Function
 
@@ -329,7 +329,7 @@ Partial Public Class StringCollection
     Protected Function IListIndexOf(ByVal value As Object) As Integer
         Return IndexOf(CStr(value))
     End Function
-    Private Function IStringList_IndexOf(ByVal value As Object) As Integer Implements System.Collections.IList.IndexOf
+    Private Function IList_IndexOf(ByVal value As Object) As Integer Implements System.Collections.IList.IndexOf
         Return Me.IListIndexOf(value)
     End Function
 
@@ -363,7 +363,7 @@ Partial Public Class StringCollection
     Protected Sub IListInsert(ByVal index As Integer, ByVal value As Object)
         Insert(index, CStr(value))
     End Sub
-    Private Sub IStringList_Insert(ByVal index As Integer, ByVal value As Object) Implements System.Collections.IList.Insert
+    Private Sub IList_Insert(ByVal index As Integer, ByVal value As Object) Implements System.Collections.IList.Insert
         Me.IListInsert(index, value)
     End Sub
 
@@ -387,7 +387,7 @@ Partial Public Class StringCollection
     Protected Sub IListRemove(ByVal value As Object)
         Remove(CStr(value))
     End Sub
-    Private Sub IStringList_Remove(ByVal value As Object) Implements System.Collections.IList.Remove
+    Private Sub IList_Remove(ByVal value As Object) Implements System.Collections.IList.Remove
         Me.IListRemove(value)
     End Sub
 
