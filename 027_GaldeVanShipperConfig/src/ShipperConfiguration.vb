@@ -359,14 +359,14 @@ Public Class ShipperConfiguration
     ''' the next older name is tried.
     ''' </summary>
     Private Shared Sub CopyOldShipperConfig()
-        Dim strOldPath As String = IO.Path.Combine(PrivateAppDataPath, "shipper.config").ToLower
-        Dim strNewPath As String
+        Dim strConfigPath As String = IO.Path.Combine(PrivateAppDataPath, "shipper.config").ToLower
+        Dim strOldPath As String
         For Each strName As String In oldNames
-            strNewPath = strOldPath.Replace(Windows.Forms.Application.ProductName.ToLower, strName.ToLower)
-            If IO.Directory.Exists(IO.Path.GetDirectoryName(strNewPath)) Then
-                If IO.File.Exists(strNewPath) Then
+            strOldPath = strConfigPath.Replace(Windows.Forms.Application.ProductName.ToLower, strName.ToLower)
+            If IO.Directory.Exists(IO.Path.GetDirectoryName(strOldPath)) Then
+                If IO.File.Exists(strOldPath) Then
                     Try
-                        IO.File.Copy(strNewPath, strOldPath, True)
+                        IO.File.Copy(strOldPath, strConfigPath, True)
                     Catch
                         Continue For
                     End Try
@@ -382,11 +382,11 @@ Public Class ShipperConfiguration
     Private Shared Sub CopyOldPrintFormats()
         Dim strPrintPath As String = IO.Path.Combine(IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location), "Print Formats").ToLower
         If IO.Directory.Exists(strPrintPath) Then
-            Dim strNewPath As String
+            Dim strOldPath As String
             For Each strName As String In oldNames
-                strNewPath = strPrintPath.Replace(Windows.Forms.Application.ProductName.ToLower, strName.ToLower)
-                If IO.Directory.Exists(strNewPath) Then
-                    CopyOldPrintFiles(strNewPath, strPrintPath)
+                strOldPath = strPrintPath.Replace(Windows.Forms.Application.ProductName.ToLower, strName.ToLower)
+                If IO.Directory.Exists(strOldPath) Then
+                    CopyOldPrintFiles(strOldPath, strPrintPath)
                     Exit For
                 End If
             Next
