@@ -152,19 +152,19 @@ Public Class DatalayerBase
     Protected Sub OnDataError(ByVal message As String)
         If (Me.DataErrorEvent Is Nothing = False) Then
             Dim args As New ErrorEventArgs(Me.Dsn, message)
-            Dim datalayer As ErrorEventHandler
+            Dim errorHandler As ErrorEventHandler
             For Each handler As [Delegate] In Me.DataErrorEvent.GetInvocationList()
-                datalayer = CType(handler, ErrorEventHandler)
-                If TypeOf datalayer.Target Is System.Windows.Forms.Control Then
+                errorHandler = CType(handler, ErrorEventHandler)
+                If TypeOf errorHandler.Target Is System.Windows.Forms.Control Then
                     If CType( _
                             CType( _
-                                datalayer.Target, System.Windows.Forms.Control _
+                                errorHandler.Target, System.Windows.Forms.Control _
                             ), System.Windows.Forms.Control).IsDisposed = False _
                     Then
-                        DirectCast(datalayer.Target, System.Windows.Forms.Control).BeginInvoke(datalayer, New Object() {Me, args})
+                        DirectCast(errorHandler.Target, System.Windows.Forms.Control).BeginInvoke(errorHandler, New Object() {Me, args})
                     End If
                 Else
-                    datalayer(Me, args)
+                    errorHandler(Me, args)
                 End If
             Next
         End If
