@@ -205,7 +205,7 @@ Public Class ODBCLibrary
         Dim serverName As StringBuilder = New StringBuilder(MAX_DSN_LENGTH)
         Dim description As StringBuilder = New StringBuilder(128)
         Dim nameLength As Integer = 0
-        Dim desciptionLength As Integer = 0
+        Dim descriptionLength As Integer = 0
         Dim dataSourceNames As String()
 
         Try
@@ -220,7 +220,7 @@ Public Class ODBCLibrary
             ' SQL_SUCCESS_WITH_INFO is accepted as success. It is also what ODBC returns when a
             ' name or description is truncated to the buffer.
             sqlReturnCode = SQLDataSources(environment, SQL_DIRECTION.SQL_FETCH_FIRST, serverName, _
-                serverName.Capacity, nameLength, description, description.Capacity, desciptionLength)
+                serverName.Capacity, nameLength, description, description.Capacity, descriptionLength)
             ' SQL_NO_DATA on the first fetch means there are no data sources, and the result is an
             ' empty array.
             If sqlReturnCode <> SQL_RETURN_CODE.SQL_SUCCESS AndAlso sqlReturnCode <> SQL_RETURN_CODE.SQL_SUCCESS_WITH_INFO AndAlso sqlReturnCode <> SQL_RETURN_CODE.SQL_NO_DATA Then
@@ -231,7 +231,7 @@ Public Class ODBCLibrary
                 'Continue getting names until there aren't any more
                 nameList.Add(serverName.ToString)
                 sqlReturnCode = SQLDataSources(environment, SQL_DIRECTION.SQL_FETCH_NEXT, serverName, _
-                    serverName.Capacity, nameLength, description, description.Capacity, desciptionLength)
+                    serverName.Capacity, nameLength, description, description.Capacity, descriptionLength)
                 If sqlReturnCode <> SQL_RETURN_CODE.SQL_SUCCESS AndAlso sqlReturnCode <> SQL_RETURN_CODE.SQL_SUCCESS_WITH_INFO AndAlso sqlReturnCode <> SQL_RETURN_CODE.SQL_NO_DATA Then
                     Throw New ODBCLibraryException("Error getting ODBC data source names.", sqlReturnCode)
                 End If
