@@ -136,7 +136,7 @@ Public Class DatalayerBase
         If key = String.Empty Then
             Throw New ArgumentNullException("key")
         End If
-        _dsn = CType(System.Configuration.ConfigurationSettings.AppSettings(key), String)
+        _dsn = System.Configuration.ConfigurationSettings.AppSettings(key)
         If _dsn = String.Empty Then
             Throw New InvalidOperationException(String.Format("AppSettings({0}) is missing", key))
         End If
@@ -157,9 +157,8 @@ Public Class DatalayerBase
                 errorHandler = CType(handler, ErrorEventHandler)
                 If TypeOf errorHandler.Target Is System.Windows.Forms.Control Then
                     If CType( _
-                            CType( _
                                 errorHandler.Target, System.Windows.Forms.Control _
-                            ), System.Windows.Forms.Control).IsDisposed = False _
+                            ).IsDisposed = False _
                     Then
                         DirectCast(errorHandler.Target, System.Windows.Forms.Control).BeginInvoke(errorHandler, New Object() {Me, args})
                     End If

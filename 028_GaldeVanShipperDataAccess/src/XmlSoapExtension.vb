@@ -139,13 +139,13 @@ Public Class XmlSoapExtension
                 If _oldstream IsNot Nothing Then
                     If TypeOf _oldstream Is System.IDisposable Then
                         ' This closes the stream received in ChainStream as well as the buffer.
-                        CType(_oldstream, System.IDisposable).Dispose()
+                        _oldstream.Dispose()
                     End If
                     _oldstream = Nothing
                 End If
                 If _newstream IsNot Nothing Then
                     If TypeOf _newstream Is System.IDisposable Then
-                        CType(_newstream, System.IDisposable).Dispose()
+                        _newstream.Dispose()
                     End If
                     _newstream = Nothing
                 End If
