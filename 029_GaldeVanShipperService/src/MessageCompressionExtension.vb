@@ -84,13 +84,13 @@ Public Class MessageCompressionExtension
                 ' ReadInnerXml leaves the reader on the node after the end tag. That node is
                 ' copied at once, because the loop's Read would otherwise skip it.
                 Dim innerxml As String = reader.ReadInnerXml()
-                Dim bytearray As Byte() = Encoding.UTF8.GetBytes(innerxml)
+                Dim messageBytes As Byte() = Encoding.UTF8.GetBytes(innerxml)
                 ' The bytes are UTF-8 inner XML, Deflated64 compressed and then Base64 encoded.
                 ' DecompressMessage must use the same method.
-                Dim bytearray2 As Byte() = Xceed.Compression.QuickCompression.Compress(bytearray, Xceed.Compression.CompressionMethod.Deflated64, Xceed.Compression.CompressionLevel.Normal)
-                Dim stringrep As String = Convert.ToBase64String(bytearray2)
+                Dim compressedBytes As Byte() = Xceed.Compression.QuickCompression.Compress(messageBytes, Xceed.Compression.CompressionMethod.Deflated64, Xceed.Compression.CompressionLevel.Normal)
+                Dim compressedText As String = Convert.ToBase64String(compressedBytes)
 
-                writer.WriteString(stringrep)
+                writer.WriteString(compressedText)
                 writer.WriteFullEndElement()
 
                 WriteShallowNode(reader,writer)
@@ -128,14 +128,14 @@ Public Class MessageCompressionExtension
 
                 ' ReadString leaves the reader on the end tag, so the WriteShallowNode call below
                 ' writes the closing element.
-                Dim innertext As String = reader.ReadString()
-                Dim bytearray As Byte() = Convert.FromBase64String(innertext)
-                Dim bytearray2 As Byte() = Xceed.Compression.QuickCompression.Decompress(bytearray, Xceed.Compression.CompressionMethod.Deflated64)
-                Dim stringrep As String = Encoding.UTF8.GetString(bytearray2)
+                Dim compressedText As String = reader.ReadString()
+                Dim compressedBytes As Byte() = Convert.FromBase64String(compressedText)
+                Dim messageBytes As Byte() = Xceed.Compression.QuickCompression.Decompress(compressedBytes, Xceed.Compression.CompressionMethod.Deflated64)
+                Dim messageText As String = Encoding.UTF8.GetString(messageBytes)
                 
                 ' WriteRaw puts the decompressed XML in without escaping, which restores the child
                 ' markup.
-                writer.WriteRaw(stringrep)
+                writer.WriteRaw(messageText)
 
                 WriteShallowNode(reader,writer)
 
