@@ -14,13 +14,13 @@ Public MustInherit Class EmailHelperBase
         'Only want enough arguments to identify shipment
         ' and payment status
         If state Is Nothing Then Exit Sub
-        Dim xactionID As String = CStr(CType(state,Object())(0))
+        Dim shipmentID As String = CStr(CType(state,Object())(0))
         Dim paid As Boolean = CBool(CType(state,Object())(1))
         Dim cwd As String = CStr(CType(state,Object())(2))
 
         ' Don't send mail when can't create order in 
         ' order to allow bad address alerts.
-        If xactionID = String.Empty Then Exit Sub
+        If shipmentID = String.Empty Then Exit Sub
 
         ' Sets the current directory for the whole process, not just this thread.
         Directory.SetCurrentDirectory(cwd)
@@ -45,9 +45,9 @@ Public MustInherit Class EmailHelperBase
 
         If emailHelper Is Nothing Then
             ' With no usable configured helper, the derived class's own override sends the mail.
-            SendEmail(xactionID, paid)
+            SendEmail(shipmentID, paid)
         Else
-            emailHelper.SendEmail(xactionID, paid)
+            emailHelper.SendEmail(shipmentID, paid)
         End If
 
     End Sub
