@@ -245,8 +245,8 @@ Public Class Utility
 	''' </remarks>
 	''' -----------------------------------------------------------------------------
 	Public Shared Sub MergeNewShipments(ByVal shipments As ShipperDataset, ByVal newShipments As ShipperDataset)
-		Dim originalShipment As ShipperDataset.ShipmentsRow
-		For Each originalShipment In newShipments.Shipments
+		Dim newShipment As ShipperDataset.ShipmentsRow
+		For Each newShipment In newShipments.Shipments
 			' Find the shipment in the original shipment set.  If the shipment
 			' does not exist in the original shipment set, then loadDataRow.  If
 			' anything has been changed in the shipment, then mark the changes
@@ -258,13 +258,13 @@ Public Class Utility
 			' loading of data)
 			Dim currentShipment As ShipperDataset.ShipmentsRow = _
 			  shipments.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder( _
-			  originalShipment.StoreShipmentID, originalShipment.StoreName, _
-			  originalShipment.ShipmentIsBackorder)
+			  newShipment.StoreShipmentID, newShipment.StoreName, _
+			  newShipment.ShipmentIsBackorder)
 
 			If currentShipment Is Nothing Then
 				' if the shipment just doesn't exist at all, then add it to the target
 				currentShipment = _
-				  shipments.Shipments.LoadDataRow(originalShipment.ItemArray, _
+				  shipments.Shipments.LoadDataRow(newShipment.ItemArray, _
 				  False)
 			Else
 				' depending on the pick status of the shipment in the current shipment
@@ -285,17 +285,17 @@ Public Class Utility
 					For Each col In shipments.Shipments.Columns
 						If Not col.AutoIncrement _
 						  AndAlso Not currentShipment.IsNull(col) _
-						  AndAlso Not originalShipment.IsNull(col.ColumnName) Then
+						  AndAlso Not newShipment.IsNull(col.ColumnName) Then
 
 							If col.DataType Is GetType(Decimal) Then
-								If CDec(currentShipment(col)) <> CDec(originalShipment(col.ColumnName)) _
+								If CDec(currentShipment(col)) <> CDec(newShipment(col.ColumnName)) _
 								  Then
-									currentShipment(col) = originalShipment(col.ColumnName)
+									currentShipment(col) = newShipment(col.ColumnName)
 								End If
 							Else
 								If currentShipment(col).ToString.Trim <> _
-								  originalShipment(col.ColumnName).ToString.Trim Then
-									currentShipment(col) = originalShipment(col.ColumnName)
+								  newShipment(col.ColumnName).ToString.Trim Then
+									currentShipment(col) = newShipment(col.ColumnName)
 								End If
 							End If
 
@@ -310,25 +310,25 @@ Public Class Utility
 						If col.ColumnName <> "StageID" _
 						  AndAlso Not col.AutoIncrement _
 						  AndAlso Not currentShipment.IsNull(col, DataRowVersion.Original) _
-						  AndAlso Not originalShipment.IsNull(col.ColumnName) Then
+						  AndAlso Not newShipment.IsNull(col.ColumnName) Then
 
 							If col.DataType Is GetType(Decimal) Then
 								If CDec(currentShipment(col, DataRowVersion.Original)) <> _
-								  CDec(originalShipment(col.ColumnName)) Then
+								  CDec(newShipment(col.ColumnName)) Then
 									differences.Add(String.Format( _
 									  "{0} old value was {1}, new value is {2}", _
 									  col.ColumnName, _
 									  currentShipment(col, DataRowVersion.Original), _
-									  originalShipment(col.ColumnName)))
+									  newShipment(col.ColumnName)))
 								End If
 							Else
 								If currentShipment(col, DataRowVersion.Original).ToString <> _
-								  originalShipment(col.ColumnName).ToString Then
+								  newShipment(col.ColumnName).ToString Then
 									differences.Add(String.Format( _
 									  "{0} old value was: '{1}', new value is '{2}'", _
 									  col.ColumnName, currentShipment(col, _
 									  DataRowVersion.Original), _
-									  originalShipment(col.ColumnName)))
+									  newShipment(col.ColumnName)))
 								End If
 							End If
 						End If
@@ -343,10 +343,10 @@ Public Class Utility
 							conflictText.Append(difference + "; ")
 						Next
 						conflictText.Length -= 2
-						Dim con As ShipperDataset.ShipmentConflictsRow = _
-						  shipments.ShipmentConflicts.Rows.Add(originalShipment.ItemArray)
-						con.ConflictText = conflictText.ToString + "."
-						con.ConflictType = 6
+						Dim conflict As ShipperDataset.ShipmentConflictsRow = _
+						  shipments.ShipmentConflicts.Rows.Add(newShipment.ItemArray)
+						conflict.ConflictText = conflictText.ToString + "."
+						conflict.ConflictType = 6
 					End If
 				End If
 			End If
@@ -354,7 +354,7 @@ Public Class Utility
 			' next, we need to compare the children of the shipment to see if there
 			' are new items or attributes added to the shipment.
 			Dim newItems As ShipperDataset.ItemsRow() = _
-			  CType(originalShipment.GetChildRows("ShipmentsItems"), _
+			  CType(newShipment.GetChildRows("ShipmentsItems"), _
 			  ShipperDataset.ItemsRow())
 			Dim currentItems As ShipperDataset.ItemsRow() = _
 			  CType(currentShipment.GetChildRows("ShipmentsItems"), _
@@ -419,7 +419,7 @@ Public Class Utility
 				  Columns
 				Dim index As Integer
 				For index = 0 To newItems.Length - 1
-					Dim originalItem As ShipperDataset.ItemsRow = newItems(index)
+					Dim newItem As ShipperDataset.ItemsRow = newItems(index)
 					Dim currentItem As ShipperDataset.ItemsRow = currentItems(index)
 
 					Dim itemColumn As DataColumn
@@ -428,15 +428,15 @@ Public Class Utility
 						' keys (parent side)
 						If Array.IndexOf(primaryKey, itemColumn) = -1 AndAlso _
 						  Array.IndexOf(relValues, itemColumn) = -1 AndAlso _
-						  Not originalItem.IsNull(itemColumn.ColumnName) Then
+						  Not newItem.IsNull(itemColumn.ColumnName) Then
 
 							If currentItem.IsNull(itemColumn.ColumnName) Then
 								' the current value is blank, so overwrite 
 								currentItem(itemColumn.ColumnName) = _
-								  originalItem(itemColumn.ColumnName)
+								  newItem(itemColumn.ColumnName)
 							Else
 								If currentItem(itemColumn.ColumnName).ToString = _
-								  originalItem(itemColumn.ColumnName).ToString _
+								  newItem(itemColumn.ColumnName).ToString _
 								  Then
 									' the values are the same, so no changes
 								Else
@@ -444,7 +444,7 @@ Public Class Utility
 									' value.  Since it isn't picked yet, no conflict or
 									' item change will be noted
 									currentItem(itemColumn.ColumnName) = _
-									  originalItem(itemColumn.ColumnName)
+									  newItem(itemColumn.ColumnName)
 								End If
 							End If
 						End If
@@ -456,18 +456,18 @@ Public Class Utility
 					Dim currentAttributes As ShipperDataset.ItemAttributesRow() = _
 					  CType(currentItem.GetChildRows("ItemsItemAttributes"), _
 					  ShipperDataset.ItemAttributesRow())
-					Dim originalAttributes As ShipperDataset.ItemAttributesRow() = _
-					  CType(originalItem.GetChildRows("ItemsItemAttributes"), _
+					Dim newAttributes As ShipperDataset.ItemAttributesRow() = _
+					  CType(newItem.GetChildRows("ItemsItemAttributes"), _
 					  ShipperDataset.ItemAttributesRow())
-					If currentAttributes.Length <> originalAttributes.Length Then
+					If currentAttributes.Length <> newAttributes.Length Then
 						' in this case, delete all current attributes and then add all 
 						Dim currentAttr As ShipperDataset.ItemAttributesRow
 						For Each currentAttr In currentAttributes
 							currentAttr.Delete()
 						Next
-						Dim originalAttr As ShipperDataset.ItemAttributesRow
-						For Each originalAttr In originalAttributes
-							Dim values As Object() = originalAttr.ItemArray
+						Dim newAttr As ShipperDataset.ItemAttributesRow
+						For Each newAttr In newAttributes
+							Dim values As Object() = newAttr.ItemArray
 							values(newShipments.ItemAttributes.AttributeIDColumn. _
 							  Ordinal) = Nothing
 							values(newShipments.ItemAttributes.ItemIDColumn. _
@@ -478,9 +478,9 @@ Public Class Utility
 						' assuming there are the same number of attributes, then
 						' compare them so that updates get made properly
 						Dim j As Integer
-						For j = 0 To originalAttributes.Length - 1
-							Dim originalAttr As ShipperDataset.ItemAttributesRow = _
-							  originalAttributes(j)
+						For j = 0 To newAttributes.Length - 1
+							Dim newAttr As ShipperDataset.ItemAttributesRow = _
+							  newAttributes(j)
 							Dim currentAttr As ShipperDataset.ItemAttributesRow = _
 							  currentAttributes(j)
 							Dim attributeColumn As DataColumn
@@ -493,7 +493,7 @@ Public Class Utility
 								If Array.IndexOf(attributePrimaryKey, _
 								  attributeColumn) = -1 AndAlso Array.IndexOf( _
 								  attributeRelValues, attributeColumn) = -1 _
-								  AndAlso Not originalAttr.IsNull(attributeColumn. _
+								  AndAlso Not newAttr.IsNull(attributeColumn. _
 								  ColumnName) Then
 
 									If currentAttr.IsNull(attributeColumn. _
@@ -501,10 +501,10 @@ Public Class Utility
 										' the current value is blank, so
 										' overwrite 
 										currentAttr(attributeColumn.ColumnName) = _
-										originalAttr(attributeColumn.ColumnName)
+										newAttr(attributeColumn.ColumnName)
 									Else
 										If currentAttr(attributeColumn. _
-										  ColumnName).ToString = originalAttr( _
+										  ColumnName).ToString = newAttr( _
 										  attributeColumn.ColumnName).ToString _
 										  Then
 											' the values are the same, so no 
@@ -517,7 +517,7 @@ Public Class Utility
 											' conflict or item change will be 
 											' noted
 											currentAttr(attributeColumn. _
-											  ColumnName) = originalAttr( _
+											  ColumnName) = newAttr( _
 											  attributeColumn.ColumnName)
 										End If
 									End If
@@ -531,20 +531,20 @@ Public Class Utility
 					  CType( _
 					  currentItem.GetChildRows("ItemsItemGiftWraps"), _
 					  ShipperDataset.ItemGiftWrapsRow())
-					Dim originalGiftWraps As ShipperDataset.ItemGiftWrapsRow() = _
+					Dim newGiftWraps As ShipperDataset.ItemGiftWrapsRow() = _
 					  CType( _
-					  originalItem.GetChildRows("ItemsItemGiftWraps"), _
+					  newItem.GetChildRows("ItemsItemGiftWraps"), _
 					  ShipperDataset.ItemGiftWrapsRow())
-					If currentGiftWraps.Length <> originalGiftWraps.Length Then
+					If currentGiftWraps.Length <> newGiftWraps.Length Then
 						' in this case, delete all current gift wraps and then
 						' add all 
 						Dim currentGiftWrap As ShipperDataset.ItemGiftWrapsRow
 						For Each currentGiftWrap In currentGiftWraps
 							currentGiftWrap.Delete()
 						Next
-						Dim originalGiftWrap As ShipperDataset.ItemGiftWrapsRow
-						For Each originalGiftWrap In originalGiftWraps
-							Dim values As Object() = originalGiftWrap.ItemArray
+						Dim newGiftWrap As ShipperDataset.ItemGiftWrapsRow
+						For Each newGiftWrap In newGiftWraps
+							Dim values As Object() = newGiftWrap.ItemArray
 							values(newShipments.ItemGiftWraps.GiftWrapIDColumn. _
 							  Ordinal) = Nothing
 							values(newShipments.ItemGiftWraps.ItemIDColumn. _
@@ -555,9 +555,9 @@ Public Class Utility
 
 						' then compare them so that updates get made properly
 						Dim j As Integer
-						For j = 0 To originalGiftWraps.Length - 1
-							Dim originalGiftWrap As ShipperDataset.ItemGiftWrapsRow = _
-							  originalGiftWraps(j)
+						For j = 0 To newGiftWraps.Length - 1
+							Dim newGiftWrap As ShipperDataset.ItemGiftWrapsRow = _
+							  newGiftWraps(j)
 							Dim currentGiftWrap As ShipperDataset.ItemGiftWrapsRow = _
 							  currentGiftWraps(j)
 							Dim giftWrapColumn As DataColumn
@@ -570,7 +570,7 @@ Public Class Utility
 								If Array.IndexOf(giftWrapPrimaryKey, _
 								  giftWrapColumn) = -1 AndAlso Array.IndexOf( _
 								  giftWrapRelValues, giftWrapColumn) = -1 AndAlso _
-								  Not originalGiftWrap.IsNull(giftWrapColumn. _
+								  Not newGiftWrap.IsNull(giftWrapColumn. _
 								  ColumnName) Then
 
 									If currentGiftWrap.IsNull(giftWrapColumn. _
@@ -579,12 +579,12 @@ Public Class Utility
 										' overwrite 
 										currentGiftWrap( _
 										  giftWrapColumn.ColumnName) = _
-										  originalGiftWrap(giftWrapColumn. _
+										  newGiftWrap(giftWrapColumn. _
 										  ColumnName)
 									Else
 										If currentGiftWrap(giftWrapColumn. _
 										  ColumnName).ToString = _
-										  originalGiftWrap(giftWrapColumn. _
+										  newGiftWrap(giftWrapColumn. _
 										  ColumnName).ToString Then
 											' the values are the same, so no 
 											' changes
@@ -597,7 +597,7 @@ Public Class Utility
 											' noted
 											currentGiftWrap( _
 											  giftWrapColumn.ColumnName) = _
-											  originalGiftWrap( _
+											  newGiftWrap( _
 											  giftWrapColumn.ColumnName)
 										End If
 									End If
@@ -617,18 +617,18 @@ Public Class Utility
 		' if the shipment was not open, then we don't really care as we didn't send
 		' it anyway.  If the shipment was open, then we need to look for it and 
 		' set its stage to received updates and set the conflict text.
-		Dim copy2 As ShipperDataset.ShipmentsRow
-		For Each copy2 In shipments.Shipments.Select( _
+		Dim openShipment As ShipperDataset.ShipmentsRow
+		For Each openShipment In shipments.Shipments.Select( _
 		  "StageID=1 OR StageID=2")
 			If shipments.ShipmentConflicts. _
 			  FindByStoreShipmentIDStoreNameShipmentIsBackorder( _
-			  copy2.StoreShipmentID, copy2.StoreName, copy2.ShipmentIsBackorder) _
+			  openShipment.StoreShipmentID, openShipment.StoreName, openShipment.ShipmentIsBackorder) _
 			  Is Nothing Then
 
 				If newShipments.Shipments. _
 				  FindByStoreShipmentIDStoreNameShipmentIsBackorder( _
-				  copy2.StoreShipmentID, copy2.StoreName, _
-				  copy2.ShipmentIsBackorder) Is Nothing Then
+				  openShipment.StoreShipmentID, openShipment.StoreName, _
+				  openShipment.ShipmentIsBackorder) Is Nothing Then
 
 					' in this case, we need to delete the shipment because no 
 					' messages came back on it in the last receive.  However, we
@@ -640,12 +640,12 @@ Public Class Utility
 					' get deleted if any update came back on it, but this is 
 					' the best assumption we can make at this point.  It also
 					' assumes that the name of the store doesn't change.
-					If copy2.StageID = 2 Then
-						shipments.ShipmentUpdates.Rows.Add(copy2.ItemArray)
+					If openShipment.StageID = 2 Then
+						shipments.ShipmentUpdates.Rows.Add(openShipment.ItemArray)
 					End If
-					copy2.Delete()
+					openShipment.Delete()
 				Else
-					If copy2.StageID = 2 Then
+					If openShipment.StageID = 2 Then
 						' by now, we know that there were no merge errors. If
 						' the shipment is not picked up at the store yet, then
 						' it has been removed from the store and needs to be 
@@ -661,7 +661,7 @@ Public Class Utility
 						' reference and enforce actually removing those records
 						' from the shipper service. 
 						Dim x As ShipperDataset.ItemsRow
-						For Each x In copy2.GetItemsRows
+						For Each x In openShipment.GetItemsRows
 							Dim attr As ShipperDataset.ItemAttributesRow
 							For Each attr In x.GetItemAttributesRows
 								shipments.ItemAttributes. _
@@ -674,14 +674,14 @@ Public Class Utility
 							Next
 							shipments.Items.RemoveItemsRow(x)
 						Next
-						shipments.Shipments.RemoveShipmentsRow(copy2)
+						shipments.Shipments.RemoveShipmentsRow(openShipment)
 					End If
 				End If
 			Else
 
 				'	 the shipment has a conflict now, so it hasn't been sent
 				'  and therefore should never be deleted or updated.
-				shipments.Shipments.RemoveShipmentsRow(copy2)
+				shipments.Shipments.RemoveShipmentsRow(openShipment)
 			End If
 		Next
 	End Sub
