@@ -346,7 +346,7 @@ Public Class Utility
 						Dim conflict As ShipperDataset.ShipmentConflictsRow = _
 						  shipments.ShipmentConflicts.Rows.Add(newShipment.ItemArray)
 						conflict.ConflictText = conflictText.ToString + "."
-						conflict.ConflictType = 6
+						conflict.ConflictType = ShipperServiceBase.ConflictType.ShipmentChanged
 					End If
 				End If
 			End If
