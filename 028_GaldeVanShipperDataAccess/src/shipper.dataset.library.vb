@@ -229,9 +229,8 @@ Public Class ShipperDatasetLibrary
 					Case "StageID"
 						If shipment.IsStageIDNull Then
 							' ValidateShipmentsRow requires StageID to be a defined
-							' Config.ShipmentStages value. This default only passes that check if
-							' 1 is one of them.
-							shipment.StageID = 1
+							' Config.ShipmentStages value.
+							shipment.StageID = Config.ShipmentStages.Inbox
 							returnvalue += 1
 						End If
 					Case "OrderID"
@@ -263,10 +262,9 @@ Public Class ShipperDatasetLibrary
 						End If
 					Case "ConflictType"
 						If shipment.IsConflictTypeNull Then
-							' Shipments default ConflictType to 0. The conflict backfill uses 1
-							' and the update backfill uses NoConflict, so the three defaults are
-							' not interchangeable.
-							shipment.ConflictType = 0
+							' Shipments default ConflictType to NoConflict, as updates do; the
+							' conflict backfill uses StoreConflict.
+							shipment.ConflictType = ShipperService.ConflictType.NoConflict
 							returnvalue += 1
 						End If
 					Case "ConflictText"
@@ -633,7 +631,7 @@ Public Class ShipperDatasetLibrary
 					'do nothing, since this is the key
 				Case "StageID"
 					If conflict.IsStageIDNull Then
-						conflict.StageID = 1
+						conflict.StageID = Config.ShipmentStages.Inbox
 					End If
 				Case "OrderID"
 					If conflict.IsOrderIDNull Then
@@ -657,10 +655,9 @@ Public Class ShipperDatasetLibrary
 					End If
 				Case "ConflictType"
 					If conflict.IsConflictTypeNull Then
-						' Conflict rows default ConflictType to the literal 1.
-						' ValidateShipmentConflictsRow rejects NoConflict and undefined values, so
-						' this default only passes if 1 is a defined value other than NoConflict.
-						conflict.ConflictType = 1
+						' Conflict rows default ConflictType to StoreConflict, a defined value
+						' other than the NoConflict that ValidateShipmentConflictsRow rejects.
+						conflict.ConflictType = ShipperService.ConflictType.StoreConflict
 					End If
 				Case "ConflictText"
 					If conflict.IsConflictTextNull Then
@@ -940,7 +937,7 @@ Public Class ShipperDatasetLibrary
 					'do nothing, since this is the key
 				Case "StageID"
 					If update.IsStageIDNull Then
-						update.StageID = 1
+						update.StageID = Config.ShipmentStages.Inbox
 					End If
 				Case "OrderID"
 					If update.IsOrderIDNull Then
@@ -1381,7 +1378,7 @@ Public Class ShipperDatasetLibrary
 
         If String.Compare(shipment.StoreName, storename, True, System.Globalization.CultureInfo.CurrentUICulture) <> 0 Then Return False
         ' A null StageID is rejected before the enum check reads the value. BackfillShipmentsRow
-        ' would otherwise have replaced it with 1.
+        ' would otherwise have replaced it with Inbox.
         If shipment.IsStageIDNull Then Return False
 
         'make sure the enum value is defined
