@@ -815,13 +815,11 @@ Public Class ShipperConfigurationHandler
 		End Try
 	End Sub
 
-	Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
-		Dim document As ShipperConfiguration = Nothing
+	Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
 		' The XML read here is the parent node's inner XML, which includes the section element
 		' itself. ReadOnlyCustomSectionHandler reads only the section's inner XML, so the two
 		' handlers expect different nesting.
-		document = DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.ParentNode.InnerXml)), ShipperConfiguration)
-		Return document
+		Return DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.ParentNode.InnerXml)), ShipperConfiguration)
 	End Function
 
 	Public Function Serialize(ByVal value As Object) As System.Xml.XmlNode Implements GaldeVan.ApplicationBlocks.ConfigurationManagement.IConfigurationSectionHandlerWriter.Serialize
@@ -854,9 +852,7 @@ Public Class ReadOnlyCustomSectionHandler
         _xs = New XmlSerializer(GetType(ShipperConfiguration))
     End Sub
 
-    Public Function Create(ByVal parent As Object, ByVal hmm As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
-        Dim document As ShipperConfiguration = Nothing
-        document = DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.InnerXml)), ShipperConfiguration)
-        Return document
+    Public Function Create(ByVal parent As Object, ByVal configContext As Object, ByVal configSection As System.Xml.XmlNode) As Object Implements System.Configuration.IConfigurationSectionHandler.Create
+        Return DirectCast(_xs.Deserialize(New System.IO.StringReader(configSection.InnerXml)), ShipperConfiguration)
     End Function
 End Class
