@@ -54,8 +54,8 @@ add_app() {
 # stand-in (stubs/Bvc5Store: webservices3.asmx, and BVSoftware.Bvc5.Core, which the service loads
 # by name for the store information), so the two see one store.
 add_app /bvc5 "$ROOT/host/bvc5" "$ROOT/stubs/Bvc5Store/Bvc5Store.vbproj" "$ROOT/host/admin" "$ROOT/stubs/Bvc5Store/site"
-add_app /bvc2004 "$ROOT/host/bvc2004" "$ROOT/030_GaldeVanShipperServiceBVC2004/src/GaldeVanShipperServiceBVC2004.vbproj" "$ROOT/host/admin"
-add_app /storefront7 "$ROOT/host/storefront7" "$ROOT/032_GaldeVanShipperServiceStoreFront/src/GaldeVanShipperServiceStoreFront.vbproj" "$ROOT/host/admin"
+add_app /bvc2004 "$ROOT/host/bvc2004" "$ROOT/GaldeVan.ShipperService.BVC2004/src/GaldeVan.ShipperService.BVC2004.vbproj" "$ROOT/host/admin"
+add_app /storefront7 "$ROOT/host/storefront7" "$ROOT/GaldeVan.ShipperService.StoreFront7/src/GaldeVan.ShipperService.StoreFront7.vbproj" "$ROOT/host/admin"
 
 cat > "$RUN/nginx.conf" <<NGINX
 worker_processes 1;

@@ -1,5 +1,5 @@
 ' Stand-in for the suite's serialization binders, Infragistics.Shared.Serialization.Binder and its Infragistics.Win
-' subclass, the base of the explorer bar's Binder (016): BindToType finds the type by its name in the named assembly.
+' subclass, the base of the explorer bar's Binder (Infragistics.Win.UltraWinExplorerBar): BindToType finds the type by its name in the named assembly.
 Namespace Infragistics.[Shared].Serialization
 
     Public Class Binder

@@ -1,5 +1,5 @@
 ' Stand-in for OleDbHelper, the OLE DB twin of the data access block's SqlHelper, which the
-' StoreFront adapters (032 and 006) call. Written from those calls alone: each method runs a command
+' StoreFront adapters (StoreFront7 and StoreFront) call. Written from those calls alone: each method runs a command
 ' text (positional ? parameters in the order given) on a connection made from a connection string,
 ' on an open connection, or inside a transaction. Mono has no OLE DB provider: there these calls fail
 ' when the connection opens.

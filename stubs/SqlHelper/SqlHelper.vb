@@ -1,5 +1,5 @@
 ' Stand-in for SqlHelper of the data access application block (Microsoft.ApplicationBlocks.Data),
-' which 030's StoreDatalayer and BVC2004MissingServices call. Written from those calls alone: each
+' which BVC2004's StoreDatalayer and BVC2004MissingServices call. Written from those calls alone: each
 ' method opens a SqlClient connection from the connection string and runs a command text or a stored
 ' procedure. A stored procedure called with bare values gets its parameters from the server
 ' (SqlCommandBuilder.DeriveParameters) and the values in their order; a value that is itself a

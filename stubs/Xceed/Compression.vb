@@ -1,5 +1,5 @@
 ' Stand-in for the licensed component Xceed.Compression, written from its callers
-' (MessageCompressionExtension in 028 and 029). The component needs a purchased licence key; no
+' (MessageCompressionExtension in DataAccess and ShipperService). The component needs a purchased licence key; no
 ' key is valid here, so Compress and Decompress always refuse with a LicenseException. The
 ' shipped configurations leave the compression extension off.
 Imports System.ComponentModel

@@ -1,6 +1,6 @@
 #!/bin/bash
 # Stand-in for the four carriers' desktop software (FedEx Ship Manager, DHL EasyShip, Endicia Galaxy,
-# UPS WorldShip) as far as the carrier plug-ins 001/003/025/026 reach it: their ODBC exchange tables
+# UPS WorldShip) as far as the carrier plug-ins (GaldeVan.Shipper.CarrierAccess.*) reach it: their ODBC exchange tables
 # (Inbox/Outbox) in a private MariaDB (one database per carrier, socket only, no TCP), the unixODBC
 # drivers and DSNs, the Windows registry keys (Mono's registry under MONO_REGISTRY_PATH), the Mono
 # dllmap of the ODBC installer library, and the files each carrier's Initialize reads.

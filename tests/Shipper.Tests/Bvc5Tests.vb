@@ -8,7 +8,7 @@ Imports Bvc5 = GaldeVan.ShipperService.Bvc5
 Imports P = GaldeVan.ShipperService.Bvc5.BVC5Services3
 
 ''' <summary>
-''' The jobs of the Shipper Service for BVC5 (031) against the store stand-in (stubs/Bvc5Store)
+''' The jobs of the Shipper Service for BVC5 (GaldeVan.ShipperService.Bvc5) against the store stand-in (stubs/Bvc5Store)
 ''' served by host/start.sh on 127.0.0.1:8080 (HOST_PORT, as there), started here when it is not running. Behind the
 ''' licence, each job runs in an application domain configured as the service's web application,
 ''' on a service that the test builds with its own ExtendedLicense.

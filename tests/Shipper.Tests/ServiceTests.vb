@@ -7,7 +7,7 @@ Imports System.Xml
 Imports GaldeVan.ShipperService.Config
 Imports Svc = GaldeVan.ShipperService
 
-' The ShipperService core (029) and its configuration (007) as a store's site runs them: each test
+' The ShipperService core (GaldeVan.ShipperService) and its configuration (GaldeVan.ShipperService.Config) as a store's site runs them: each test
 ' runs in an application domain whose config file is the host's web.config (host/bvc5), with
 ' ShipperService.config in a folder of the test's own.
 Public Class ServiceTests
@@ -47,7 +47,7 @@ Public Class ServiceTests
         End Try
     End Sub
 
-    ' A token as the desktop asks for it (028's agent builds the request from the serial number).
+    ' A token as the desktop asks for it (DataAccess's agent builds the request from the serial number).
     Friend Shared Function IssueToken(ByVal service As StoreService, ByVal serial As String) As String
         Dim request As MethodInfo = GetType(GaldeVan.Shipper.DataAccess.WebServicesAgentBase).GetMethod("GetEncryptedServiceRequest", BindingFlags.NonPublic Or BindingFlags.Static)
         service.Username = New Svc.ShipperServiceBase.UsernameToken()

@@ -8,7 +8,7 @@ Imports Bvc2004 = GaldeVan.ShipperService.BVC2004
 Imports Svc = GaldeVan.ShipperService
 
 ''' <summary>
-''' What the BVC 2004 (030) and StoreFront 7 (032) adapters do without their stores: StoreFront's
+''' What the BVC 2004 and StoreFront 7 adapters do without their stores: StoreFront's
 ''' stored password layout, BVC 2004's shipping method types, address building and the shipment
 ''' quantities an order item's status gives, and the BVC 2004 service's calls to its store's web service
 ''' (a listener of the test's own). SQL Server and OLE DB can't run here. The rules are private to the
@@ -185,7 +185,7 @@ Public Class StoreAdapterJobs
 End Class
 
 ''' <summary>
-''' The BVC 2004 service (030) behind the test's licence, in a web application whose StandardURL is
+''' The BVC 2004 service behind the test's licence, in a web application whose StandardURL is
 ''' the test's store: each of the service's store jobs, as far as it gets without SQL Server.
 ''' </summary>
 Public Class Bvc2004Jobs
@@ -196,7 +196,7 @@ Public Class Bvc2004Jobs
         HttpContext.Current = New HttpContext(New System.Web.Hosting.SimpleWorkerRequest("shipperservice1.asmx", String.Empty, New IO.StringWriter()))
         Dim service As Bvc2004.ShipperService = CType(FormatterServices.GetUninitializedObject(GetType(Bvc2004.ShipperService)), Bvc2004.ShipperService)
         GetType(Svc.ShipperServiceBase).GetField("_license", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(service, New GaldeVan.Licensing.ExtendedLicense(SERIAL))
-        ' A token of the same licence (030 takes the user's salt from SQL Server).
+        ' A token of the same licence (the BVC 2004 adapter takes the user's salt from SQL Server).
         Dim issuer As New StoreService(SERIAL)
         service.Token = New Svc.ShipperServiceBase.RequestToken()
         service.Token.Value = ServiceTests.IssueToken(issuer, SERIAL)
