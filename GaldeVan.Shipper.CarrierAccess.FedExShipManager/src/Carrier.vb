@@ -14,6 +14,8 @@ Public Class Carrier
     Protected Shared _folderIcon As Bitmap
     Protected Shared _largeIcon As Bitmap
     Protected Shared _smallIcon As Bitmap
+    Private Shared _instanceCount As Integer
+    Private _disposed As Boolean
 
 #End Region
 
@@ -118,19 +120,28 @@ Public Class Carrier
 
     End Sub
 
+    Public Sub New()
+        Threading.Interlocked.Increment(_instanceCount)
+    End Sub
+
 #End Region
 
 
 #Region "IDisposable Interface"
 
     ''' <summary>
-    ''' The bitmaps are shared by all instances. After any instance is disposed, every
-    ''' instance's icon properties return disposed images.
+    ''' The bitmaps are shared by all instances, so they are disposed only when the last
+    ''' instance is disposed.
     ''' </summary>
     Public Sub Dispose() Implements System.IDisposable.Dispose
-        _folderIcon.Dispose()
-        _largeIcon.Dispose()
-        _smallIcon.Dispose()
+        If Not _disposed Then
+            _disposed = True
+            If Threading.Interlocked.Decrement(_instanceCount) = 0 Then
+                _folderIcon.Dispose()
+                _largeIcon.Dispose()
+                _smallIcon.Dispose()
+            End If
+        End If
 
         ' The data layer is a single shared instance, so it is disposed only if nothing has
         ' disposed it already.
@@ -199,7 +210,7 @@ Public Class Carrier
         If _isActive Then
             ShipManagerDatalayer.Instance.BeginUpdate()
         Else
-            Throw New InvalidOperationException(String.Concat(Name, " is not active."))
+            Throw New CarrierException(Guid, String.Concat(Name, " is not active."))
         End If
     End Sub
 
@@ -387,13 +398,17 @@ Public Class Carrier
     Public Function UpdateShipmentInInbox(ByVal shipment As DataAccess.ShipperService.ShipperDataset.ShipmentsRow, ByVal extraFields As System.Collections.Specialized.NameValueCollection) As Integer Implements ICarrierInterface.UpdateShipmentInInbox
         If _isActive Then
             ' Keep the service name to restore it afterwards
-            Dim serviceName As String = String.Empty
+            Dim serviceName As String = Nothing
+            Dim serviceWasNull As Boolean = shipment.IsShipmentServiceNull
+            ' Company value moved to the attention name, if any
+            Dim movedCompany As String = Nothing
 
             Try
 
                 ' Ensure ship to attention name is not empty
                 If shipment.IsShipToAttentionNull OrElse shipment.ShipToAttention = String.Empty Then
                     shipment.ShipToAttention = shipment.ShipToCompany
+                    movedCompany = shipment.ShipToCompany
                     shipment.ShipToCompany = String.Empty
                 End If
 
@@ -438,6 +453,8 @@ Public Class Carrier
                 ' value. Convert.ToString turns a DBNull column into an empty string.
                 If extraFields.Item("RecipientID") = String.Empty Then
                     shipToId = String.Empty
+                ElseIf extraFields.Item("RecipientID") = "ShipToCompany" AndAlso movedCompany IsNot Nothing Then
+                    shipToId = movedCompany
                 Else
                     shipToId = Convert.ToString(shipment(extraFields.Item("RecipientID")))
                 End If
@@ -459,7 +476,11 @@ Public Class Carrier
                 Try
                     ' Errors while restoring the name are ignored so they don't hide the
                     ' original exception or the return value.
-                    shipment.ShipmentService = serviceName
+                    If serviceWasNull Then
+                        shipment.SetShipmentServiceNull()
+                    ElseIf serviceName IsNot Nothing Then
+                        shipment.ShipmentService = serviceName
+                    End If
                 Catch
                 End Try
             End Try
