@@ -134,16 +134,28 @@ Public Class Carrier
             "GaldeVan.Shipper.CarrierAccess.DHLEasyShip.SmallIcon.png"), False)
     End Sub
 
+    Private Shared _instanceCount As Integer
+    Private _disposed As Boolean
+
+    Public Sub New()
+        Threading.Interlocked.Increment(_instanceCount)
+    End Sub
+
     ''' <summary>
-    ''' The bitmaps are shared fields, so disposing them here affects every instance of this
-    ''' class.
+    ''' The bitmaps are shared fields, so they are disposed only when the last instance of
+    ''' this class is disposed.
     ''' </summary>
     Public Sub Dispose() Implements System.IDisposable.Dispose
         ' Take care of the created images.
         '
-        _folderIcon.Dispose()
-        _largeIcon.Dispose()
-        _smallIcon.Dispose()
+        If Not _disposed Then
+            _disposed = True
+            If Threading.Interlocked.Decrement(_instanceCount) = 0 Then
+                _folderIcon.Dispose()
+                _largeIcon.Dispose()
+                _smallIcon.Dispose()
+            End If
+        End If
 
         ' Take care of the singleton(s).
         '
@@ -291,7 +303,7 @@ Public Class Carrier
         If _isActive = True Then
             EasyShipDatalayer.Instance.BeginUpdate()
         Else
-            Throw New InvalidOperationException(Name & " is not active.")
+            Throw New CarrierException(Guid, Name & " is not active.")
         End If
     End Sub
 
@@ -570,8 +582,9 @@ Public Class Carrier
     '
     Public Function UpdateShipmentInInbox(ByVal shipment As ShipperDataset.ShipmentsRow, ByVal extraFields As Collections.Specialized.NameValueCollection) As Integer Implements ICarrierInterface.UpdateShipmentInInbox
         If _isActive = True Then
-            ' sname starts out empty, and the Finally block writes it back to the row.
-            Dim sname As String = String.Empty
+            ' sname stays Nothing until the service is read, and only then does the Finally
+            ' block write it back to the row.
+            Dim sname As String = Nothing
 
             ' DHL EasyShip wants to ship an order with an attention line...
             '
@@ -622,7 +635,7 @@ Public Class Carrier
                     ' arrived with, even though the data layer was given the carrier code. Any
                     ' error from this restore is swallowed, so it cannot replace an exception
                     ' already on its way out.
-                    shipment.ShipmentService = sname
+                    If sname IsNot Nothing Then shipment.ShipmentService = sname
                 Catch
                 End Try
             End Try
