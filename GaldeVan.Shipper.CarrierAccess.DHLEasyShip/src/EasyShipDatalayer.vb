@@ -268,7 +268,7 @@ Public Class EasyShipDatalayer
                 ' This removes only rows with a non-empty DHL status, the outbox half of
                 ' Inbox.
                 comm = New OdbcCommand("DELETE FROM Inbox WHERE (ss_StoreName = ?) AND ((ss_DHLStatus IS NOT NULL) AND (ss_DHLSTATUS <> ''))", Connection)
-                comm.Parameters.Add(New OdbcParameter("@ss_StoreName", OdbcType.NVarChar, 35)).Value = storename
+                comm.Parameters.Add(New OdbcParameter("@ss_StoreName", OdbcType.NVarChar, 255)).Value = storename
                 Return comm.ExecuteNonQuery()
             Catch ex As Exception
                 HandleException(ex)
