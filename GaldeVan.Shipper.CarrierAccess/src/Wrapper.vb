@@ -46,7 +46,7 @@ Public Class Wrapper
                     For Each candidateType As Type In types
                         Dim interfaces As Type() = candidateType.GetInterfaces()
                         For Each iFace As Type In interfaces
-                            If iFace Is GetType(ICarrierInterface) Then
+                            If iFace Is GetType(ICarrierInterface) AndAlso Not candidateType.IsAbstract AndAlso (candidateType.IsValueType OrElse candidateType.GetConstructor(Type.EmptyTypes) IsNot Nothing) Then
                                 carriers.Add(Activator.CreateInstance(candidateType))
                                 Exit For
                             End If
