@@ -112,7 +112,13 @@ Public Class StoreFrontAccess
 				), String _
 			)
 		Catch ex As System.Exception
-			Return String.Empty
+			Throw New ApplicationException( _
+				String.Format( _
+					"Can not check password for {0}." _
+					, username _
+				) _
+				, ex _
+			)
 		End Try
 	End Function
 
