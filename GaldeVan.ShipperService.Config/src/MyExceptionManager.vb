@@ -9,7 +9,7 @@ Public Class MyExceptionManager
 			Dim mi As MethodInfo
 			Dim parms(0) As Object
 
-			Debugger.Break()
+			If Debugger.IsAttached Then Debugger.Break()
 
 			a = [Assembly].Load("Microsoft.ApplicationBlocks.ExceptionManagement")
 			If (a Is Nothing) Then
