@@ -156,22 +156,22 @@ Partial Public Class ServiceConfiguration
                 Return False
             End If
 
-            If node.HasChildNodes Then
-                Dim allowDenyElement As XmlNode = node.FirstChild
+            If Not node.SelectSingleNode("*") Is Nothing Then
+                Dim allowDenyElement As XmlNode = node.SelectSingleNode("*")
                 Select Case allowDenyElement.Name
                     Case "allow"
-                        If allowDenyElement.Attributes("users").Value = "*" Then
+                        If Not allowDenyElement.Attributes("users") Is Nothing AndAlso allowDenyElement.Attributes("users").Value = "*" Then
                             Return False
                         Else
                             Throw New ApplicationException("Unexpected <authorization> settings found in web.confg file.")
                         End If
                     Case "deny"
-                        If allowDenyElement.Attributes("users").Value = "?" Then
+                        If Not allowDenyElement.Attributes("users") Is Nothing AndAlso allowDenyElement.Attributes("users").Value = "?" Then
                             Return True
                         Else
                             Throw New ApplicationException("Unexpected <authorization> settings found in web.confg file.")
                         End If
-                    Case "else"
+                    Case Else
                         ' error
                         Throw New ApplicationException("Unexpected <authorization> settings found in web.confg file.")
                 End Select
