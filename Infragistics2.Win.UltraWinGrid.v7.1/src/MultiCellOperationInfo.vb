@@ -972,7 +972,7 @@ Public Class MultiCellOperationInfo
 
 		Public Sub New(ByVal value As Object, ByVal isValueDisplayText As Boolean)
 			Me.m_value = value
-			Me.m_isValueDisplayText = True
+			Me.m_isValueDisplayText = isValueDisplayText
 		End Sub
 
 #End Region 'Constructor
