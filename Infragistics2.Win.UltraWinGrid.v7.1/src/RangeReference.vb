@@ -168,9 +168,8 @@ Friend Class RangeReference
             index = If(rowContext IsNot Nothing, RefUtils.GetRowCalcIndex(rowContext), -1)
 
         ElseIf RefTuple.RefScope.AbsoluteReverse = tuple.Scope Then
-            ' Which end is found by object identity. The from end gets 0 and the to end gets
-            ' the last index.
-            index = If(tuple Is Me.fromTuple, 0, RefUtils.GetMaxCalcIndex(rows))
+            ' ScopeIndex counts back from the last index, so an offset of 0 is the last row.
+            index = RefUtils.GetMaxCalcIndex(rows) - tuple.ScopeIndex
         End If
 
         ' The index is returned even when out of range. With a last index of 9, both -1 and 10
