@@ -142,7 +142,7 @@ Partial Public Class UltraGridColumnChooser
 			' If hidden property changed on the following objects, then we can update the
 			' grid without having to recreate it.
 			' 
-			If Me.Style = ColumnChooserStyle.AllColumnsAndChildBandsWithCheckBoxes OrElse addToCollectionChanged Then
+			If Me.Style <> ColumnChooserStyle.AllColumnsWithCheckBoxes OrElse addToCollectionChanged Then
 				Me.SetNeedsReinitialization()
 				Return
 			Else
