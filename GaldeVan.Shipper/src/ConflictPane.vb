@@ -277,7 +277,10 @@ Public Class ConflictPane
                     ' With a processor, the method is the carrier code looked up from the
                     ' processor, followed by the service.
                     Dim processorCarrier As CarrierAccess.ICarrierInterface = CarrierAccess.Wrapper.Carrier(_conflict.ShipmentProcessor)
-                    StorePanel.ShipmentMethod = processorCarrier.Code & " / " + _conflict.ShipmentService
+                    StorePanel.ShipmentMethod = processorCarrier.Code & " / "
+                    If Not _conflict.IsShipmentServiceNull Then
+                        StorePanel.ShipmentMethod &= _conflict.ShipmentService
+                    End If
                 End If
             End If
 
@@ -285,6 +288,10 @@ Public Class ConflictPane
             ' stay visible.
             If _shipment Is Nothing Then
                 LocalPanel.Visible = False
+                LocalPanel.ShippingStatus = String.Empty
+                LocalPanel.ShipDate = String.Empty
+                LocalPanel.TrackingNumber = String.Empty
+                LocalPanel.ShipmentMethod = String.Empty
             Else
                 ' The local ship date is cleared while pending. Tracking number and method are
                 ' still shown, unlike on the store side, where all three are cleared.
@@ -323,7 +330,10 @@ Public Class ConflictPane
                     End If
                 Else
                     Dim processorCarrier As CarrierAccess.ICarrierInterface = CarrierAccess.Wrapper.Carrier(_shipment.ShipmentProcessor)
-                    LocalPanel.ShipmentMethod = processorCarrier.Code & " / " + _shipment.ShipmentService
+                    LocalPanel.ShipmentMethod = processorCarrier.Code & " / "
+                    If Not _shipment.IsShipmentServiceNull Then
+                        LocalPanel.ShipmentMethod &= _shipment.ShipmentService
+                    End If
                 End If
             End If
 
