@@ -181,7 +181,7 @@ Public Class ConflictVersion
             myPen = New System.Drawing.Pen(Me.VersionGroup.BackColor)
 
             'draw the line across the bottom of the caption Area
-            e.Graphics.DrawLine(myPen, Me.VersionGroup.Left, Me.VersionGroup.Bottom, Me.Right - 16, Me.VersionGroup.Bottom)
+            e.Graphics.DrawLine(myPen, Me.VersionGroup.Left, Me.VersionGroup.Bottom, Me.ClientSize.Width - 16, Me.VersionGroup.Bottom)
 
         Finally
             ' myPen is still Nothing if the Pen constructor throws.
