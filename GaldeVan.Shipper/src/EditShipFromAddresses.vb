@@ -210,7 +210,7 @@ Public Class EditShipFromAddresses
             Dim list() As String = agent.GetDropShippers(_storename)
             RemoveHandler agent.SendReceiveError, AddressOf AgentErrorHandler
             ' And sort it by vendor number, not really intuitive, but good enough
-            System.Array.Sort(list)
+            If Not list Is Nothing Then System.Array.Sort(list)
             ' And populate the form
             FillShipperList(list)
             ' Job's done
