@@ -30,7 +30,12 @@ Public Class ExternalBrowser
 				If Not regkey Is Nothing Then
 					strTemp = regkey.GetValue(String.Empty).ToString().ToLower().Replace("""", "")
 					If Not strTemp.EndsWith("exe") Then
-						strTemp = strTemp.Substring(0, strTemp.LastIndexOf(".exe") + 4)
+						Dim exeIndex As Integer = strTemp.LastIndexOf(".exe")
+						If exeIndex < 0 Then
+							strTemp = String.Empty
+						Else
+							strTemp = strTemp.Substring(0, exeIndex + 4)
+						End If
 					End If
 				End If
 			Catch
