@@ -22,7 +22,7 @@ Public Class MyWebBrowser
                         ' Handlers owned by a control run through BeginInvoke on that control's
                         ' thread and do not block. Other handlers run at once on the calling
                         ' thread.
-                        If obj.Handle <> IntPtr.Zero Then
+                        If obj.IsHandleCreated Then
                             DirectCast(d.Target, Control).BeginInvoke(d, New Object() {Me, e})
                         Else
                             d.Invoke(Me, e)
@@ -172,11 +172,11 @@ Public Class MyWebBrowser
             Return S_FALSE
         End If
 
-        If (lpMsg.lParam And &HFF) = Convert.ToInt32("N"c) Then
+        If (lpMsg.wParam.ToInt64() And &HFF) = Convert.ToInt32("N"c) Then
             'disable CTRL+N in the browser
             Return S_OK 'we have translated the message
         End If
-        If (lpMsg.lParam And &HFF) = Convert.ToInt32("P"c) Then
+        If (lpMsg.wParam.ToInt64() And &HFF) = Convert.ToInt32("P"c) Then
             'disable CTRL+P in the browser
             Return S_OK 'we have translated the message
         End If
@@ -306,6 +306,7 @@ Public Class MyWebBrowser
                     End If
                 Catch
                 End Try
+                Try
                 Select Case action
                     Case PrintFunction.Print : AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINT, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
                     Case PrintFunction.PrintPreview : AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINTPREVIEW, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
@@ -318,6 +319,7 @@ Public Class MyWebBrowser
                     System.Windows.Forms.Application.DoEvents()
                 Loop
 
+                Finally
                 If Not RegKey Is Nothing AndAlso Not RegPageSetup Is Nothing Then
                     ' An empty saved value is deleted rather than written, so a value that was
                     ' missing stays missing.
@@ -332,6 +334,10 @@ Public Class MyWebBrowser
                         RegKey.SetValue("header", RegPageSetup.Header)
                     End If
                 End If
+                If Not RegKey Is Nothing Then
+                    RegKey.Close()
+                End If
+                End Try
             End If
 
         Catch ex As Exception
