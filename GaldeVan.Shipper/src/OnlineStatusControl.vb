@@ -60,8 +60,17 @@ Public Class OnlineStatusControl
     ''' The resource name uses the runtime type's namespace, so a subclass in another namespace
     ''' looks up a different name.
     ''' </summary>
-    Private _onlineImage As System.Drawing.Bitmap = New System.Drawing.Bitmap(Me.GetType().Assembly.GetManifestResourceStream(Me.GetType.Namespace & ".earth.png"), False)
-    Private _offlineImage As System.Drawing.Bitmap = New System.Drawing.Bitmap(Me.GetType().Assembly.GetManifestResourceStream(Me.GetType.Namespace & ".earth_delete.png"), False)
+    Private _onlineStream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(Me.GetType.Namespace & ".earth.png")
+    Private _offlineStream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(Me.GetType.Namespace & ".earth_delete.png")
+    Private _onlineImage As System.Drawing.Bitmap = New System.Drawing.Bitmap(_onlineStream, False)
+    Private _offlineImage As System.Drawing.Bitmap = New System.Drawing.Bitmap(_offlineStream, False)
+
+    Private Sub OnlineStatusControl_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        _onlineImage.Dispose()
+        _offlineImage.Dispose()
+        _onlineStream.Dispose()
+        _offlineStream.Dispose()
+    End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' Every paint reassigns the text and globe image from the two flags, so the setters only
