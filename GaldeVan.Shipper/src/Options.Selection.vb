@@ -120,16 +120,16 @@ Partial Public Class Options
         Dim status As String
 
         For Each s As StoreConfig In Me._config.Stores
-            ' In a VB string "\n" is a backslash and an n. Regex.Unescape below turns each one
-            ' into a line break for the tooltip.
-            status = String.Format("Store name: {0}\nService Version: {1}\nCart: {2}\nCart Version: {3}", _
+            ' In a VB string "\n" is a backslash and an n. Regex.Unescape turns each one in the
+            ' format string into a line break for the tooltip.
+            status = String.Format(Regex.Unescape("Store name: {0}\nService Version: {1}\nCart: {2}\nCart Version: {3}"), _
                 s.StoreName, s.ServiceVersion, s.ServiceType, s.StoreVersion)
             ' Key and text are both the store name. Other methods look up the configuration by
             ' CheckedItem.Key, so the key must follow any rename.
             item = New UltraExplorerBarItem(s.Name)
             item.Settings.Style = Infragistics.Win.UltraWinExplorerBar.ItemStyle.StateButton
             item.Text = s.Name
-            item.ToolTipText = Regex.Unescape(status)
+            item.ToolTipText = status
             Me.StoreList.Groups(0).Items.Add(item)
         Next
 
