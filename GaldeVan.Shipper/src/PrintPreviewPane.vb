@@ -25,6 +25,7 @@ Public Class PrintPreviewPane
 	Private _userProfileConverter As New UserProfileConverter
        Private _printformat As String = String.Empty
        Private _shipmentkeys As New ShipmentKeyCollection
+       Private _lastTempPath As String = Nothing
 
 	Public Event DocumentComplete(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -62,7 +63,7 @@ Public Class PrintPreviewPane
 				For Each del As DocumentCompleteEventHandler In DocumentCompleteEvent.GetInvocationList
 					If TypeOf del.Target Is System.Windows.Forms.Control Then
 						Dim c As Control = CType(del.Target, Control)
-						If c.Handle <> IntPtr.Zero Then
+						If c.IsHandleCreated Then
 							' BeginInvoke queues the call and does not wait, so the browser's
 							' completion handler returns before listeners run.
 							CType(del.Target, Control).BeginInvoke(del, New Object() {Me, e})
@@ -393,7 +394,7 @@ Public Class PrintPreviewPane
                        ' AddTool refers to the tool by key, so the tool is added to the manager
                        ' before it is placed in a menu.
                        manager.Tools.Add(menu)
-                       parentMenu.Tools.AddTool("popup~" & folderPath)
+                       CType(root, PopupMenuTool).Tools.AddTool("popup~" & folderPath)
                        parentMenu = menu
                    End If
 
@@ -666,6 +667,13 @@ Public Class PrintPreviewPane
 							' complete page.
 							writer.Close()
 							DisplayPrintPreview(tempPath)
+							If _lastTempPath IsNot Nothing Then
+								Try
+									File.Delete(_lastTempPath)
+								Catch
+								End Try
+							End If
+							_lastTempPath = tempPath
 						End If
 					End SyncLock
 				Finally
