@@ -14,6 +14,7 @@ Public Class SerializationHelper
 			Try
 				File.Delete(filePath)
 			Catch
+				Throw
 			End Try
 		End If
 		filePath = Path.ChangeExtension(filePath, "xml")
@@ -24,13 +25,17 @@ Public Class SerializationHelper
 			Dim serializer As New XmlSerializer(GetType(DataSet))
 			serializer.Serialize(stream, data)
 		Catch
+			If Not stream Is Nothing Then
+				stream.Close()
+				stream = Nothing
+			End If
 			If File.Exists(filePath) Then
 				Try
 					File.Delete(filePath)
 				Catch
 				End Try
-				Throw
 			End If
+			Throw
 		Finally
 			If Not stream Is Nothing Then
 				stream.Flush()
