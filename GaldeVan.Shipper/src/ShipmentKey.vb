@@ -65,6 +65,15 @@ Public Class ShipmentKey
 		End If
 	End Function
 
+	Public Overrides Function GetHashCode() As Integer
+		Return HashPart(Me.Storename) Xor HashPart(Me.StoreShipmentID) Xor Me.ShipmentIsBackorder.GetHashCode()
+	End Function
+
+	Private Shared Function HashPart(ByVal value As String) As Integer
+		If value Is Nothing Then Return 0
+		Return StringComparer.InvariantCultureIgnoreCase.GetHashCode(value)
+	End Function
+
 	Public Overrides Function ToString() As String
 		Return String.Format("StoreName='{0}' AND StoreShipmentID='{1}' AND ShipmentIsBackorder={2}", Me.Storename, Me.StoreShipmentID, Me.ShipmentIsBackorder)
 	End Function
