@@ -67,6 +67,12 @@ Partial Public Class ShipperSubject
             If Not components Is Nothing Then
                 components.Dispose()
             End If
+            If Not sendReceiveTimer Is Nothing Then
+                sendReceiveTimer.Dispose()
+            End If
+            If Not refreshTimer Is Nothing Then
+                refreshTimer.Dispose()
+            End If
         End If
         ' Every carrier is disposed whether or not disposing is True. Each one must implement
         ' IDisposable, or DirectCast throws InvalidCastException.
@@ -151,7 +157,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -177,7 +183,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -203,7 +209,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -253,7 +259,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -279,7 +285,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -305,7 +311,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -347,7 +353,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -373,7 +379,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -399,7 +405,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -425,7 +431,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -451,7 +457,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -477,7 +483,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -503,7 +509,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -529,13 +535,19 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
+                        If targetControl.InvokeRequired Then
+                            targetControl.BeginInvoke(del, New Object() {Me, args})
+                            Continue For
+                        End If
                     End If
                     del(Me, args)
                 Next del
                 ' On the UI thread, DoEvents paints the message but also dispatches other queued
                 ' messages, including posted BeginInvoke calls, so the dataset can change across
                 ' this call.
-                Application.DoEvents()
+                If Not Thread.CurrentThread.IsThreadPoolThread Then
+                    Application.DoEvents()
+                End If
             End If
         Catch ex As Exception
             Throw
@@ -553,7 +565,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -579,7 +591,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -610,7 +622,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -639,7 +651,7 @@ Partial Public Class ShipperSubject
                         If targetControl.IsDisposed Then
                             Continue For
                         End If
-                        If targetControl.Handle <> System.IntPtr.Zero Then
+                        If targetControl.IsHandleCreated Then
                             CType(del.Target, Control).BeginInvoke(del, New Object() {Me, args})
                         Else
                             del(Me, args)
@@ -1449,6 +1461,9 @@ Partial Public Class ShipperSubject
         Do While refresh
 
             ' wait until the running refresh has finished or the timeout expired
+            If Not System.Threading.Thread.CurrentThread.IsThreadPoolThread Then
+                Application.DoEvents()
+            End If
             System.Threading.Thread.Sleep(500)
             SyncLock (Me.sendReceiveTimer)
                 refresh = _refreshInProgress
@@ -2149,16 +2164,20 @@ Partial Public Class ShipperSubject
                 ' Otherwise the user maps the method in the wizard. The mapping is saved to the
                 ' store only if the user asks for that.
                 Dim form As MethodMappingWizard = New MethodMappingWizard(shipment.ShipmentCarrier, shipment.ShipmentMethod, Nothing)
-                If form.ShowDialog(m_parent) = DialogResult.OK Then
-                    mapping = form.GetMap()
+                Try
+                    If form.ShowDialog(m_parent) = DialogResult.OK Then
+                        mapping = form.GetMap()
 
-                    If form.SaveMethodMapping = True Then
-                        config.ShipmentMethodTranslations.Add(mapping)
-                        ShipperConfiguration.Instance.Save()
+                        If form.SaveMethodMapping = True Then
+                            config.ShipmentMethodTranslations.Add(mapping)
+                            ShipperConfiguration.Instance.Save()
+                        End If
+
+                        Me.AddShipmentToInbox(mapping, shipment)
                     End If
-
-                    Me.AddShipmentToInbox(mapping, shipment)
-                End If
+                Finally
+                    form.Dispose()
+                End Try
             End If
         Else
             Me.AddShipmentToInbox(mapping, shipment)
@@ -2490,9 +2509,11 @@ Partial Public Class ShipperSubject
             If carrier.IsActive Then
                 Try
                     ' Reading the outbox is destructive. Each returned shipment is removed from
-                    ' the carrier's inbox and outbox below, so after this block the returned table
-                    ' is the only copy until it is merged locally.
+                    ' the carrier's inbox and outbox below, so the table is merged into the result
+                    ' before the removal starts.
                     shiptable = carrier.GetOutboxShipments(storename)
+                    If fill Then BackfillShipments(shiptable)
+                    ds.Merge(shiptable)
                     ' remove the received shipments from the carrier's inbox and outbox
                     Try
                         carrier.BeginUpdate()
@@ -2505,8 +2526,6 @@ Partial Public Class ShipperSubject
                         ' inside an update bracket.
                         carrier.EndUpdate()
                     End Try
-                    If fill Then BackfillShipments(shiptable)
-                    ds.Merge(shiptable)
                 Catch ex As CarrierException
                     ' report exception to observer.
                     OnCarrierError(ex.CarrierGuid, ex.Message)
