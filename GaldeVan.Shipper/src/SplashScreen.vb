@@ -13,15 +13,26 @@ Public Class SplashScreen
 	Private _rt As Rectangle
 	Private _splashForm As Splash
 	Private _splashThread As Thread
+	Private ReadOnly _lock As New Object
+	Private _closeRequested As Boolean
 
 	Public Sub Show()
-		_splashForm = New Splash(_rt)
-		AddHandler _splashForm.Closed, AddressOf Splash_Closed
-		_splashForm.ShowDialog()
+		Dim form As Splash
+		SyncLock _lock
+			form = New Splash(_rt)
+			_splashForm = form
+			AddHandler _splashForm.Closed, AddressOf Splash_Closed
+			If _closeRequested Then form.HideSplash = True
+		End SyncLock
+		form.ShowDialog()
+		form.Dispose()
 	End Sub
 
 	Public Sub Close()
-		_splashForm.HideSplash = True
+		SyncLock _lock
+			_closeRequested = True
+			If Not _splashForm Is Nothing Then _splashForm.HideSplash = True
+		End SyncLock
 	End Sub
 
 	Private Sub Splash_Closed(ByVal sender As Object, ByVal e As EventArgs)
@@ -32,7 +43,7 @@ Public Class SplashScreen
 
 	Public Sub Dispose() Implements System.IDisposable.Dispose
 		If Not _splashForm Is Nothing Then
-			_splashForm.Dispose()
+			Close()
 			_splashForm = Nothing
 		End If
 	End Sub
