@@ -421,7 +421,7 @@ Partial Public Class StoreOptions
         Me.SetDefaultCarrierEnabled(enableDefault)
 
         If enableDefault Then
-            If Me.DefaultCarrier.Value Is String.Empty Then
+            If CStr(Me.DefaultCarrier.Value) = String.Empty Then
                 Me.SetDefaultServiceEnabled(False)
             Else
                 Me.SetDefaultServiceEnabled(True)
