@@ -105,8 +105,8 @@ Partial Public Class StoreOptions
             Try
                 Me.Cursor = Cursors.WaitCursor
                 Dim agent As WebServicesAgent = New WebServicesAgent
-                ' A malformed service path throws here. The empty Catch below then ends the lookup
-                ' without any message.
+                ' A malformed service path throws here. The Catch below then ends the lookup and
+                ' publishes the error.
                 Dim url As New System.Uri(Me.ServicePath.Text)
                 Dim credentials As System.Net.ICredentials = GetCredentials()
                 Dim proxyCredentials As System.Net.ICredentials = GetHttpProxyCredentials()
@@ -131,16 +131,16 @@ Partial Public Class StoreOptions
                     ' This clears only the highlighted selection. Check marks are left as they
                     ' are.
                     Me.IncludeDropShippers.ClearSelected()
-                Else
-                    ' A null or empty response clears the whole list, including any restored check
-                    ' marks. DeDataBind would then save an empty drop-shipper filter.
+                ElseIf Not shippers Is Nothing Then
+                    ' An empty response clears the whole list. A failed request gives Nothing and
+                    ' leaves the list and its restored check marks, so DeDataBind keeps the filter.
                     Me.IncludeDropShippers.Items.Clear()
                 End If
                 If Me.IncludeDropShippers.Items.Count = 0 Then
                     MessageBox.Show("No drop shippers were found in the store.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
-            Catch
-                ' eat all exceptions
+            Catch ex As Exception
+                MyExceptionManager.Publish(ex, Me)
             Finally
                 Me.Cursor = Cursors.Default
             End Try
@@ -231,7 +231,7 @@ Partial Public Class StoreOptions
                     End If
                 End If
             Catch ex As Exception
-                ' eat it
+                MyExceptionManager.Publish(ex, Me)
             Finally
                 Cursor.Current = Cursors.Default
             End Try
