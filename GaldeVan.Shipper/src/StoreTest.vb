@@ -146,7 +146,7 @@ Public Class StoreTest
                     _store.StoreVersion = storeInformation.ProductVersion
                 End If
             Catch
-                Exit Sub
+                Throw
             End Try
 
             'Test service supports drop shipper synchronization.
