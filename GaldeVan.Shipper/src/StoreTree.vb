@@ -93,9 +93,9 @@ Public Class StoreTree
             If Not _subject Is Nothing AndAlso Not e.NewSelections Is Nothing AndAlso e.NewSelections.Count <> 0 Then
                 Dim Node As UltraTreeNode = e.NewSelections(0)
                 ' Conflicts lists every row whose ConflictType is not Ok.
-                If Node.Text.StartsWith("Conflicts") Then
+                If Node Is Tree.Nodes(1) Then
                     _subject.SetViewFilter("Conflicts", "Conflicts", String.Format("ConflictType<>{0}", CType(Conflicts.Ok, Integer)))
-                ElseIf Node.Text = "All Stores" Then
+                ElseIf Node Is Tree.Nodes(0) Then
                     _subject.SetViewFilter("All Stores", "Shipments", Nothing)
                 Else
                     Dim Path As String
@@ -123,6 +123,14 @@ Public Class StoreTree
             Tree.ActiveNode = node
             Return node
         End If
+    End Function
+
+    Private Function StoreNodeAt(ByVal pos As Drawing.Point) As StoreTreeNode
+        Dim hit As UltraTreeNode = Tree.GetNodeFromPoint(pos)
+        If TypeOf hit Is StoreTreeNode Then
+            Return CType(hit, StoreTreeNode)
+        End If
+        Return Nothing
     End Function
 
     Private Sub RebuildTree()
@@ -236,7 +244,7 @@ Public Class StoreTree
 
     Private Sub Tree_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Tree.DragOver
         Dim pos As Drawing.Point = Tree.PointToClient(New Drawing.Point(e.X, e.Y))
-        Dim Node As StoreTreeNode = CType(Tree.GetNodeFromPoint(pos), StoreTreeNode)
+        Dim Node As StoreTreeNode = StoreNodeAt(pos)
         If Node Is Nothing Then
             e.Effect = DragDropEffects.None
         ElseIf Node.Level < 2 Then
@@ -248,6 +256,10 @@ Public Class StoreTree
             If Not selRows Is Nothing AndAlso selRows.Count > 0 Then
                 Dim cell As Infragistics.Win.UltraWinGrid.UltraGridCell = selRows(0).Cells("StoreName")
                 Dim storeName As String = Convert.ToString(cell.Value)
+                If String.Compare(storeName, Node.Store, True) <> 0 Then
+                    e.Effect = DragDropEffects.None
+                    Return
+                End If
                 For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In selRows
                     cell = row.Cells("StoreName")
                     ' Every row must share the first row's store, ignoring case, and none may be
