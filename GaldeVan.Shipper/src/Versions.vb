@@ -25,6 +25,7 @@ Public Class Versions
 					updateForm.AutoCheck.Checked = shipperConfig.CheckForUpdates
 					results = updateForm.ShowDialog()
 					shipperConfig.CheckForUpdates = updateForm.AutoCheck.Checked
+					updateForm.Dispose()
 					shipperConfig.Save()
 				Catch
 				End Try
@@ -104,6 +105,10 @@ Public Class Versions
 				reader.Close()
 				reader = Nothing
 			End If
+			If Not response Is Nothing Then
+				response.Close()
+				response = Nothing
+			End If
 
 		End Try
 
@@ -128,6 +133,10 @@ Public Class Versions
 				If Not reader Is Nothing Then
 					reader.Close()
 					reader = Nothing
+				End If
+				If Not response Is Nothing Then
+					response.Close()
+					response = Nothing
 				End If
 			End Try
 		End If
