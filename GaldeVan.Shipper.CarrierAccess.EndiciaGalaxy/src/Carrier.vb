@@ -14,6 +14,15 @@ Public Class Carrier : Inherits CarrierInterfaceBase : Implements ICarrierInterf
   Protected Shared _FolderIcon As System.Drawing.Bitmap
   Protected Shared _LargeIcon As System.Drawing.Bitmap
   Protected Shared _SmallIcon As System.Drawing.Bitmap
+  Private Shared _InstanceCount As Integer
+  Private Shared ReadOnly _CountLock As New Object
+  Private _Disposed As Boolean
+
+  Public Sub New()
+    SyncLock _CountLock
+      _InstanceCount += 1
+    End SyncLock
+  End Sub
 
   ''' <summary>
   ''' Embedded resource names must match the assembly's default namespace and file names exactly,
@@ -68,6 +77,12 @@ Public Class Carrier : Inherits CarrierInterfaceBase : Implements ICarrierInterf
   End Sub
 
   Public Sub Dispose() Implements IDisposable.Dispose
+    SyncLock _CountLock
+      If _Disposed Then Return
+      _Disposed = True
+      _InstanceCount -= 1
+      If _InstanceCount > 0 Then Return
+    End SyncLock
     Carrier._FolderIcon.Dispose()
     Carrier._LargeIcon.Dispose()
     Carrier._SmallIcon.Dispose()
@@ -137,9 +152,7 @@ Public Class Carrier : Inherits CarrierInterfaceBase : Implements ICarrierInterf
     If Me._IsActive Then
       GaldeVan.Shipper.CarrierAccess.EndiciaGalaxy.GalaxyDatalayer.Instance.BeginUpdate()
     Else
-      ' Unlike the other members, this throws InvalidOperationException rather than
-      ' CarrierException when inactive.
-      Throw New InvalidOperationException(Me.Name & " is not active.")
+      Throw New CarrierException(Guid, Me.Name & " is not active.")
     End If
   End Sub
 
@@ -330,6 +343,7 @@ Public Class Carrier : Inherits CarrierInterfaceBase : Implements ICarrierInterf
   Public Function UpdateShipmentInInbox(ByVal shipment As GaldeVan.Shipper.DataAccess.ShipperService.ShipperDataset.ShipmentsRow, ByVal extraFields As System.Collections.Specialized.NameValueCollection) As Integer Implements GaldeVan.Shipper.CarrierAccess.ICarrierInterface.UpdateShipmentInInbox
     If Me._IsActive Then
       Dim service As String = String.Empty
+      Dim serviceWasNull As Boolean = shipment.IsShipmentServiceNull
       ' The caller's display name is saved here so that the Finally block can put it back after
       ' it is swapped for a code.
       If Not shipment.IsShipmentServiceNull Then service = shipment.ShipmentService
@@ -353,7 +367,11 @@ Public Class Carrier : Inherits CarrierInterfaceBase : Implements ICarrierInterf
         ' Restores the display name even when the update fails. Errors from the restore are
         ' swallowed so that they cannot hide the original exception.
         Try
-          shipment.ShipmentService = service
+          If serviceWasNull Then
+            shipment.SetShipmentServiceNull()
+          Else
+            shipment.ShipmentService = service
+          End If
         Catch
         End Try
       End Try
