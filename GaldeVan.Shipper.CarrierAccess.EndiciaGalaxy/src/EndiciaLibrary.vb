@@ -125,6 +125,10 @@ Public Class EndiciaLibrary
             fileResource = ("SourceMap." + file.Replace("\"c, "."c))
             fileContent = GetFileContents(fileName)
             resContent = GetResourceContents(fileResource)
+            If file = "Data Map.xml" Then
+                resContent = SetDataMapName(resContent, "http://tempuri.org/Source Map DataSet.xsd", _
+                    "gs:Source_Map_DataSet/gs:MapFields/gs:Name", dsn)
+            End If
             ' Writing only on a difference keeps repeated runs from touching files that already
             ' match the embedded copy.
             If fileContent <> resContent Then
@@ -152,6 +156,10 @@ Public Class EndiciaLibrary
             fileResource = ("PostBackMap." + file.Replace("\"c, "."c))
             fileContent = GetFileContents(fileName)
             resContent = GetResourceContents(fileResource)
+            If file = "Data Map.xml" Then
+                resContent = SetDataMapName(resContent, "http://tempuri.org/Post Back Map DataSet.xsd", _
+                    "gs:Post_Back_Map_DataSet/gs:MapFields/gs:Name", dsn)
+            End If
             If fileContent <> resContent Then
                 CreateFolder(System.IO.Path.GetDirectoryName(fileName), Nothing)
                 CreateTextFile(resContent, fileName, Nothing)
@@ -424,6 +432,17 @@ Public Class EndiciaLibrary
         Finally
             reader.Close()
         End Try
+    End Function
+
+    Private Shared Function SetDataMapName(ByVal content As String, ByVal nsUri As String, _
+                                    ByVal xpath As String, ByVal dsn As String) As String
+        Dim doc As New Xml.XmlDocument
+        doc.PreserveWhitespace = True
+        doc.LoadXml(content)
+        Dim ns As New Xml.XmlNamespaceManager(doc.NameTable)
+        ns.AddNamespace("gs", nsUri)
+        doc.SelectSingleNode(xpath, ns).InnerText = dsn
+        Return doc.OuterXml
     End Function
 
     Private Shared Function SetPostBackDSN(ByVal guid As String, ByVal basepath As String, ByVal dsn As String) As String
