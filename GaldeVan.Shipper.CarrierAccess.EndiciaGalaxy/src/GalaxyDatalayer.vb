@@ -292,7 +292,7 @@ Public Class GalaxyDatalayer
                Dim inboxRow As ShipperDataset.ShipmentsRow
                Dim col As DataColumn
                Try
-                   If (inbox.Rows.Count > 0) Then
+                   If (Not inbox Is Nothing AndAlso inbox.Rows.Count > 0) Then
                        For Each row In shipments
                            ' Rows match on StoreShipmentID, StoreName and ShipmentIsBackorder.
                            ' Only null or empty-string cells take the inbox value, so outbox
@@ -316,7 +316,7 @@ Public Class GalaxyDatalayer
                    End If
                Finally
                    ' The inbox table is disposed even when the merge throws.
-                   inbox.Dispose()
+                   If Not inbox Is Nothing Then inbox.Dispose()
                End Try
            End If
 
