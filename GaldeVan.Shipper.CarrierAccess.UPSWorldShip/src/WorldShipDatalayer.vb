@@ -53,7 +53,7 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
         "ShippingCharge AS ShipmentShippingCharge, ss_ShipmentTrackingNumber AS ShipmentT" & _
         "rackingNumber, ss_UPSShipmentTrackingNumber AS UPSShipmentTrackingNumber, ss_UPS" & _
         "ShipDate AS UPSShipDate FROM Outbox WHERE (ss_StoreName = ?)"
-        Me.OutboxSelectCommand.Parameters.Add(New System.Data.Odbc.OdbcParameter("ss_StoreName", System.Data.Odbc.OdbcType.NVarChar, 35, "StoreName"))
+        Me.OutboxSelectCommand.Parameters.Add(New System.Data.Odbc.OdbcParameter("ss_StoreName", System.Data.Odbc.OdbcType.NVarChar, 255, "StoreName"))
         Me.Connection.ConnectionString = "DSN=Shipper for UPS"
         Me.InboxSelectCommand.CommandText = "SELECT ss_ShipmentID AS ShipmentID, ss_OrderNumber AS OrderNumber, ss_CarrierRef" & _
         "erence AS CarrierReference, ss_StoreName AS StoreName, ss_ShipperKey as ShipperK" & _
@@ -413,12 +413,12 @@ Public Class WorldShipDatalayer : Inherits DatalayerBase
     Private Function ConvertUPSDate(ByVal value As Object) As DateTime
 
         ' Blank and non-string values become the current time. A string that matches neither digit
-        ' pattern skips both branches and returns whatever result holds.
+        ' pattern skips both branches and also returns the current time.
         If value Is Nothing OrElse Not TypeOf value Is String OrElse CType(value, String) = String.Empty OrElse CType(value, String).Trim = String.Empty Then
             Return DateTime.Now
         End If
 
-        Dim result As DateTime
+        Dim result As DateTime = DateTime.Now
         If upsDatePattern.Match(value.ToString).Success Then
             Try
                 result = DateTime.ParseExact(value.ToString, "yyyyMMdd", CultureInfo.InvariantCulture.DateTimeFormat)
