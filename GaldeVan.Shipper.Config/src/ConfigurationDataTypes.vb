@@ -270,6 +270,14 @@ Public Class StoreConfigCollection
         If newValue.GetType IsNot Type.GetType(Me.GetType.Namespace & ".StoreConfig") Then
             Throw New ArgumentException("newValue must be of type StoreConfig.", "newValue")
         End If
+        RemoveHandler CType(oldValue, StoreConfig).InfoChanged, AddressOf StoreConfigChanged
+        AddHandler CType(newValue, StoreConfig).InfoChanged, AddressOf StoreConfigChanged
+    End Sub
+
+    Protected Overrides Sub OnClear()
+        For Each s As StoreConfig In Me.InnerList
+            RemoveHandler s.InfoChanged, AddressOf StoreConfigChanged
+        Next
     End Sub
 
     Protected Overloads Overrides Sub OnValidate(ByVal value As Object)
@@ -760,6 +768,7 @@ Public Class StoreConfig
         Next
         clonedStore.ApplyStyleToShipments = Me.ApplyStyleToShipments
         clonedStore.DefaultResidentialFlag = Me.DefaultResidentialFlag
+        clonedStore.ElectronicScaleInUse = Me.ElectronicScaleInUse
         clonedStore.HttpPassword = Me.HttpPassword
         clonedStore.HttpProxyPassword = Me.HttpProxyPassword
         clonedStore.HttpProxyUseCredentials = Me.HttpProxyUseCredentials
