@@ -318,6 +318,7 @@ Public Class ShipperConfiguration
             If config Is Nothing Then
                 ' It's possible that the serialization file didn't exist
                 config = New ShipperConfiguration
+                config.ConfigurationVersion = CurrentConfigurationVersion
             Else
 
                 ' Make any necessary updates to the schema.
@@ -332,6 +333,7 @@ Public Class ShipperConfiguration
             ' encoded string being in the correct format, but the
             ' information contained within is invalid.
             config = New ShipperConfiguration
+            config.ConfigurationVersion = CurrentConfigurationVersion
             Dim strConfig As String = IO.Path.Combine(PrivateAppDataPath, "Shipper.config")
             Try
                 If IO.File.Exists(strConfig) Then
@@ -340,7 +342,7 @@ Public Class ShipperConfiguration
                 GaldeVan.ApplicationBlocks.ConfigurationManagement.ConfigurationManager.Write(config)
                 Return config
             Catch ex2 As Exception
-                Return New ShipperConfiguration
+                Return config
             End Try
         End Try
     End Function
@@ -411,7 +413,13 @@ Public Class ShipperConfiguration
         Next
         Dim strFolder As String
         For Each strFolder In IO.Directory.GetDirectories(oldpath)
-            CopyOldPrintFiles(strFolder, IO.Path.Combine(newPath, IO.Path.GetFileName(strFolder)))
+            Dim strNewFolder As String = IO.Path.Combine(newPath, IO.Path.GetFileName(strFolder))
+            Try
+                IO.Directory.CreateDirectory(strNewFolder)
+            Catch
+                Continue For
+            End Try
+            CopyOldPrintFiles(strFolder, strNewFolder)
         Next
     End Sub
     ''' <summary>
@@ -498,7 +506,8 @@ Public Class ShipperConfiguration
                         If store.ServicePath <> String.Empty Then
                             Dim uri As New UriBuilder(store.ServicePath)
                             If uri.Path.ToLower.EndsWith(".asmx") Then
-                                store.ServicePath = IO.Path.GetDirectoryName(uri.Path)
+                                uri.Path = uri.Path.Substring(0, uri.Path.LastIndexOf("/"c) + 1)
+                                store.ServicePath = uri.Uri.AbsoluteUri
                             End If
                         End If
                     Next
@@ -566,6 +575,7 @@ Public Class ShipperConfiguration
             copy.CarrierSettings.Add(DirectCast(oldCarrier.Clone, CarrierSettings))
         Next
 
+        copy.CheckForUpdates = Me.CheckForUpdates
         copy.ConfigurationVersion = Me.ConfigurationVersion
         copy.DisplayNewDataNotification = Me.DisplayNewDataNotification
         copy.DisplayErrorsAsToast = Me.DisplayErrorsAsToast
