@@ -116,6 +116,7 @@ Imports GaldeVan.Shipper.Config
 
         Catch ex As Exception
             If Not sw Is Nothing Then sw.WriteLine(ex.ToString)
+            If Not Context Is Nothing Then Context.LogMessage(ex.ToString)
         Finally
             If Not sw Is Nothing Then sw.Close()
         End Try
@@ -191,6 +192,7 @@ Imports GaldeVan.Shipper.Config
 
         Catch ex As Exception
             If Not sw Is Nothing Then sw.WriteLine(ex.ToString)
+            If Not Context Is Nothing Then Context.LogMessage(ex.ToString)
         Finally
             If Not sw Is Nothing Then sw.Close()
         End Try
