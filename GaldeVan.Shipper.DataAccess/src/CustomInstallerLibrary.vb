@@ -13,8 +13,9 @@ Public Class CustomInstallerLibrary
     Public Shared Sub CreateFile(ByVal resourceName As String, ByVal filepath As String, ByVal log As StreamWriter)
         Dim executingAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
         Dim rootNamespace As String = executingAssembly.GetTypes()(0).Namespace
-        Dim resource As Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(String.Format("{0}.{1}", rootNamespace, resourceName))
-        CreateFile(resource, filepath, log)
+        Using resource As Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(String.Format("{0}.{1}", rootNamespace, resourceName))
+            CreateFile(resource, filepath, log)
+        End Using
     End Sub
 
     Public Shared Sub CreateFile(ByVal resource As Stream, ByVal filepath As String, ByVal log As StreamWriter)
