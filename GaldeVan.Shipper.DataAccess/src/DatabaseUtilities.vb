@@ -110,11 +110,11 @@ Public Class DatabaseUtilities
     End Function
 
     Public Shared Function FormatPhoneNumber(ByVal phone As String) As String
+        Dim extension As String = String.Empty
         Try
             ' VB's = treats Nothing as equal to String.Empty, so Nothing is returned unchanged.
             If phone = String.Empty Then Return phone
             phone = trimPhone.Replace(phone, String.Empty)
-            Dim extension As String = String.Empty
             ' Everything from the first "x" (either case) is kept as the extension. Whitespace has
             ' already been removed, so "x 89" becomes "x89".
             If phone.ToLower.IndexOf("x") > -1 Then
@@ -146,7 +146,7 @@ Public Class DatabaseUtilities
                 Return phone
             End If
         Catch ex As Exception
-            Return phone
+            Return (phone & " " & extension).Trim
         End Try
     End Function
 
@@ -226,6 +226,8 @@ Public Class DatabaseUtilities
                 installedVersion = New System.Version(key.GetValue("FullInstallVer").ToString)
             Catch ex As Exception
                 installedVersion = Nothing
+            Finally
+                key.Close()
             End Try
         End If
         If installedVersion Is Nothing Then
