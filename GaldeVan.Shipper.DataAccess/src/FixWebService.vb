@@ -30,7 +30,7 @@ Public Class MyShipperService
             Not (TypeOf Me.Credentials Is MyNetworkCredential) Then
                 request.KeepAlive = True
             End If
-            If Not (Me.Proxy.Credentials Is Nothing) AndAlso _
+            If Not (Me.Proxy Is Nothing) AndAlso Not (Me.Proxy.Credentials Is Nothing) AndAlso _
             Not (TypeOf Me.Proxy.Credentials Is MyNetworkCredential) Then
                 request.KeepAlive = True
             End If
