@@ -38,17 +38,17 @@ Public Class MessageCompressionExtension
     End Sub
 
     Public Overrides Sub ProcessMessage(ByVal message As SoapMessage)
-        ' Compression runs at BeforeSerialize and decompression at AfterDeserialize. The other two
+        ' Compression runs at AfterSerialize and decompression at BeforeDeserialize. The other two
         ' stages pass through.
         Select Case message.Stage
             Case SoapMessageStage.AfterDeserialize
-                DecompressMessage(message)
+                'Do Nothing
             Case SoapMessageStage.AfterSerialize
-                'Do Nothing
-            Case SoapMessageStage.BeforeDeserialize
-                'Do Nothing
-            Case SoapMessageStage.BeforeSerialize
                 CompressMessage(message)
+            Case SoapMessageStage.BeforeDeserialize
+                DecompressMessage(message)
+            Case SoapMessageStage.BeforeSerialize
+                'Do Nothing
             Case Else
                 Throw New ArgumentException("Invalid stage in ProcessMessage.", "message")
         End Select
@@ -104,8 +104,10 @@ Public Class MessageCompressionExtension
 
         writer.Formatting = Formatting.None
 
+        Dim advanced As Boolean = False
 
-        Do While (reader.Read())
+        Do While ((advanced AndAlso Not reader.EOF) OrElse reader.Read())
+            advanced = False
             If reader.NodeType = XmlNodeType.Element Then
                 ' Matching uses the local name only, so a listed name is compressed in any
                 ' namespace and at any depth.
@@ -113,8 +115,9 @@ Public Class MessageCompressionExtension
 
                     'Find the end tag and add the compressed message
                     writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+                    writer.WriteAttributes(reader, True)
                     ' ReadInnerXml consumes through the end tag and leaves the reader on the next
-                    ' node, which WriteShallowNode copies. The element is closed by
+                    ' node, which the next pass of the loop handles. The element is closed by
                     ' WriteFullEndElement instead.
                     Dim innerXml As String = reader.ReadInnerXml()
                     Dim messageBytes As Byte() = Encoding.UTF8.GetBytes(innerXml)
@@ -127,7 +130,7 @@ Public Class MessageCompressionExtension
                     writer.WriteString(compressedText)
                     writer.WriteFullEndElement()
 
-                    WriteShallowNode(reader, writer)
+                    advanced = True
                 Else
 
                     'Not a target--just write it out 1:1
@@ -211,6 +214,7 @@ Public Class MessageCompressionExtension
                     'Skip to the Base64 encoded message.
 
                     writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+                    writer.WriteAttributes(reader, True)
                     ' ReadString stops on the element's end tag, and WriteShallowNode then writes
                     ' that tag to close the element.
                     Dim compressedText As String = reader.ReadString()
