@@ -202,7 +202,7 @@ Public Class ODBCLibrary
     Public Shared Function GetDataSourceNames() As String()
         Dim environment As IntPtr = IntPtr.Zero
         Dim sqlReturnCode As SQL_RETURN_CODE = SQL_RETURN_CODE.SQL_SUCCESS
-        Dim serverName As StringBuilder = New StringBuilder(MAX_DSN_LENGTH)
+        Dim serverName As StringBuilder = New StringBuilder(MAX_DSN_LENGTH + 1)
         Dim description As StringBuilder = New StringBuilder(128)
         Dim nameLength As Integer = 0
         Dim descriptionLength As Integer = 0
