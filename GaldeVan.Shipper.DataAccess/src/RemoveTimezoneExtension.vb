@@ -52,16 +52,16 @@ Public Class RemoveTimezoneExtension
             Select Case message.Stage
                 Case SoapMessageStage.AfterDeserialize
 
+                Case SoapMessageStage.AfterSerialize
+                    RemoveTimezone(message)
+
+                Case SoapMessageStage.BeforeDeserialize
+
                     'Translate the received message into the original stream
                     '    to be handled as normal.
                     CopyStream(_oldstream, _newstream)
 
-                Case SoapMessageStage.AfterSerialize
-
-                Case SoapMessageStage.BeforeDeserialize
-
                 Case SoapMessageStage.BeforeSerialize
-                    RemoveTimezone(message)
 
                 Case Else
                     Throw New ArgumentException("Invalid stage in ProcessMessage.", "message")
@@ -102,6 +102,7 @@ Public Class RemoveTimezoneExtension
 
                     ' Start section
                     writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+                    writer.WriteAttributes(reader, True)
 
                     'Read loop to do the changes that need to be done.
                     While reader.Read() And reader.LocalName <> endNodeName
