@@ -84,12 +84,12 @@ Public Class WebServicesAgent
                 Dim storework As New SendReceiveStoreWork(storename, changes)
                 storetask = New WaitCallback(AddressOf agent.SendReceiveStoreTask)
                 ' A store is counted and waited on only if the pool accepted its work item.
-                If ThreadPool.QueueUserWorkItem(storetask, storework) Then
-                    SyncLock _sendreceiveStores.SyncRoot
+                SyncLock _sendreceiveStores.SyncRoot
+                    If ThreadPool.QueueUserWorkItem(storetask, storework) Then
                         _sendreceiveStores.Add(storename)
                         _sendreceiveCount += 1
-                    End SyncLock
-                End If
+                    End If
+                End SyncLock
 
                 Try
                     ' A store missing from the configuration, or any failure reading it, falls
@@ -128,7 +128,7 @@ Public Class WebServicesAgent
             MyExceptionManager.Publish(ex)
         Finally
             'signal that we are done
-            SyncLock Me
+            SyncLock _sendreceiveStores.SyncRoot
                 ' Once the flag is cleared, StoreTaskComplete and StoreTaskError ignore late
                 ' answers, so a store that answers after the timeout changes nothing.
                 _sendreceiveInProgress = False
@@ -136,7 +136,11 @@ Public Class WebServicesAgent
 
             ' Receives every requested store name, including ones that failed or timed out.
             ' The dataset holds only the answers that arrived in time.
-            OnSendReceiveComplete(work.Storenames.ToArray(), _sendreceiveResult)
+            If work IsNot Nothing AndAlso work.Storenames IsNot Nothing Then
+                OnSendReceiveComplete(work.Storenames.ToArray(), _sendreceiveResult)
+            Else
+                OnSendReceiveComplete(New String() {}, New ShipperDataset())
+            End If
 
             If work IsNot Nothing Then
                 work.Dispose()
