@@ -588,7 +588,7 @@ Partial Public MustInherit Class WebServicesAgentBase
             xmltextwriter.WriteStartDocument()
             xmltextwriter.WriteStartElement("ServiceRequest")
             xmltextwriter.WriteStartElement("RequestTime")
-            xmltextwriter.WriteString(XmlConvert.ToString(System.DateTime.UtcNow))
+            xmltextwriter.WriteString(XmlConvert.ToString(System.DateTime.UtcNow, XmlDateTimeSerializationMode.Utc))
             xmltextwriter.WriteEndElement()
             xmltextwriter.WriteStartElement("Username")
             xmltextwriter.WriteString(username)
