@@ -481,10 +481,23 @@ Public Class ShippingMethod
     End Function
 
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
-        ' Equality means the same carrier and method, ignoring case. Because this goes through
-        ' CompareTo, comparing with Nothing or with another type throws instead of returning
-        ' False.
+        ' Equality means the same carrier and method, ignoring case. Comparing with Nothing or
+        ' with another type returns False.
+        If obj Is Nothing OrElse Not TypeOf obj Is ShippingMethod Then
+            Return False
+        End If
         Return CompareTo(obj) = 0
+    End Function
+
+    Public Overrides Function GetHashCode() As Integer
+        Return HashPart(_carrier) Xor (HashPart(_method) << 1)
+    End Function
+
+    Private Shared Function HashPart(ByVal value As String) As Integer
+        If value Is Nothing Then
+            Return 0
+        End If
+        Return StringComparer.InvariantCultureIgnoreCase.GetHashCode(value)
     End Function
 
 End Class
