@@ -514,6 +514,8 @@ Public MustInherit Class ShipperServiceBase
             Return Nothing
         Catch ex As NullReferenceException
             Throw New ApplicationException("Shipper Service configuration file is missing.")
+        Catch ex As HttpException
+            Throw
         Catch ex As Exception
             Throw New HttpException(500, "Authorization failed.", New Exception(ex.Message))
         End Try
@@ -992,6 +994,9 @@ Public MustInherit Class ShipperServiceBase
         Catch ex As SoapHeaderException
             MyExceptionManager.Publish(ex)
             Throw ex
+        Catch ex As System.Web.HttpException
+            MyExceptionManager.Publish(ex)
+            Throw
         Catch ex As Exception
             MyExceptionManager.Publish(ex)
             Throw GetDetailedSoapException("Can not retrieve address.", SoapException.ServerFaultCode, ex)
@@ -1011,6 +1016,9 @@ Public MustInherit Class ShipperServiceBase
         Catch ex As SoapHeaderException
             MyExceptionManager.Publish(ex)
             Throw ex
+        Catch ex As System.Web.HttpException
+            MyExceptionManager.Publish(ex)
+            Throw
         Catch ex As Exception
             MyExceptionManager.Publish(ex)
             Throw GetDetailedSoapException("Can not retrieve shipping methods.", SoapException.ServerFaultCode, ex)
@@ -1115,6 +1123,9 @@ Public MustInherit Class ShipperServiceBase
         Catch ex As SoapHeaderException
             MyExceptionManager.Publish(ex)
             Throw ex
+        Catch ex As System.Web.HttpException
+            MyExceptionManager.Publish(ex)
+            Throw
         Catch ex As Exception
             MyExceptionManager.Publish(ex)
             Throw GetDetailedSoapException("Can not process shipment.", SoapException.ServerFaultCode, ex)
@@ -1134,6 +1145,9 @@ Public MustInherit Class ShipperServiceBase
         Catch ex As SoapHeaderException
             MyExceptionManager.Publish(ex)
             Throw ex
+        Catch ex As System.Web.HttpException
+            MyExceptionManager.Publish(ex)
+            Throw
         Catch ex As Exception
             MyExceptionManager.Publish(ex)
             Throw GetDetailedSoapException("Can not update address.", SoapException.ServerFaultCode, ex)
