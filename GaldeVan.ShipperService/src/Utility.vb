@@ -164,6 +164,8 @@ Public Class Utility
 	''' -----------------------------------------------------------------------------
 	Public Shared Function FilterOutName(ByVal name As String, ByVal filters As String()) As Boolean
 		Dim result As Boolean = False
+		Dim hasNameInclude As Boolean = False
+		Dim included As Boolean = False
 		If Not filters Is Nothing Then
 			Dim filter As String
 			For Each filter In filters
@@ -178,20 +180,24 @@ Public Class Utility
 								' make sure that the name is null
 								If name.Trim = String.Empty Then
 									result = False
+									included = True
 								End If
 							ElseIf filter.Substring(1).Trim = "*" Then
 
 								' the entry is "+*" so include anything that isn't null
 								If name.Trim <> String.Empty Then
 									result = False
+									included = True
 								End If
 							Else
 
 								' this is regular inclusion filtering. Include it if the 
 								' name is equal to the specified string
-								If String.Compare(name, filter.Substring(1), True, _
+								hasNameInclude = True
+								If String.Compare(name.Trim, filter.Substring(1).Trim, True, _
 								  System.Globalization.CultureInfo.CurrentCulture) = 0 Then
 									result = False
+									included = True
 								End If
 							End If
 
@@ -213,7 +219,7 @@ Public Class Utility
 							Else
 								' this is regular exclusion filtering. Exclude it if the
 								' drop shipper is equal to the specified string
-								If String.Compare(name, filter.Substring(1), True, _
+								If String.Compare(name.Trim, filter.Substring(1).Trim, True, _
 								  System.Globalization.CultureInfo.CurrentCulture) = 0 Then
 									result = True
 								End If
@@ -222,6 +228,7 @@ Public Class Utility
 				End If
 			Next
 		End If
+		If hasNameInclude AndAlso Not included Then result = True
 		Return result
 	End Function
 
