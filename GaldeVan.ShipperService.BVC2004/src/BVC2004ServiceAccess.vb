@@ -52,7 +52,9 @@ Public NotInheritable Class BVC2004ServiceAccess
         If (myCode = String.Empty) Then
             Using myService As WebServices2 = GetBVC2004ServicesProxy()
                 myCode = myService.ContentServices_Countries_GetISOCode(token, countryCode)
-                myList.Item(countryCode) = myCode
+                SyncLock myList
+                    myList.Item(countryCode) = myCode
+                End SyncLock
                 ' The dictionary was already changed in place. Insert stores it again in case
                 ' it was removed from the cache since it was read, and restarts the one-hour
                 ' sliding window.
@@ -145,9 +147,10 @@ Public NotInheritable Class BVC2004ServiceAccess
             myService = GetBVC2004ServicesProxy()
             Return myService.OrderServices_FindUnshippedOrders(token)
         Catch ex As Exception
-            ' Any failure is wrapped with the proxy URL and the current request URL, so a bad
-            ' StandardURL setting shows in the error. The original exception stays as
-            ' InnerException.
+            ' A failure after the proxy is built is wrapped with the proxy URL and the current
+            ' request URL, so a bad StandardURL setting shows in the error. The original
+            ' exception stays as InnerException.
+            If (myService Is Nothing) Then Throw
             Throw New ApplicationException(String.Format("Service Url: {0}, Reqeust Url: {1}", myService.Url, HttpContext.Current.Request.Url), ex)
         Finally
             ' This runs on success and on failure, so the proxy is disposed either way.
@@ -217,6 +220,7 @@ Public NotInheritable Class BVC2004ServiceAccess
         Catch ex As Exception
             ' The exception is not rethrown, and the function returns False, the default
             ' Boolean. A failed call reads the same as "no permission".
+        Finally
             If Not (myService Is Nothing) Then
                 myService.Dispose()
                 myService = Nothing
@@ -232,6 +236,7 @@ Public NotInheritable Class BVC2004ServiceAccess
         Catch ex As Exception
             ' The exception is not rethrown, and the function returns False, the default
             ' Boolean. A failed call reads the same as "not all permissions".
+        Finally
             If Not (myService Is Nothing) Then
                 myService.Dispose()
                 myService = Nothing
@@ -260,6 +265,7 @@ Public NotInheritable Class BVC2004ServiceAccess
         End If
         ' Keys are the member name, or the number for an undefined value, and are compared
         ' case-insensitively.
+        SyncLock myDictionary
         If Not myDictionary.ContainsKey(methodType2.ToString) Then
             Dim myNames() As String = System.[Enum].GetNames(GetType(ShippingMethodType))
             ' The two enums are matched by member name, not by numeric value.
@@ -278,6 +284,7 @@ Public NotInheritable Class BVC2004ServiceAccess
             ' cache, the new name is already in it because it is the same object.
             HttpContext.Current.Cache.Add(SHIPPINGNAMESKEY, myDictionary, Nothing, Cache.NoAbsoluteExpiration, TimeSpan.FromHours(1), CacheItemPriority.Normal, Nothing)
         End If
+        End SyncLock
         Return myDictionary.Item(methodType2.ToString)
     End Function
     
