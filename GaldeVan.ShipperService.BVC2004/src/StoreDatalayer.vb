@@ -750,7 +750,7 @@ Partial Public Class StoreDatalayer
             Case 2114 : Return BVC2004Services2.ShippingMethodType2.FedExInternationalEconomyFreight
             Case 2200 : Return BVC2004Services2.ShippingMethodType2.UPSStandard
             Case 2201 : Return BVC2004Services2.ShippingMethodType2.UPSNextDayAir
-            Case 2202 : Return BVC2004Services2.ShippingMethodType2.UPSExpeditedCanada
+            Case 2202 : Return BVC2004Services2.ShippingMethodType2.UPSExpressCanada
             Case 2203 : Return BVC2004Services2.ShippingMethodType2.UPSSecondDayAir
             Case 2204 : Return BVC2004Services2.ShippingMethodType2.UPSExpeditedCanada
             Case 2205 : Return BVC2004Services2.ShippingMethodType2.UPSWorldwideExpress
@@ -950,11 +950,11 @@ Partial Public Class StoreDatalayer
         If state <> String.Empty Then
             Dim cmdParameter As SqlClient.SqlParameter
             cmdParameter = New SqlClient.SqlParameter("@Abbreviation", state.ToUpper)
-            ' The fallback here searches for the text anywhere in the region name, while
-            ' GetBVC2004StateCode matches only names that start with it.
+            ' The fallback here, like GetBVC2004StateCode, matches only region names that
+            ' start with the text.
             value = CType(SqlHelper.ExecuteScalar(GetConnectionString, CommandType.Text, "select [Name] from bvc_Region where Abbreviation = @Abbreviation", cmdParameter), String)
             If value = String.Empty Then
-                cmdParameter = New SqlClient.SqlParameter("@State", String.Format("%{0}%", state))
+                cmdParameter = New SqlClient.SqlParameter("@State", String.Format("{0}%", state))
                 value = CType(SqlHelper.ExecuteScalar(GetConnectionString, CommandType.Text, "select [Name] from bvc_Region where [Name] like @State", cmdParameter), String)
             End If
         End If
@@ -1182,7 +1182,7 @@ Partial Public Class StoreDatalayer
         Dim mi As String
         Dim lastname As String = String.Empty
         mi = String.Empty
-        Dim parts() As String
+        Dim parts() As String = New String() {}
         If Not row.IsNull("ShipToAttention") Then
             parts = row("ShipToAttention").ToString.Split(CType(" ", Char))
         End If
@@ -1248,7 +1248,7 @@ Partial Public Class StoreDatalayer
             Dim lastname As String
             mi = String.Empty
             lastname = String.Empty
-            Dim parts() As String
+            Dim parts() As String = New String() {}
             ' Reading the Original version of an added row throws, and any exception here
             ' reports "not equal". Such a row therefore never updates an address book entry.
             If Not row.IsNull(row.Table.Columns("ShipToAttention"), DataRowVersion.Original) Then
@@ -1589,7 +1589,7 @@ Partial Public Class StoreDatalayer
                 Dim mi As String
                 Dim lastname As String = String.Empty
                 mi = String.Empty
-                Dim parts() As String
+                Dim parts() As String = New String() {}
                 If Not shipment.IsShipToAttentionNull Then parts = shipment.ShipToAttention.Split(CType(" ", Char))
                 If parts.Length > 0 Then firstname = parts(0)
                 If parts.Length > 1 Then lastname = parts(1)
@@ -1750,7 +1750,7 @@ Partial Public Class StoreDatalayer
                                 Dim mi As String
                                 Dim lastname As String = String.Empty
                                 mi = String.Empty
-                                Dim parts() As String
+                                Dim parts() As String = New String() {}
                                 If Not shipment.IsShipToAttentionNull Then parts = shipment.ShipToAttention.Split(CType(" ", Char))
                                 If parts.Length > 0 Then firstname = parts(0)
                                 If parts.Length > 1 Then lastname = parts(1)
