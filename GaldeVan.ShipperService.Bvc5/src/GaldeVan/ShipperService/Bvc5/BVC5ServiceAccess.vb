@@ -692,7 +692,7 @@ Namespace Global.GaldeVan.ShipperService.Bvc5
                 ' wrapped in an ApplicationException. Its message holds the service URL and the
                 ' current request URL, and the original exception is the InnerException. A caller
                 ' looking for the authorization message has to look at the inner exception here.
-                Throw New ApplicationException(String.Format("Service Url: {0}, Reqeust Url: {1}", service.Url, HttpContext.Current.Request.Url), ex)
+                Throw New ApplicationException(String.Format("Service Url: {0}, Reqeust Url: {1}", If(service Is Nothing, Nothing, service.Url), If(HttpContext.Current Is Nothing, Nothing, HttpContext.Current.Request.Url)), ex)
             Finally
                 If Not service Is Nothing Then
                     service.Dispose()
@@ -1001,10 +1001,11 @@ Namespace Global.GaldeVan.ShipperService.Bvc5
                     Dim service As WebServices3 = Nothing
                     Try
                         service = GetBVC5ServicesProxy()
-                        providerCodes.Add(bvin, service.Shipping_ShippingProvider_ListServiceCodes(token, bvin))
+                        Dim codes As ListItem() = service.Shipping_ShippingProvider_ListServiceCodes(token, bvin)
                         If token.TokenRejected = True Then
                             Throw GetAuthorizationException(token)
                         End If
+                        providerCodes.Add(bvin, codes)
                         ' Inserting again puts this dictionary back under the key, so fetched
                         ' codes are kept even if the cache dropped or replaced the dictionary
                         ' while the call ran. There is no expiry, so a provider's codes are read
@@ -1017,11 +1018,11 @@ Namespace Global.GaldeVan.ShipperService.Bvc5
                         End If
                     End Try
                 End If
-            End SyncLock
 
-            ' The key is present here: the block above either found it or added it, or it threw
-            ' before reaching this line.
-            Return providerCodes.Item(bvin)
+                ' The key is present here: the block above either found it or added it, or it threw
+                ' before reaching this line.
+                Return providerCodes.Item(bvin)
+            End SyncLock
         End Function
 
         Public Shared Function Contacts_Vendor_FindByBvin(ByRef token As GaldeVan.ShipperService.Bvc5.BVC5Services3.AuthenticationToken, ByVal bvin As String) As GaldeVan.ShipperService.Bvc5.BVC5Services3.Vendor
