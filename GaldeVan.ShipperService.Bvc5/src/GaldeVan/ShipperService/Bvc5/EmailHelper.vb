@@ -158,19 +158,19 @@ Public Class EmailHelper
     Private Function EmailEvaluator(ByVal tokenMatch As System.Text.RegularExpressions.Match) As String
         Dim tempToken As String
         Try
-            ' The whole token is lowercased, so a format such as "MM/dd" arrives as "mm/dd", where
-            ' mm means minutes.
-            tempToken = tokenMatch.Groups("token").ToString.ToLower()
+            ' Only the token name is lowercased for matching, so a format such as "MM/dd" keeps
+            ' its case.
+            tempToken = tokenMatch.Groups("token").ToString()
 
             Dim format As String = String.Empty
             If (tempToken.IndexOf(":"c) > -1) Then
-                ' Only the text between the first and second colon is used, so "{shipdate:hh:mm}"
-                ' gets the format "hh".
-                format = tempToken.Split(":"c)(1)
+                ' Everything after the first colon is the format, so "{shipdate:hh:mm}" gets the
+                ' format "hh:mm".
+                format = tempToken.Split(New Char() {":"c}, 2)(1)
                 tempToken = tempToken.Split(":"c)(0)
             End If
 
-            Select Case tempToken
+            Select Case tempToken.ToLower()
                 Case "firstname"
                     Return Me._user.FirstName
                 Case "lastname"
