@@ -136,9 +136,9 @@ Public Class EmailHelper
             Dim subject As String = "Order " + _orderNumber.ToString() + " shipment notification"
             Dim body As New StringBuilder()
             body.Append(String.Format("Dear {0} {1},{2}{2}", _firstName, Me._lastName, Environment.NewLine))
-            ' This compares against midnight today. A ship date later today, with a time part,
+            ' This compares against the current time. A ship date later today, with a time part,
             ' counts as scheduled.
-            If (_shipdate > DateTime.Today) Then
+            If (_shipdate > DateTime.Now) Then
                 body.Append(String.Format("A shipment from order {0} is scheduled to be shipped on {1:D} from {2}. ", Me._orderNumber, Me._shipdate, StoreDatalayer.GetStoreName()))
             Else
                 body.Append(String.Format("A shipment from order {0} was shipped on {1:D} from {2}. ", Me._orderNumber, Me._shipdate, StoreDatalayer.GetStoreName()))
@@ -228,19 +228,19 @@ Public Class EmailHelper
 
     Private Function EmailEvaluator(ByVal tokenMatch As Match) As String
         Try
-            ' The format pattern is lowercased along with the token. For example, {shipdate:D}
-            ' formats with "d".
-            Dim token As String = tokenMatch.Groups("token").ToString().ToLower()
+            ' Only the token name is matched without regard to case. For example, {shipdate:D}
+            ' formats with "D".
+            Dim token As String = tokenMatch.Groups("token").ToString()
             Dim pattern As String = String.Empty
 
             If token.IndexOf(":"c) > -1 Then
-                ' Only the part after the first colon is kept. {shipdate:hh:mm} formats with
-                ' "hh" alone.
-                pattern = token.Split(":"c)(1)
-                token = token.Split(":"c)(0)
+                ' Everything after the first colon is kept. {shipdate:hh:mm} formats with
+                ' "hh:mm".
+                pattern = token.Substring(token.IndexOf(":"c) + 1)
+                token = token.Substring(0, token.IndexOf(":"c))
             End If
 
-            Select Case token
+            Select Case token.ToLower()
                 Case "firstname"
                     Return _firstName
                 Case "lastname"
