@@ -290,7 +290,7 @@ Public Class StoreFrontAccess
 
                 _connectionString = node.Attributes("value").Value.Replace("[MapPath]", System.IO.Path.GetDirectoryName(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile) + Path.DirectorySeparatorChar)
             Catch ex As Exception
-                Throw New ApplicationException("Can not parse web.config")
+                Throw New ApplicationException("Can not parse web.config", ex)
             End Try
         End SyncLock
     End Sub
