@@ -18,6 +18,8 @@ Public Class Carrier
 	Protected Shared _folderIcon As Bitmap
 	Protected Shared _largeIcon As Bitmap
 	Protected Shared _smallIcon As Bitmap
+	Private Shared _instanceCount As Integer
+	Private _disposed As Boolean
 	
 #End Region
 
@@ -121,18 +123,27 @@ Public Class Carrier
 		)
 	End Sub
 	
+	Public Sub New()
+		Threading.Interlocked.Increment(_instanceCount)
+	End Sub
+	
 #End Region
 
 #Region "Public Members"
 	
 	''' <summary>
-	''' The icons are shared, so disposing any one instance disposes them for all instances.
+	''' The icons are shared, so they are disposed only when the last instance is disposed.
 	''' </summary>
 	Public Sub Dispose() Implements IDisposable.Dispose
 	
-		_folderIcon.Dispose()
-		_largeIcon.Dispose()
-		_smallIcon.Dispose()
+		If Not _disposed Then
+			_disposed = True
+			If Threading.Interlocked.Decrement(_instanceCount) = 0 Then
+				_folderIcon.Dispose()
+				_largeIcon.Dispose()
+				_smallIcon.Dispose()
+			End If
+		End If
 		
 		' The data layer singleton is disposed only if it has not been already, so a second
 		' Dispose call does not reach it twice.
