@@ -34,6 +34,26 @@ Public Class CarrierTests
         FreshDomain.Run(GetType(CarrierJobs), "UPSWorldShip")
     End Sub
 
+    <Fact>
+    Public Sub FedExSendsTheCompanyAsRecipientIDWithoutAttention()
+        FreshDomain.Run(GetType(CarrierJobs), "FedExRecipientIDWithoutAttention")
+    End Sub
+
+    <Fact>
+    Public Sub FailedExportKeepsTheService()
+        FreshDomain.Run(GetType(CarrierJobs), "FailedExportKeepsTheService")
+    End Sub
+
+    <Fact>
+    Public Sub LongStoreNamesReachTheirShippedRows()
+        FreshDomain.Run(GetType(CarrierJobs), "LongStoreNames")
+    End Sub
+
+    <Fact>
+    Public Sub UPSShipDateWithSeparatorsShipsToday()
+        FreshDomain.Run(GetType(CarrierJobs), "UPSShipDateWithSeparators")
+    End Sub
+
 End Class
 
 Public Class CarrierJobs
@@ -290,6 +310,67 @@ Public Class CarrierJobs
                 Write("Shipper for UPS", IniMap(Path.Combine(maps, "To Shipper.dat"), "Fields"), fields)
             End Sub, _
             #12/14/2026#)
+    End Sub
+
+    Public Sub FedExRecipientIDWithoutAttention()
+        ' Without an attention name the company moves there, and it is still the recipient ID.
+        Dim carrier As New GaldeVan.Shipper.CarrierAccess.FedExShipManager.Carrier
+        Dim store As String = "Carrier test " & carrier.Code
+        carrier.Initialize()
+        carrier.RemoveShipments(store)
+        Dim shipment As ShipperDataset.ShipmentsRow = NewShipment(store)
+        shipment.ShipmentService = "Ground"
+        shipment.SetShipToAttentionNull()
+        carrier.UpdateShipmentInInbox(shipment, Extra("CarrierReference", "OrderNumber", "PaymentType", "1", "PackageType", "1", "RecipientID", "ShipToCompany"))
+        Assert.Equal(New Object() {"Acme Corp", "Acme Corp"}, Sql("Shipper for FedEx", "SELECT ss_ShipToAttention, ss_FedExRecipientID FROM Inbox WHERE ss_StoreName = ?", store))
+        carrier.RemoveShipments(store)
+    End Sub
+
+    Public Sub FailedExportKeepsTheService()
+        ' A shipment with neither attention name nor company fails before its service is converted.
+        For Each carrier As ICarrierInterface In New ICarrierInterface() {New GaldeVan.Shipper.CarrierAccess.FedExShipManager.Carrier, New GaldeVan.Shipper.CarrierAccess.DHLEasyShip.Carrier}
+            carrier.Initialize()
+            Dim shipment As ShipperDataset.ShipmentsRow = NewShipment("Carrier test " & carrier.Code)
+            shipment.ShipmentService = "Ground"
+            shipment.SetShipToAttentionNull()
+            shipment.SetShipToCompanyNull()
+            Assert.ThrowsAny(Of Exception)(Sub() carrier.UpdateShipmentInInbox(shipment, Extra("CarrierReference", "OrderNumber")))
+            Assert.Equal("Ground", shipment.ShipmentService)
+        Next
+    End Sub
+
+    Public Sub LongStoreNames()
+        ' A store name of more than 35 characters: EasyShip removes its shipped rows, WorldShip finds them.
+        Dim store As String = "Carrier test store with a name of more than 35 characters"
+        Dim dhl As New GaldeVan.Shipper.CarrierAccess.DHLEasyShip.Carrier
+        dhl.Initialize()
+        Dim shipment As ShipperDataset.ShipmentsRow = NewShipment(store)
+        shipment.ShipmentService = "Ground"
+        dhl.UpdateShipmentInInbox(shipment, Extra("CarrierReference", "OrderNumber", "PaymentType", "S", "ShipperID", ""))
+        Sql("Shipper for DHL", "UPDATE Inbox SET ss_DHLStatus = 'Shipped' WHERE ss_StoreName = ?", store)
+        dhl.RemoveShipments(store)
+        Assert.Null(Sql("Shipper for DHL", "SELECT ss_ShipmentID FROM Inbox WHERE ss_StoreName = ?", store))
+
+        Dim ups As New GaldeVan.Shipper.CarrierAccess.UPSWorldShip.Carrier
+        ups.Initialize()
+        Sql("Shipper for UPS", "DELETE FROM Outbox WHERE ss_StoreName = ?", store)
+        Sql("Shipper for UPS", "INSERT INTO Outbox (ss_StoreName, ss_ShipperKey, ss_ShipmentIsVoid, ss_ShipmentTrackingNumber) VALUES (?, '01001', 0, '1Z999')", store)
+        Dim shipped As ShipperDataset.ShipmentsDataTable = ups.GetOutboxShipments(store)
+        Assert.Equal(1, shipped.Count)
+        ups.RemoveShipmentFromOutbox(shipped(0))
+    End Sub
+
+    Public Sub UPSShipDateWithSeparators()
+        ' A ship date that matches neither of WorldShip's digit patterns falls back to now.
+        Dim ups As New GaldeVan.Shipper.CarrierAccess.UPSWorldShip.Carrier
+        Dim store As String = "Carrier test " & ups.Code
+        ups.Initialize()
+        ups.RemoveShipments(store)
+        Sql("Shipper for UPS", "INSERT INTO Outbox (ss_StoreName, ss_ShipperKey, ss_ShipmentIsVoid, ss_ShipmentTrackingNumber, ss_UPSShipDate) VALUES (?, '01001', 0, '1Z999', '2026-12-14')", store)
+        Dim before As Date = Date.Now
+        Dim shipped As ShipperDataset.ShipmentsDataTable = ups.GetOutboxShipments(store)
+        Assert.InRange(shipped(0).ShipmentShipDate, before, Date.Now)
+        ups.RemoveShipmentFromOutbox(shipped(0))
     End Sub
 
 End Class
