@@ -447,3 +447,48 @@ Public Class DesktopJobs
     End Function
 
 End Class
+
+Partial Public Class DesktopTests
+
+    <Fact>
+    Public Sub ShippedConflictWithoutAServiceShowsBothVersions()
+        Run("ShippedConflictWithoutAServiceShowsBothVersions")
+    End Sub
+
+    ' The offline data as the window saves it, into a folder that is gone.
+    <Fact>
+    Public Sub FailedSaveOfTheOfflineDataIsReported()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "Shipper.Tests", "no such folder")
+        Assert.Throws(Of DirectoryNotFoundException)(Sub() SerializationHelper.Serialize(New ShipperDataset, folder))
+    End Sub
+
+End Class
+
+Partial Public Class DesktopJobs
+
+    Public Sub ShippedConflictWithoutAServiceShowsBothVersions()
+        Open()
+        ' the store's version: shipped with FedEx, no service given
+        Dim conflict As ShipperDataset.ShipmentConflictsRow = _window.Subject.Conflicts.NewShipmentConflictsRow()
+        conflict.StoreName = Store
+        conflict.StoreShipmentID = "2"
+        conflict.ShipmentIsBackorder = False
+        conflict.ConflictType = ConflictType.MissingOrChangedData
+        conflict.ConflictText = "The order shipped in the store."
+        conflict.ShipmentIsPending = False : conflict.OrderIsVoid = False : conflict.ShipmentIsVoid = False
+        conflict.ShipmentProcessor = FedEx : conflict.ShipmentTrackingNumber = "7946"
+        _window.Subject.Conflicts.AddShipmentConflictsRow(conflict)
+        With _window.Subject.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder("2", Store, False)
+            .ConflictType = ConflictType.MissingOrChangedData
+            .ShipmentIsPending = True : .ShipmentIsVoid = False : .ShipmentTrackingNumber = ""
+        End With
+        _window.StorePane1.StoreTree1.Tree.Nodes(1).Selected = True
+        Pump(Function() Grid.Rows.Count = 1)
+        Grid.Rows(0).Selected = True
+        Pump(Function() _window.ConflictPane1.StorePanel.ShippingStatus = "Shipped")
+        Assert.Equal("FEDEX / ", _window.ConflictPane1.StorePanel.ShipmentMethod)
+        Assert.Equal("Not Shipped", _window.ConflictPane1.LocalPanel.ShippingStatus)
+        Close()
+    End Sub
+
+End Class
