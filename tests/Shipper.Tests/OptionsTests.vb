@@ -128,3 +128,35 @@ Public Class OptionsJobs
     End Sub
 
 End Class
+
+Partial Public Class OptionsTests
+
+    <Fact>
+    Public Sub StoreNameWithABackslashIsListed()
+        Run("StoreNameWithABackslashIsListed")
+    End Sub
+
+End Class
+
+Partial Public Class OptionsJobs
+
+    Public Sub StoreNameWithABackslashIsListed()
+        Dim dlg As New Options
+        Dim config As ShipperConfiguration = TwoStores()
+        config.Stores("First Store").StoreName = "Sales\East"
+        dlg.Config = config
+        Dim tips As New List(Of String)
+        WhenShown(Of Options)(Sub(o)
+                                  For Each item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem In o.StoreList.Groups(0).Items
+                                      tips.Add(item.ToolTipText)
+                                  Next
+                                  o.AcceptAction.PerformClick()
+                              End Sub)
+        dlg.ShowDialog()
+        If _failure IsNot Nothing Then Throw _failure
+        Assert.Equal(2, tips.Count)
+        Assert.StartsWith("Store name: Sales\East" & vbLf & "Service Version: ", tips(0))
+        dlg.Dispose()
+    End Sub
+
+End Class
