@@ -120,4 +120,13 @@ Public Class DataAccessTests
         Assert.True(ShipperDatasetLibrary.ValidateShipmentConflictsRow(c, "Shop"))
     End Sub
 
+    ' As the WorldShip plug-in lays out the phone numbers of its rows.
+    <Fact>
+    Public Sub PhoneLayoutKeepsTheExtension()
+        Dim s As ShipperDataset.ShipmentsRow = Shipment(New ShipperDataset(), "Shop", "1")
+        s.ShipToPhone = "612 345 678 x12"
+        DatabaseUtilities.ExpandPhoneField(s, s.Table.Columns("ShipToPhone"))
+        Assert.Equal("612345678 x12", s.ShipToPhone)
+    End Sub
+
 End Class
