@@ -72,17 +72,20 @@ Public Class MessageCompressionExtension
         reader.XmlResolver = Nothing
         Dim writer As XmlTextWriter = New XmlTextWriter(_oldstream, GetResponseEncoding())
         writer.Formatting = Formatting.None
+        Dim advanced As Boolean = False
 
-        Do While reader.Read()
+        Do While (advanced AndAlso Not reader.EOF) OrElse reader.Read()
+            advanced = False
 
             ' Elements match by local name alone, in any namespace.
             If reader.NodeType = XmlNodeType.Element AndAlso _
                Array.IndexOf(_messages,reader.LocalName) > -1 Then
 
                 writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+                writer.WriteAttributes(reader, True)
 
                 ' ReadInnerXml leaves the reader on the node after the end tag. That node is
-                ' copied at once, because the loop's Read would otherwise skip it.
+                ' handled by the next pass of the loop, without another Read.
                 Dim innerxml As String = reader.ReadInnerXml()
                 Dim messageBytes As Byte() = Encoding.UTF8.GetBytes(innerxml)
                 ' The bytes are UTF-8 inner XML, Deflated64 compressed and then Base64 encoded.
@@ -93,7 +96,7 @@ Public Class MessageCompressionExtension
                 writer.WriteString(compressedText)
                 writer.WriteFullEndElement()
 
-                WriteShallowNode(reader,writer)
+                advanced = True
 
             Else
                 WriteShallowNode(reader,writer)
@@ -125,6 +128,7 @@ Public Class MessageCompressionExtension
                Array.IndexOf(_messages, reader.LocalName) > -1 Then
 
                 writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+                writer.WriteAttributes(reader, True)
 
                 ' ReadString leaves the reader on the end tag, so the WriteShallowNode call below
                 ' writes the closing element.
