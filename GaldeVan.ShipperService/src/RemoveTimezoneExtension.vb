@@ -90,6 +90,7 @@ Public Class RemoveTimezoneExtension
                 Dim messagename As String = reader.LocalName
 
                 writer.WriteStartElement(reader.Prefix, reader.LocalName, reader.NamespaceURI)
+                writer.WriteAttributes(reader, True)
 
                 ' The loop stops at the first node whose local name equals the message element's
                 ' name, normally its end tag, which the next step then closes.
