@@ -412,7 +412,7 @@ Public Class ShipperServiceAccess
             writer.WriteStartDocument()
             writer.WriteStartElement("ServiceRequest")
             writer.WriteStartElement("RequestTime")
-            writer.WriteString(XmlConvert.ToString(DateTime.UtcNow))
+            writer.WriteString(XmlConvert.ToString(DateTime.UtcNow, XmlDateTimeSerializationMode.Utc))
             writer.WriteEndElement()
             writer.WriteStartElement("Username")
             writer.WriteString(username)
