@@ -129,4 +129,29 @@ Public Class DataAccessTests
         Assert.Equal("612345678 x12", s.ShipToPhone)
     End Sub
 
+    ' The desktop's timezone SOAP extension as a config file registers it, no element listed: a
+    ' call still reaches the service, and its answer, here the licence refusal, comes back.
+    <Fact>
+    Public Sub CallsPassThroughTheRegisteredTimezoneExtension()
+        Dim setup As New AppDomainSetup()
+        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
+        setup.ConfigurationFile = IO.Path.Combine(setup.ApplicationBase, "SoapExtensions.config")
+        IO.File.WriteAllText(setup.ConfigurationFile, "<configuration><system.web><webServices><soapExtensionTypes>" & _
+            "<add type=""GaldeVan.Shipper.DataAccess.RemoveTimezoneExtension, GaldeVan.Shipper.DataAccess"" priority=""1"" group=""0"" />" & _
+            "</soapExtensionTypes></webServices></system.web></configuration>")
+        Dim domain As AppDomain = AppDomain.CreateDomain("SoapExtensions", Nothing, setup)
+        Try
+            domain.DoCallBack(AddressOf CallThroughSoapExtensions)
+            Assert.Contains("You are not licensed to run Shipper Service.", CStr(domain.GetData("reported")))
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Sub
+
+    Private Shared Sub CallThroughSoapExtensions()
+        Dim agent As New WebServicesAgent()
+        AddHandler agent.SendReceiveError, Sub(sender As Object, e As WebServicesAgentBase.SendReceiveErrorEventArgs) AppDomain.CurrentDomain.SetData("reported", e.Message)
+        agent.GetVersionInformation(SoapEndpoint.Start(Nothing) & "refused/", Nothing, Nothing)
+    End Sub
+
 End Class
