@@ -145,7 +145,7 @@ Public Class StoreFrontAccess
 				End If
 
 			Catch e As Exception
-				Throw New ApplicationException("Can not parse web.config")
+				Throw New ApplicationException("Can not parse web.config", e)
 			End Try
 		End SyncLock
 	End Sub
