@@ -285,9 +285,9 @@ Public Class EmailHelper
                     Throw New ApplicationException("Can not find StoreFront connection string.")
                 End If
             Catch ex As Exception
-                ' This also replaces the "Can not find" exception thrown above, so callers
-                ' only ever see this message.
-                Throw New ApplicationException("Can not parse web.config")
+                ' This also wraps the "Can not find" exception thrown above, which callers
+                ' see as the inner exception.
+                Throw New ApplicationException("Can not parse web.config", ex)
             End Try
         End If
 
