@@ -777,8 +777,8 @@ Partial Public Class StoreDatalayer
 
             Catch ex As Exception
                 ' Every failure here, including the missing key, surfaces as this one message
-                ' without an inner exception.
-                Throw New ApplicationException("Can not parse web.config")
+                ' with the failure as the inner exception.
+                Throw New ApplicationException("Can not parse web.config", ex)
             End Try
 
 
