@@ -167,4 +167,47 @@ Public Class ServiceTests
         Assert.Throws(Of ApplicationException)(Function() ServiceConfiguration.GetASPNETAuthenticationEnabled())
     End Sub
 
+    <Fact>
+    Public Sub UserFiltersKeepOnlyTheIncludedDropShippers()
+        InSite("UserFilters")
+    End Sub
+
+    Private Shared Sub UserFilters()
+        Dim service As New StoreService("SN-1111")
+        IssueToken(service, "SN-1111")
+        Dim config As ServiceConfiguration = ServiceConfiguration.Instance()
+        Dim clerk As New User("clerk")
+        clerk.Filters = New String() {"+Acme"}
+        config.Users.Add(clerk)
+        ' The documented form, with a space after the sign.
+        Dim packer As New User("packer")
+        packer.Filters = New String() {"-*", "+ Zeta"}
+        config.Users.Add(packer)
+        config.Commit()
+        service.Identity = New GenericIdentity("clerk")
+        Assert.Equal(New String() {"Acme"}, service.GetDropShippers())
+        service.Identity = New GenericIdentity("packer")
+        Assert.Equal(New String() {"Zeta"}, service.GetDropShippers())
+    End Sub
+
+    <Fact>
+    Public Sub AuthorizationRulesOfWebConfigAreRead()
+        InSite("AuthorizationRules")
+    End Sub
+
+    Private Shared Sub AuthorizationRules()
+        Dim site As String = CStr(AppDomain.CurrentDomain.GetData("site"))
+        HttpContext.Current = New HttpContext(New PageRequest(site))
+        Dim config As New XmlDocument()
+        config.Load(Path.Combine(site, "web.config"))
+        config.SelectSingleNode("//authorization").InnerXml = "<!-- Shipper Service --><deny users=""?"" />"
+        config.Save(Path.Combine(site, "web.config"))
+        Assert.True(ServiceConfiguration.GetASPNETAuthenticationEnabled())
+
+        ' A rule by role is not one of the two the switch writes.
+        config.SelectSingleNode("//authorization").InnerXml = "<allow roles=""Admins"" />"
+        config.Save(Path.Combine(site, "web.config"))
+        Assert.Throws(Of ApplicationException)(Function() ServiceConfiguration.GetASPNETAuthenticationEnabled())
+    End Sub
+
 End Class
