@@ -195,9 +195,10 @@ Public Class EmailHelper
         Try
             Dim token As String = tokenMatch.Groups("token").ToString()
             Dim format As String = String.Empty
-            ' Only the first two pieces are kept, so "{shipdate:HH:mm}" gives the format "HH".
+            ' Everything after the first colon is the format, so "{shipdate:HH:mm}" gives the
+            ' format "HH:mm".
             If token.IndexOf(":"c) > -1 Then
-                format = token.Split(":"c)(1)
+                format = token.Split(New Char() {":"c}, 2)(1)
                 token = token.Split(":"c)(0)
             End If
             ' Token names are case-insensitive. The format keeps its case, which matters for
