@@ -217,3 +217,33 @@ Public Class Bvc2004Jobs
     End Function
 
 End Class
+
+''' <summary>
+''' BVC 2004's rules for sending a shipment back to its store: the method type of a store
+''' shipping method's type code, and the address comparison that tells whether the package's
+''' destination is to be rewritten.
+''' </summary>
+Partial Public Class StoreAdapterTests
+
+    <Fact>
+    Public Sub Bvc2004StoreTypeCodesGiveUpsExpressAndExpeditedCanada()
+        Dim layer As Type = GetType(Bvc2004.StoreDatalayer)
+        Assert.Equal("UPSExpressCanada", CallShared(layer, "GetBVC2004ShippingTypeByValue", 2202).ToString())
+        Assert.Equal("UPSExpeditedCanada", CallShared(layer, "GetBVC2004ShippingTypeByValue", 2204).ToString())
+    End Sub
+
+    <Fact>
+    Public Sub Bvc2004ShipmentWithoutAttentionIsComparedWithItsPackageAddress()
+        Dim shipment As Svc.ShipperDataset.ShipmentsRow = New Svc.ShipperDataset().Shipments.NewShipmentsRow()
+        shipment.ShipToCompany = "Public Works"
+        shipment.ShipToCity = "Vancouver"
+        Dim address As New Bvc2004.BVC2004Services2.Address
+        address.FirstName = String.Empty
+        address.MiddleInitial = String.Empty
+        address.LastName = String.Empty
+        address.CompanyName = "Public Works"
+        address.City = "Vancouver"
+        Assert.True(CBool(CallShared(GetType(Bvc2004.StoreDatalayer), "NewAddressesAreEqual", address, shipment)))
+    End Sub
+
+End Class
