@@ -177,6 +177,15 @@ Public Class Bvc5Tests
             End Using
         Next
     End Sub
+
+    <Fact>
+    Public Sub ServiceCodesRefusedForARejectedToken_AreAskedAgainLater()
+        ' A runner of its own: the codes are kept in its application's cache.
+        EnsureHost()
+        Dim runner As Bvc5Runner = CType(Site(GetType(Bvc5Runner), NewFolder(HOST & "/bvc5")), Bvc5Runner)
+        Assert.Equal("You are not authorized to access the underlying store.", runner.ServiceCodesWithRejectedToken("provider-ups"))
+        Assert.Contains("UPS|2nd Day Air||False", runner.ShippingMethods())
+    End Sub
 End Class
 
 ''' <summary>
@@ -396,6 +405,17 @@ Public Class Bvc5Runner
         _service.SendShipments(voided, options)
         result.Add(PackageState(packageBvin))
         Return result.ToArray()
+    End Function
+
+    ''' <summary>The error of the service codes of a provider asked with a token the store did not hand out.</summary>
+    Public Function ServiceCodesWithRejectedToken(ByVal provider As String) As String
+        Enter()
+        Try
+            Bvc5.BVC5ServiceAccess.Shipping_ShippingProvider_ListServiceCodes(New P.AuthenticationToken(), provider)
+            Return String.Empty
+        Catch ex As ApplicationException
+            Return ex.Message
+        End Try
     End Function
 
     Public Function SendUnknownShipment() As String
