@@ -689,7 +689,7 @@ Public Class DatalayerBase
             Try
                 If state = ConnectionState.Closed Then Connection.Open()
                 cmd = New Odbc.OdbcCommand("DELETE FROM Outbox WHERE (ss_StoreName = ?)", Connection)
-                cmd.Parameters.Add(New Odbc.OdbcParameter("@ss_StoreName", Odbc.OdbcType.NVarChar, 35)).Value = storename
+                cmd.Parameters.Add(New Odbc.OdbcParameter("@ss_StoreName", Odbc.OdbcType.NVarChar, 255)).Value = storename
                 Return cmd.ExecuteNonQuery()
             Catch ex As Exception
                 HandleException(ex)
