@@ -140,6 +140,7 @@ Partial Public Class UserEditor
                 _item = _item.Trim
                 If _item <> String.Empty Then
                     Dim _sign As String = _item.Substring(0, 1)
+                    _item = _sign & _item.Substring(1).Trim
                     If _sign = "+" Then
                         If _item.Length = 1 Then
                             'this should never happen,...
