@@ -462,6 +462,12 @@ Partial Public Class DesktopTests
         Assert.Throws(Of DirectoryNotFoundException)(Sub() SerializationHelper.Serialize(New ShipperDataset, folder))
     End Sub
 
+    ' A store named like the tree's own folders.
+    <Fact>
+    Public Sub StoreNamedLikeTheConflictsFolderShowsItsShipments()
+        Run("StoreNamedLikeTheConflictsFolderShowsItsShipments")
+    End Sub
+
 End Class
 
 Partial Public Class DesktopJobs
@@ -488,6 +494,30 @@ Partial Public Class DesktopJobs
         Pump(Function() _window.ConflictPane1.StorePanel.ShippingStatus = "Shipped")
         Assert.Equal("FEDEX / ", _window.ConflictPane1.StorePanel.ShipmentMethod)
         Assert.Equal("Not Shipped", _window.ConflictPane1.LocalPanel.ShippingStatus)
+        Close()
+    End Sub
+
+    Public Sub StoreNamedLikeTheConflictsFolderShowsItsShipments()
+        Open()
+        ' a second store with an offline shipment, added as the Options dialog hands it back
+        Dim row As ShipperDataset.ShipmentsRow = _window.Subject.Shipments.NewShipmentsRow()
+        row.StoreName = "Conflicts Depot"
+        row.StoreShipmentID = "1"
+        row.ShipmentIsBackorder = False
+        row.StageID = ShipmentStages.Inbox
+        row.OrderNumber = "ORD-9"
+        row.ConflictType = ConflictType.NoConflict
+        _window.Subject.Shipments.AddShipmentsRow(row)
+        Dim edited As ShipperConfiguration = CType(ShipperConfiguration.Instance.Clone(), ShipperConfiguration)
+        Dim added As New StoreConfig
+        added.Name = "Conflicts Depot"
+        edited.Stores.Add(added)
+        _window.Subject.UpdateConfiguration(edited)
+        Pump(Function() StoreNode("Conflicts Depot") IsNot Nothing)
+        StoreNode("Conflicts Depot").Selected = True
+        Pump(Function() Grid.Rows.Count = 1)
+        Assert.Equal("Conflicts Depot", _window.Subject.CurrentViewName)
+        Assert.Equal("ORD-9", CType(Grid.Rows(0).ListObject, DataRowView)("OrderNumber"))
         Close()
     End Sub
 
