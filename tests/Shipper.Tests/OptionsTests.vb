@@ -136,6 +136,13 @@ Partial Public Class OptionsTests
         Run("StoreNameWithABackslashIsListed")
     End Sub
 
+    ' Drop shippers of a store whose service fails.
+    <Fact>
+    Public Sub FailedDropShipperRefreshKeepsTheCheckedShippers()
+        Environment.SetEnvironmentVariable("DESKTOP_TESTS_SERVICE", Bvc5Tests.Runner().Serve())
+        Run("FailedDropShipperRefreshKeepsTheCheckedShippers")
+    End Sub
+
 End Class
 
 Partial Public Class OptionsJobs
@@ -156,6 +163,54 @@ Partial Public Class OptionsJobs
         If _failure IsNot Nothing Then Throw _failure
         Assert.Equal(2, tips.Count)
         Assert.StartsWith("Store name: Sales\East" & vbLf & "Service Version: ", tips(0))
+        dlg.Dispose()
+    End Sub
+
+    Private _answered As Integer
+
+    ''' <summary>Closes each message box as it shows, until disposed; _answered counts them.</summary>
+    Private Function AnswerMessageBoxes() As Timer
+        Dim timer As New Timer()
+        timer.Interval = 50
+        AddHandler timer.Tick, Sub()
+                                   ' the last one shown, which may have opened over another
+                                   Dim box As Form = Nothing
+                                   For Each form As Form In Application.OpenForms
+                                       If form.GetType().Name = "MessageBoxForm" Then box = form
+                                   Next
+                                   If box IsNot Nothing Then
+                                       box.Close()
+                                       _answered += 1
+                                   End If
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    Public Sub FailedDropShipperRefreshKeepsTheCheckedShippers()
+        ' The store's service refuses every request (the licence stand-in), so no list comes back.
+        Dim boxes As Timer = AnswerMessageBoxes()
+        Dim dlg As Options = ShowOptions(Sub(o)
+                                             Dim store As StoreConfig = o.Config.Stores("Second Store")
+                                             store.ServicePath = Environment.GetEnvironmentVariable("DESKTOP_TESTS_SERVICE") & "refused/"
+                                             store.IncludeDropShippers.Add("Acme")
+                                             WhenShown(Of StoreOptions)(Sub(s)
+                                                                            ' the "Refresh" link, as a click on it; the error shows after the click
+                                                                            GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.RefreshDropShippers, New Object() {New LinkLabelLinkClickedEventArgs(s.RefreshDropShippers.Links(0))})
+                                                                            Dim start As DateTime = DateTime.Now
+                                                                            Do Until _answered > 0 OrElse DateTime.Now.Subtract(start).TotalSeconds > 20
+                                                                                Application.DoEvents()
+                                                                            Loop
+                                                                            s.AcceptAction.Select()
+                                                                            s.AcceptAction.PerformClick()
+                                                                        End Sub)
+                                             o.StoreList.Groups(0).Items("Second Store").Checked = True
+                                             GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o.ChangeStore, New Object() {EventArgs.Empty})
+                                             o.AcceptAction.Select()
+                                             o.AcceptAction.PerformClick()
+                                         End Sub)
+        boxes.Dispose()
+        Assert.True(dlg.Config.Stores("Second Store").IncludeDropShippers.Contains("Acme"))
         dlg.Dispose()
     End Sub
 
