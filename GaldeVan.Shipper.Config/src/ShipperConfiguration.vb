@@ -465,16 +465,16 @@ Public Class ShipperConfiguration
                 If config.CarrierSettings.Count = 0 Then
                     ' The individual options weren't saved. Add them here.
 
-                    Dim FedEx As New CarrierSettings("D8C14CF8-DC37-401f-A770-A0C6A80E1AE7")
-                    FedEx.Enabled = True
+                    Dim upsSettings As New CarrierSettings("D8C14CF8-DC37-401f-A770-A0C6A80E1AE7")
+                    upsSettings.Enabled = True
                     ' With no stores the scale flag keeps its default of False. Otherwise it
                     ' follows the first store.
                     If config.Stores.Count > 0 Then
-                        FedEx.ScaleInUse = config.Stores(0).ElectronicScaleInUse
+                        upsSettings.ScaleInUse = config.Stores(0).ElectronicScaleInUse
                     End If
-                    FedEx.Options.Add(New CarrierOption("BillingOption", "PrePaid"))
-                    FedEx.Options.Add(New CarrierOption("PackageType", "Package"))
-                    config.CarrierSettings.Add(FedEx)
+                    upsSettings.Options.Add(New CarrierOption("BillingOption", "PrePaid"))
+                    upsSettings.Options.Add(New CarrierOption("PackageType", "Package"))
+                    config.CarrierSettings.Add(upsSettings)
 
                 End If
 
