@@ -519,16 +519,16 @@ Public Class ShipperConfiguration
             ' Versions not listed above are compared by major and minor number.
             Case Else
                 Try
-                    Dim curConfig As New Version(config.ConfigurationVersion)
-                    Dim newConfig As New Version(CurrentConfigurationVersion)
-                    If curConfig.Major = newConfig.Major AndAlso curConfig.Minor = newConfig.Minor Then
+                    Dim storedVersion As New Version(config.ConfigurationVersion)
+                    Dim currentVersion As New Version(CurrentConfigurationVersion)
+                    If storedVersion.Major = currentVersion.Major AndAlso storedVersion.Minor = currentVersion.Minor Then
                         ' The change was a revision; the schema (and the
                         ' XSD) did not change. Set the configuration
                         ' version to be identical to the current Assembly
                         ' version and save the configuration.
                         config.ConfigurationVersion = CurrentConfigurationVersion
                         config.Save()
-                    ElseIf curConfig.Major = 1 AndAlso curConfig.Minor = 3 Then
+                    ElseIf storedVersion.Major = 1 AndAlso storedVersion.Minor = 3 Then
                         ' The change is just to upgrade from Shipper 1.3.7
                         ' to Shipper 1.4.0
                         config.ConfigurationVersion = CurrentConfigurationVersion
