@@ -327,17 +327,17 @@ Public Class Carrier
             ' Only DataException is wrapped in a CarrierException. Any other exception reaches
             ' the caller unchanged.
             Try
-                Dim dT As ShipperDataset.ShipmentsDataTable = EasyShipDatalayer.Instance.GetInboxShipments(storename)
+                Dim shipments As ShipperDataset.ShipmentsDataTable = EasyShipDatalayer.Instance.GetInboxShipments(storename)
 
                 ' Each carrier has a unique value "guid", which is stored as the ShipmentProcessor
                 ' of every shipment this carrier returns. Should it contain either a blank or an
                 ' obsolete value, we are correcting it here.
                 '
-                If Not dT Is Nothing Then
+                If Not shipments Is Nothing Then
                     ' Every row returned from the inbox gets this carrier's Guid as its
                     ' ShipmentProcessor, including rows that already held it.
-                    For Each ro As ShipperDataset.ShipmentsRow In dT
-                        ro.ShipmentProcessor = Guid
+                    For Each row As ShipperDataset.ShipmentsRow In shipments
+                        row.ShipmentProcessor = Guid
 
                         ' As of the 3.8.x release, our recommendation is to no longer treat a carrier as the
                         ' owner of any specific services. Shipping will be reversed - the service is associated
@@ -349,21 +349,21 @@ Public Class Carrier
                         ' the description - how we get services and where you find them are minor data 
                         ' implementation details."
                         '
-                        If ro.IsShipmentServiceNull = False Then
+                        If row.IsShipmentServiceNull = False Then
                             ' GetName turns a stored carrier code back into the friendly name,
                             ' for example "9" becomes "Ground". When it returns an empty
                             ' string, the stored value is left as it is.
-                            Dim serviceName As String = _services.GetName(ro.ShipmentService)
+                            Dim serviceName As String = _services.GetName(row.ShipmentService)
 
                             If serviceName <> String.Empty Then
-                                ro.ShipmentService = serviceName
+                                row.ShipmentService = serviceName
                             End If
                         End If
                     Next
                 End If
 
                 ' If the data layer returns Nothing, Nothing is passed on to the caller.
-                Return dT
+                Return shipments
             Catch ex As DataException
                 Throw New CarrierException(Guid, String.Format("Can not read shipments from the carrier import table for {0}. The problem being reported is '{1}'.", Name, ex.Message))
             End Try
@@ -379,7 +379,7 @@ Public Class Carrier
     Public Function GetOutboxShipments(ByVal storename As String) As ShipperDataset.ShipmentsDataTable Implements ICarrierInterface.GetOutboxShipments
         If _isActive = True Then
             Try
-                Dim dT As ShipperDataset.ShipmentsDataTable = EasyShipDatalayer.Instance.GetOutboxShipments(storename)
+                Dim shipments As ShipperDataset.ShipmentsDataTable = EasyShipDatalayer.Instance.GetOutboxShipments(storename)
 
                 ' As of the 3.8.x release, our recommendation is to no longer treat a carrier as the
                 ' owner of any specific services. Shipping will be reversed - the service is associated
@@ -391,21 +391,21 @@ Public Class Carrier
                 ' the description - how we get services and where you find them are minor data 
                 ' implementation details."
                 '
-                If Not dT Is Nothing Then
+                If Not shipments Is Nothing Then
                     ' Unlike the inbox, outbox rows keep whatever ShipmentProcessor they
                     ' already had. Only the service code is mapped back to its name here.
-                    For Each ro As ShipperDataset.ShipmentsRow In dT
-                        If ro.IsShipmentServiceNull = False Then
-                            Dim serviceName As String = _services.GetName(ro.ShipmentService)
+                    For Each row As ShipperDataset.ShipmentsRow In shipments
+                        If row.IsShipmentServiceNull = False Then
+                            Dim serviceName As String = _services.GetName(row.ShipmentService)
 
                             If serviceName <> String.Empty Then
-                                ro.ShipmentService = serviceName
+                                row.ShipmentService = serviceName
                             End If
                         End If
                     Next
                 End If
 
-                Return dT
+                Return shipments
             Catch ex As DataException
                 Throw New CarrierException(Guid, String.Format("Can not read shipments from the carrier import table for {0}. The problem being reported is '{1}'.", Name, ex.Message))
             End Try
