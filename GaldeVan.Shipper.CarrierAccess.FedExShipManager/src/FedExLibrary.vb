@@ -35,14 +35,14 @@ Public Class FedExLibrary
 				Throw New CarrierException(guid, "FedEx Ship Manager must be installed before you can enable the interface. [FedEx Integration Assistance install location not found.]")
 			End If
 
-			Dim s As String = regkey.GetValue("InstallDirectory", String.Empty).ToString()
-			If s = String.Empty Then
+			Dim installDirectory As String = regkey.GetValue("InstallDirectory", String.Empty).ToString()
+			If installDirectory = String.Empty Then
 				Throw New CarrierException(guid, "FedEx Ship Manager must be installed before you can enable the interface. [FedEx Integration Assistance install location is empty.]")
-			ElseIf Not Directory.Exists(s) Then
+			ElseIf Not Directory.Exists(installDirectory) Then
 				Throw New CarrierException(guid, "FedEx Ship Manager must be installed before you can enable the interface. [FedEx Integration Assistance install location is missing.]")
 			End If
 
-			Return s
+			Return installDirectory
 		Finally
 			If Not regkey Is Nothing Then
 				regkey.Close()
@@ -69,8 +69,8 @@ Public Class FedExLibrary
 		End Try
 
 		Try
-			For Each s As String In MappingFiles
-				filePath = Path.Combine(profilespath, s)
+			For Each mappingFile As String In MappingFiles
+				filePath = Path.Combine(profilespath, mappingFile)
 				Dim oldContents As String = String.Empty
 				If File.Exists(filePath) Then
 					Using stream As FileStream = File.OpenRead(filePath)
@@ -86,7 +86,7 @@ Public Class FedExLibrary
 				' entry in MappingFiles requires renaming the embedded resource too.
 				Using stream As Stream = _
 					Assembly.GetExecutingAssembly().GetManifestResourceStream( _
-					"GaldeVan.Shipper.CarrierAccess.FedExShipManager." & s)
+					"GaldeVan.Shipper.CarrierAccess.FedExShipManager." & mappingFile)
 
 
 					Dim reader As StreamReader = Nothing
@@ -124,16 +124,16 @@ Public Class FedExLibrary
 
 		Try
 
-			For Each s As String In MappingFiles
-				filePath = Path.Combine(profilespath, s)
+			For Each mappingFile As String In MappingFiles
+				filePath = Path.Combine(profilespath, mappingFile)
 				' Absent files are skipped, so uninstalling twice is harmless.
 				If File.Exists(filePath) Then
 					File.Delete(filePath)
 				End If
 			Next
 
-			For Each s As String In OldMappingFiles
-				filePath = Path.Combine(profilespath, s)
+			For Each mappingFile As String In OldMappingFiles
+				filePath = Path.Combine(profilespath, mappingFile)
 				If File.Exists(filePath) Then
 					File.Delete(filePath)
 				End If
