@@ -266,24 +266,24 @@ Public NotInheritable Class BVC2004ServiceAccess
         ' Keys are the member name, or the number for an undefined value, and are compared
         ' case-insensitively.
         SyncLock myDictionary
-        If Not myDictionary.ContainsKey(methodType2.ToString) Then
-            Dim myNames() As String = System.[Enum].GetNames(GetType(ShippingMethodType))
-            ' The two enums are matched by member name, not by numeric value.
-            If (Array.IndexOf(myNames, methodType2.ToString) = -1) Then
-                ' A value with no matching ShippingMethodType name is cached with its own name
-                ' as its text, without calling the service.
-                myDictionary.Add(methodType2.ToString, methodType2.ToString())
-            Else
-                Dim myMethodType As ShippingMethodType = ShippingMethodType.None
-                myMethodType = CType(System.[Enum].Parse(GetType(ShippingMethodType), methodType2.ToString), ShippingMethodType)
-                Using myService As WebServices2 = GetBVC2004ServicesProxy()
-                    myDictionary.Add(methodType2.ToString, myService.ShippingServices_GetShippingMethodTypeName(token, myMethodType))
-                End Using
+            If Not myDictionary.ContainsKey(methodType2.ToString) Then
+                Dim myNames() As String = System.[Enum].GetNames(GetType(ShippingMethodType))
+                ' The two enums are matched by member name, not by numeric value.
+                If (Array.IndexOf(myNames, methodType2.ToString) = -1) Then
+                    ' A value with no matching ShippingMethodType name is cached with its own name
+                    ' as its text, without calling the service.
+                    myDictionary.Add(methodType2.ToString, methodType2.ToString())
+                Else
+                    Dim myMethodType As ShippingMethodType = ShippingMethodType.None
+                    myMethodType = CType(System.[Enum].Parse(GetType(ShippingMethodType), methodType2.ToString), ShippingMethodType)
+                    Using myService As WebServices2 = GetBVC2004ServicesProxy()
+                        myDictionary.Add(methodType2.ToString, myService.ShippingServices_GetShippingMethodTypeName(token, myMethodType))
+                    End Using
+                End If
+                ' Cache.Add leaves an existing entry alone. When the dictionary came from the
+                ' cache, the new name is already in it because it is the same object.
+                HttpContext.Current.Cache.Add(SHIPPINGNAMESKEY, myDictionary, Nothing, Cache.NoAbsoluteExpiration, TimeSpan.FromHours(1), CacheItemPriority.Normal, Nothing)
             End If
-            ' Cache.Add leaves an existing entry alone. When the dictionary came from the
-            ' cache, the new name is already in it because it is the same object.
-            HttpContext.Current.Cache.Add(SHIPPINGNAMESKEY, myDictionary, Nothing, Cache.NoAbsoluteExpiration, TimeSpan.FromHours(1), CacheItemPriority.Normal, Nothing)
-        End If
         End SyncLock
         Return myDictionary.Item(methodType2.ToString)
     End Function
