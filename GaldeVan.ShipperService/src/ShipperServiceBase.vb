@@ -690,7 +690,7 @@ Public MustInherit Class ShipperServiceBase
             Throw New CryptographicException("Invalid input.")
         Finally
             If transform Is Nothing = False Then
-                CType(transform, IDisposable).Dispose()
+                transform.Dispose()
             End If
             If ms Is Nothing = False Then
                 ms.Close()
@@ -726,7 +726,7 @@ Public MustInherit Class ShipperServiceBase
             Throw New CryptographicException("Invalid input.")
         Finally
             If transform Is Nothing = False Then
-                CType(transform, IDisposable).Dispose()
+                transform.Dispose()
             End If
             If ms Is Nothing = False Then
                 ms.Close()
