@@ -301,9 +301,9 @@ Public NotInheritable Class BVC2004MissingServices
     ' An empty setting or unparsable XML leaves the cache at Nothing, so the setting is read again
     ' on every call.
     If _contactAddress Is Nothing Then
-      Dim x As String = StoreDatalayer.GetBVC2004WebSetting("ContactAddress")
-      If x <> String.Empty Then
-        _contactAddress = GetBVC2004AddressFromXML(x)
+      Dim addressXml As String = StoreDatalayer.GetBVC2004WebSetting("ContactAddress")
+      If addressXml <> String.Empty Then
+        _contactAddress = GetBVC2004AddressFromXML(addressXml)
       End If
     End If
     Return _contactAddress
@@ -366,15 +366,15 @@ Public NotInheritable Class BVC2004MissingServices
   ''' Returns Nothing for blank input or malformed XML. Returns an Address with default fields when
   ''' the root element is not &lt;Address&gt;.
   ''' </summary>
-  Private Shared Function GetBVC2004AddressFromXML(ByVal x As String) As Address
+  Private Shared Function GetBVC2004AddressFromXML(ByVal addressXml As String) As Address
     Dim result As Address = Nothing
     Try
-      If x.Trim().Length > 0 Then
+      If addressXml.Trim().Length > 0 Then
         result = New Address()
         Dim xdoc As New XmlDocument()
         ' With no resolver, the document does not fetch external DTDs or entities.
         xdoc.XmlResolver = Nothing
-        xdoc.LoadXml(x)
+        xdoc.LoadXml(addressXml)
         Dim root As XmlNode = xdoc.SelectSingleNode("/Address")
         If Not root Is Nothing Then
           With result
@@ -483,9 +483,9 @@ Public NotInheritable Class BVC2004MissingServices
   ''' </summary>
   Private Shared Function XPathToString(ByRef xdoc As XmlDocument, ByVal xpath As String) As String
     Dim result As String = String.Empty
-    Dim x As XmlNode = xdoc.SelectSingleNode(xpath)
-    If Not x Is Nothing Then
-      result = x.InnerText
+    Dim node As XmlNode = xdoc.SelectSingleNode(xpath)
+    If Not node Is Nothing Then
+      result = node.InnerText
     End If
     Return result
   End Function
@@ -495,9 +495,9 @@ Public NotInheritable Class BVC2004MissingServices
   ''' </summary>
   Private Shared Function XPathToInteger(ByRef xdoc As XmlDocument, ByVal xpath As String) As Integer
     Dim result As Integer = 0
-    Dim x As XmlNode = xdoc.SelectSingleNode(xpath)
-    If Not (x Is Nothing) Then
-      result = Integer.Parse(x.InnerText)
+    Dim node As XmlNode = xdoc.SelectSingleNode(xpath)
+    If Not (node Is Nothing) Then
+      result = Integer.Parse(node.InnerText)
     End If
     Return result
   End Function
