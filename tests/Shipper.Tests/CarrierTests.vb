@@ -355,9 +355,9 @@ Public Class CarrierJobs
         ups.Initialize()
         Sql("Shipper for UPS", "DELETE FROM Outbox WHERE ss_StoreName = ?", store)
         Sql("Shipper for UPS", "INSERT INTO Outbox (ss_StoreName, ss_ShipperKey, ss_ShipmentIsVoid, ss_ShipmentTrackingNumber) VALUES (?, '01001', 0, '1Z999')", store)
-        Dim shipped As ShipperDataset.ShipmentsDataTable = ups.GetOutboxShipments(store)
-        Assert.Equal(1, shipped.Count)
-        ups.RemoveShipmentFromOutbox(shipped(0))
+        Dim outbox As ShipperDataset.ShipmentsDataTable = ups.GetOutboxShipments(store)
+        Assert.Equal(1, outbox.Count)
+        ups.RemoveShipmentFromOutbox(outbox(0))
     End Sub
 
     Public Sub UPSShipDateWithSeparators()
@@ -368,9 +368,9 @@ Public Class CarrierJobs
         ups.RemoveShipments(store)
         Sql("Shipper for UPS", "INSERT INTO Outbox (ss_StoreName, ss_ShipperKey, ss_ShipmentIsVoid, ss_ShipmentTrackingNumber, ss_UPSShipDate) VALUES (?, '01001', 0, '1Z999', '2026-12-14')", store)
         Dim before As Date = Date.Now
-        Dim shipped As ShipperDataset.ShipmentsDataTable = ups.GetOutboxShipments(store)
-        Assert.InRange(shipped(0).ShipmentShipDate, before, Date.Now)
-        ups.RemoveShipmentFromOutbox(shipped(0))
+        Dim outbox As ShipperDataset.ShipmentsDataTable = ups.GetOutboxShipments(store)
+        Assert.InRange(outbox(0).ShipmentShipDate, before, Date.Now)
+        ups.RemoveShipmentFromOutbox(outbox(0))
     End Sub
 
 End Class
