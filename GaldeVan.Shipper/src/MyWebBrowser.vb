@@ -307,36 +307,36 @@ Public Class MyWebBrowser
                 Catch
                 End Try
                 Try
-                Select Case action
-                    Case PrintFunction.Print : AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINT, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
-                    Case PrintFunction.PrintPreview : AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINTPREVIEW, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
-                    Case Else : Throw New ArgumentOutOfRangeException("action")
-                End Select
-                ' Messages are pumped for at least 500 ms while the blank header and footer stay
-                ' in place. Only then are the saved values written back.
-                Dim start As DateTime = DateTime.Now
-                Do While DateTime.Now.Subtract(start).CompareTo(TimeSpan.FromMilliseconds(500)) < 0
-                    System.Windows.Forms.Application.DoEvents()
-                Loop
+                    Select Case action
+                        Case PrintFunction.Print : AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINT, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
+                        Case PrintFunction.PrintPreview : AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINTPREVIEW, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
+                        Case Else : Throw New ArgumentOutOfRangeException("action")
+                    End Select
+                    ' Messages are pumped for at least 500 ms while the blank header and footer stay
+                    ' in place. Only then are the saved values written back.
+                    Dim start As DateTime = DateTime.Now
+                    Do While DateTime.Now.Subtract(start).CompareTo(TimeSpan.FromMilliseconds(500)) < 0
+                        System.Windows.Forms.Application.DoEvents()
+                    Loop
 
                 Finally
-                If Not RegKey Is Nothing AndAlso Not RegPageSetup Is Nothing Then
-                    ' An empty saved value is deleted rather than written, so a value that was
-                    ' missing stays missing.
-                    If RegPageSetup.Footer = String.Empty Then
-                        RegKey.DeleteValue("footer")
-                    Else
-                        RegKey.SetValue("footer", RegPageSetup.Footer)
+                    If Not RegKey Is Nothing AndAlso Not RegPageSetup Is Nothing Then
+                        ' An empty saved value is deleted rather than written, so a value that was
+                        ' missing stays missing.
+                        If RegPageSetup.Footer = String.Empty Then
+                            RegKey.DeleteValue("footer")
+                        Else
+                            RegKey.SetValue("footer", RegPageSetup.Footer)
+                        End If
+                        If RegPageSetup.Header = String.Empty Then
+                            RegKey.DeleteValue("header")
+                        Else
+                            RegKey.SetValue("header", RegPageSetup.Header)
+                        End If
                     End If
-                    If RegPageSetup.Header = String.Empty Then
-                        RegKey.DeleteValue("header")
-                    Else
-                        RegKey.SetValue("header", RegPageSetup.Header)
+                    If Not RegKey Is Nothing Then
+                        RegKey.Close()
                     End If
-                End If
-                If Not RegKey Is Nothing Then
-                    RegKey.Close()
-                End If
                 End Try
             End If
 
