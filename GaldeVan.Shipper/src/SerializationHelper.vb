@@ -11,11 +11,7 @@ Public Class SerializationHelper
 		filePath = Path.Combine(filePath, "shipper.bin")
 
 		If File.Exists(filePath) Then
-			Try
-				File.Delete(filePath)
-			Catch
-				Throw
-			End Try
+			File.Delete(filePath)
 		End If
 		filePath = Path.ChangeExtension(filePath, "xml")
 		Dim stream As FileStream
