@@ -136,9 +136,9 @@ Public Class ConflictPane
             _shipment = _
                 _subject.Shipments.FindByStoreShipmentIDStoreNameShipmentIsBackorder(key.StoreShipmentID, key.Storename, key.ShipmentIsBackorder)
 
-            ' OrElse keeps ConflictType from being read on a missing row. A type of 0 is
+            ' OrElse keeps ConflictType from being read on a missing row. A type of NoConflict is
             ' handled the same way as a missing row.
-            If _conflict Is Nothing OrElse _conflict.ConflictType = 0 Then
+            If _conflict Is Nothing OrElse _conflict.ConflictType = DataAccess.ShipperService.ConflictType.NoConflict Then
                 PaneCaption2.Caption = "No conflict selected"
                 Prompt.Text = "No conflict selected."
 
