@@ -138,7 +138,7 @@ Public Class MyWebBrowser
 
     End Sub
 
-    Public Sub ResizeBorder(ByRef prcBorder As tagRECT, ByVal pUIWindow As Integer, ByVal fRameWindow As Integer) Implements IDocHostUIHandler.ResizeBorder
+    Public Sub ResizeBorder(ByRef prcBorder As tagRECT, ByVal pUIWindow As Integer, ByVal fFrameWindow As Integer) Implements IDocHostUIHandler.ResizeBorder
 
     End Sub
 
@@ -154,7 +154,7 @@ Public Class MyWebBrowser
         Return S_OK
     End Function
 
-    Public Sub ShowUI(ByVal dwID As Integer, ByRef pActiveObjectas As Object, ByRef pCommandTarget As Object, ByRef pFrame As Object, ByRef pDoc As Object) Implements IDocHostUIHandler.ShowUI
+    Public Sub ShowUI(ByVal dwID As Integer, ByRef pActiveObject As Object, ByRef pCommandTarget As Object, ByRef pFrame As Object, ByRef pDoc As Object) Implements IDocHostUIHandler.ShowUI
 
     End Sub
 
