@@ -98,7 +98,7 @@ Partial Public Class Options
     ' keeps a half-configured store.
     If Not ValidateSelectedStore() Then
       'Make sure to remove any stores that have not been configured
-      Dim key As String = CType(StoreList.Groups.Item(0).CheckedItem, UltraExplorerBarItem).Key
+      Dim key As String = StoreList.Groups.Item(0).CheckedItem.Key
       Dim store As StoreConfig = _config.Stores(key)
       _config.Stores.Remove(store)
     End If
@@ -131,7 +131,7 @@ Partial Public Class Options
   ''' </summary>
   Private Sub CarrierOptions_AfterRowUpdate(ByVal sender As Object, ByVal e As RowEventArgs) Handles CarrierOptions.AfterRowUpdate
     'Get the common given
-    Dim carrierKey As String = CType(CarriersList.Groups(0).CheckedItem, UltraExplorerBarItem).Key
+    Dim carrierKey As String = CarriersList.Groups(0).CheckedItem.Key
     Dim optionKey As String = e.Row.Cells("Name").Value.ToString()
     Dim value As String = e.Row.Cells("Value").Value.ToString()
 
@@ -160,7 +160,7 @@ Partial Public Class Options
   End Sub
 
   Private Sub CarrierOptions_InitializeRow(ByVal sender As Object, ByVal e As InitializeRowEventArgs) Handles CarrierOptions.InitializeRow
-    Dim carrierKey As String = CType(CarriersList.Groups.Item(0).CheckedItem, UltraExplorerBarItem).Key
+    Dim carrierKey As String = CarriersList.Groups.Item(0).CheckedItem.Key
     Dim carrier As ICarrierInterface = Wrapper.Carrier(carrierKey)
     Dim optionName As String = CStr(e.Row.Cells("Name").Value)
 
@@ -231,12 +231,12 @@ Partial Public Class Options
   End Sub
 
   Private Sub ElectronicScaleInUse_CheckStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ElectronicScaleInUse.CheckStateChanged
-    Dim carrierKey As String = CType(CarriersList.Groups.Item(0).CheckedItem, UltraExplorerBarItem).Key
+    Dim carrierKey As String = CarriersList.Groups.Item(0).CheckedItem.Key
     _config.CarrierSettings(carrierKey).ScaleInUse = ElectronicScaleInUse.Checked
   End Sub
 
   Private Sub EnableCarrier_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles EnableCarrier.CheckedChanged
-    Dim carrierKey As String = CType(CarriersList.Groups.Item(0).CheckedItem, UltraExplorerBarItem).Key
+    Dim carrierKey As String = CarriersList.Groups.Item(0).CheckedItem.Key
     Dim carrier As ICarrierInterface = Wrapper.Carrier(carrierKey)
 
     ' Enabled is set only after Initialize succeeds. On a known failure the carrier is cleaned
@@ -409,7 +409,7 @@ Partial Public Class Options
         msg = StoreName.ErrorMessage
         e.Cancel = True
       ElseIf StoreList.Groups(0).CheckedItem IsNot Nothing Then
-        Dim oldStoreName As String = CType(StoreList.Groups(0).CheckedItem, UltraExplorerBarItem).Key
+        Dim oldStoreName As String = StoreList.Groups(0).CheckedItem.Key
         Dim newStoreName As String = StoreName.Text
 
         'Do not allow duplicate store names
@@ -420,7 +420,7 @@ Partial Public Class Options
         Else
           'Make sure the explorer bar and the config dictionary and always show eachother
           StoreList.Groups(0).CheckedItem.Text = StoreName.Text
-          CType(StoreList.Groups(0).CheckedItem, UltraExplorerBarItem).Key = StoreName.Text
+          StoreList.Groups(0).CheckedItem.Key = StoreName.Text
         End If
       End If
     End If
@@ -437,7 +437,7 @@ Partial Public Class Options
     If Not StoreName.IsValid() Then
       msg = StoreName.ErrorMessage
     ElseIf StoreList.Groups(0).CheckedItem IsNot Nothing AndAlso _
-           Not StoreName.Text.Trim() = CType(StoreList.Groups(0).CheckedItem, UltraExplorerBarItem).Key AndAlso _
+           Not StoreName.Text.Trim() = StoreList.Groups(0).CheckedItem.Key AndAlso _
            _config.Stores.Contains(StoreName.Text.Trim()) Then
       msg = "Please use a unique store name."
     End If
@@ -499,7 +499,7 @@ Partial Public Class Options
     'Make sure that the name text box is trimmed and then made sure that is is not empty
     If Me.AreValid(StoreName, ServicePath, ServiceSerialNumber, ServiceUsername, ServicePassword) Then
       'Get the unique store key
-      Dim key As String = CType(StoreList.Groups.Item(0).CheckedItem, UltraExplorerBarItem).Key
+      Dim key As String = StoreList.Groups.Item(0).CheckedItem.Key
 
       'Get the store config object
       Dim store As StoreConfig = _config.Stores(key)
