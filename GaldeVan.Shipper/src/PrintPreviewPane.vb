@@ -341,12 +341,12 @@ Public Class PrintPreviewPane
 		End If
 
 		Dim manager As UltraToolbarsManager = root.ToolbarsManager
-		Dim array(manager.Tools.Count - 1) As Object
+		Dim tools(manager.Tools.Count - 1) As Object
 
            ' can not remove tool from collection that is being enumerated
 
-		manager.Tools.CopyTo(array, 0)
-		For Each t As ToolBase In array
+		manager.Tools.CopyTo(tools, 0)
+		For Each t As ToolBase In tools
 			' These prefixes must match the keys built in LoadPrintFormatTemplates. Tools
 			' defined in the designer do not use them.
 			If t.Key.StartsWith("list~") OrElse t.Key.StartsWith("popup~") Then
@@ -378,10 +378,10 @@ Public Class PrintPreviewPane
 			' that is already in the manager would collide.
 			ClearPrintFormatTemplates(root)
 
-               Dim array As String() = GetPrintFormatFolders()
-               For i As Integer = 0 To array.Length - 1
+               Dim folders As String() = GetPrintFormatFolders()
+               For i As Integer = 0 To folders.Length - 1
 
-                   Dim folderPath As String = array(i)
+                   Dim folderPath As String = folders(i)
 
                    ' The first folder fills the root menu directly. It is the root folder only
                    ' when the root itself holds templates. Each later folder gets a popup.
@@ -573,7 +573,7 @@ Public Class PrintPreviewPane
 
        Private Function GetPrintFormats(ByVal folder As String) As String()
 
-           Dim array As New ArrayList
+           Dim formats As New ArrayList
 
            Try
 
@@ -581,17 +581,17 @@ Public Class PrintPreviewPane
                    For Each path As String In Directory.GetFiles(folder, "*.xsl")
                        ' Errors reading the folder are swallowed, so an unreadable folder yields
                        ' an empty list.
-                       array.Add(path) 'we will never see a directory with .xsl extension
+                       formats.Add(path) 'we will never see a directory with .xsl extension
                    Next
                    For Each path As String In Directory.GetFiles(folder, "*.xslt")
-                       array.Add(path) 'we will never see a directory with .xslt extension
+                       formats.Add(path) 'we will never see a directory with .xslt extension
                    Next
                End If
 
            Catch
            End Try
 
-           Return CType(array.ToArray(GetType(String)), String())
+           Return CType(formats.ToArray(GetType(String)), String())
 
        End Function
 
@@ -601,19 +601,19 @@ Public Class PrintPreviewPane
 
        Private Function GetPrintFormatFolders(ByVal folder As String) As String()
 
-           Dim array As New ArrayList
+           Dim folders As New ArrayList
 
            If Directory.Exists(folder) Then
                ' A folder is listed only if it holds templates itself. Subfolders follow
                ' depth-first in the order GetDirectories returns them.
-               If GetPrintFormats(folder).Length > 0 Then array.Add(folder)
+               If GetPrintFormats(folder).Length > 0 Then folders.Add(folder)
                For Each path As String In Directory.GetDirectories(folder)
                    folder = path
-                   array.AddRange(GetPrintFormatFolders(folder))
+                   folders.AddRange(GetPrintFormatFolders(folder))
                Next
            End If
 
-           Return CType(array.ToArray(GetType(String)), String())
+           Return CType(folders.ToArray(GetType(String)), String())
 
        End Function
 
