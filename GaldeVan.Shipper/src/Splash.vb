@@ -166,20 +166,20 @@ Public Class Splash
             Dim bmp As Bitmap = New Bitmap(logo.Width, logo.Height, Imaging.PixelFormat.Format24bppRgb)
             graphics = System.Drawing.Graphics.FromImage(bmp)
             graphics.DrawImage(logo, 0, 0)
-            Dim a As System.Version = Me.GetType.Assembly.GetName().Version
+            Dim assemblyVersion As System.Version = Me.GetType.Assembly.GetName().Version
             Dim version As String
             ' A build number of 0 is left out, e.g. 2.1.0 shows "version 2.1" and 2.1.5 shows
             ' "version 2.1.5".
-            If a.Build = 0 Then
-                version = String.Format("version {0}.{1}", a.Major, a.Minor)
+            If assemblyVersion.Build = 0 Then
+                version = String.Format("version {0}.{1}", assemblyVersion.Major, assemblyVersion.Minor)
             Else
-                version = String.Format("version {0}.{1}.{2}", a.Major, a.Minor, a.Build)
+                version = String.Format("version {0}.{1}.{2}", assemblyVersion.Major, assemblyVersion.Minor, assemblyVersion.Build)
             End If
 
-            Dim obj As Object
-            For Each obj In Me.GetType.Assembly.GetCustomAttributes(False)
-                If TypeOf obj Is System.Reflection.AssemblyConfigurationAttribute Then
-                    version = version + " " + DirectCast(obj, System.Reflection.AssemblyConfigurationAttribute).Configuration
+            Dim attribute As Object
+            For Each attribute In Me.GetType.Assembly.GetCustomAttributes(False)
+                If TypeOf attribute Is System.Reflection.AssemblyConfigurationAttribute Then
+                    version = version + " " + DirectCast(attribute, System.Reflection.AssemblyConfigurationAttribute).Configuration
                 End If
             Next
 
