@@ -132,22 +132,18 @@ Public Class StoreTest
             _store.ServiceVersion = versionInformation.ServiceVersion
             SetTestStatus(String.Format("Found web service version {0}. ", _store.ServiceVersion))
 
-            Try
-                'Get store information
-                Dim storeInformation As ShipperService.StoreInformation
-                storeInformation = _agent.GetStoreInformation( _
-                 uriBuilder.Uri.ToString, _
-                 webServicesUserCredentials, _
-                 webServicesProxyCredentials)
-                If storeInformation Is Nothing Then
-                    Exit Sub
-                Else
-                    _store.ServiceType = storeInformation.ProductName
-                    _store.StoreVersion = storeInformation.ProductVersion
-                End If
-            Catch
-                Throw
-            End Try
+            'Get store information
+            Dim storeInformation As ShipperService.StoreInformation
+            storeInformation = _agent.GetStoreInformation( _
+             uriBuilder.Uri.ToString, _
+             webServicesUserCredentials, _
+             webServicesProxyCredentials)
+            If storeInformation Is Nothing Then
+                Exit Sub
+            Else
+                _store.ServiceType = storeInformation.ProductName
+                _store.StoreVersion = storeInformation.ProductVersion
+            End If
 
             'Test service supports drop shipper synchronization.
             Dim dropShippers As String() = _agent.GetDropShippers( _
