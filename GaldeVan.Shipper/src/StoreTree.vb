@@ -134,64 +134,64 @@ Public Class StoreTree
     End Function
 
     Private Sub RebuildTree()
-        Dim Storenode As StoreTreeNode
+        Dim folderNode As StoreTreeNode
 
         ' Nodes(0) is the designer's "All Stores" node and Nodes(1) is Conflicts; nothing reorders
         ' them.
         Dim Root As UltraTreeNode = Tree.Nodes(0)
         Root.Nodes.Clear()
 
-        Dim SubNode As StoreTreeNode
-        Dim ci As ICarrierInterface
+        Dim storeNode As StoreTreeNode
+        Dim carrier As ICarrierInterface
 
-        For Each stc As StoreConfig In ShipperConfiguration.Instance.Stores.Sorted
-            SubNode = New StoreTreeNode(stc.Name)
-            SubNode.Carrier = String.Empty
+        For Each store As StoreConfig In ShipperConfiguration.Instance.Stores.Sorted
+            storeNode = New StoreTreeNode(store.Name)
+            storeNode.Carrier = String.Empty
             ' The store name goes inside single quotes without escaping, so it must not contain
             ' one.
-            SubNode.Filter = String.Format("Storename='{0}'", stc.Name)
-            SubNode.Store = stc.Name
+            storeNode.Filter = String.Format("Storename='{0}'", store.Name)
+            storeNode.Store = store.Name
 
-            SubNode.Expanded = False
-            Root.Nodes.Add(SubNode)
+            storeNode.Expanded = False
+            Root.Nodes.Add(storeNode)
 
-            SubNode.LeftImages.Add(StoreImage)
+            storeNode.LeftImages.Add(StoreImage)
 
             ' Keys are prefixed with the store name so folders of different stores differ, e.g.
             ' "Main~Inbox".
-            Storenode = New StoreTreeNode(String.Format("{0}~Inbox", stc.Name), "Inbox")
-            Storenode.Carrier = String.Empty
-            Storenode.Filter = String.Format("Storename='{0}' AND StageID={1}", stc.Name, CInt(ShipmentStages.Inbox))
-            Storenode.Stage = ShipmentStages.Inbox
-            Storenode.Store = stc.Name
-            Storenode.LeftImages.Add(InboxImage)
+            folderNode = New StoreTreeNode(String.Format("{0}~Inbox", store.Name), "Inbox")
+            folderNode.Carrier = String.Empty
+            folderNode.Filter = String.Format("Storename='{0}' AND StageID={1}", store.Name, CInt(ShipmentStages.Inbox))
+            folderNode.Stage = ShipmentStages.Inbox
+            folderNode.Store = store.Name
+            folderNode.LeftImages.Add(InboxImage)
             ' Matches the tree's RightImagesSize of 30 by 16.
-            Storenode.UnreadSize = New System.Drawing.Size(30, 16)
-            SubNode.Nodes.Add(Storenode)
+            folderNode.UnreadSize = New System.Drawing.Size(30, 16)
+            storeNode.Nodes.Add(folderNode)
 
-            For Each ci In Wrapper.FindCarriers
+            For Each carrier In Wrapper.FindCarriers
                 ' Only enabled carriers get a ready-to-ship folder (a carrier never set up has no settings).
-                If Not ShipperConfiguration.Instance.CarrierSettings.Item(ci.Guid) Is Nothing AndAlso ShipperConfiguration.Instance.CarrierSettings.Item(ci.Guid).Enabled = True Then
-                    Storenode = New StoreTreeNode(String.Format("{0}~{1}", stc.Name, ci.Guid), ci.Name)
-                    Storenode.Carrier = ci.Guid
-                    Storenode.Filter = String.Format("Storename='{0}' AND StageID={1} AND ShipmentProcessor='{2}'", stc.Name, CInt(ShipmentStages.ReadyToShip), ci.Guid)
-                    Storenode.Stage = ShipmentStages.ReadyToShip
-                    Storenode.Store = stc.Name
-                    Storenode.LeftImages.Add(SpaceImage)
-                    Storenode.LeftImages.Add(ci.FolderIcon)
-                    Storenode.UnreadSize = New System.Drawing.Size(30, 16)
-                    SubNode.Nodes.Add(Storenode)
+                If Not ShipperConfiguration.Instance.CarrierSettings.Item(carrier.Guid) Is Nothing AndAlso ShipperConfiguration.Instance.CarrierSettings.Item(carrier.Guid).Enabled = True Then
+                    folderNode = New StoreTreeNode(String.Format("{0}~{1}", store.Name, carrier.Guid), carrier.Name)
+                    folderNode.Carrier = carrier.Guid
+                    folderNode.Filter = String.Format("Storename='{0}' AND StageID={1} AND ShipmentProcessor='{2}'", store.Name, CInt(ShipmentStages.ReadyToShip), carrier.Guid)
+                    folderNode.Stage = ShipmentStages.ReadyToShip
+                    folderNode.Store = store.Name
+                    folderNode.LeftImages.Add(SpaceImage)
+                    folderNode.LeftImages.Add(carrier.FolderIcon)
+                    folderNode.UnreadSize = New System.Drawing.Size(30, 16)
+                    storeNode.Nodes.Add(folderNode)
                 End If
             Next
 
-            Storenode = New StoreTreeNode(String.Format("{0}~Outbox", stc.Name), "Outbox")
-            Storenode.Carrier = String.Empty
-            Storenode.Filter = String.Format("Storename='{0}' AND StageID={1}", stc.Name, CInt(ShipmentStages.Outbox))
-            Storenode.Stage = ShipmentStages.Outbox
-            Storenode.Store = stc.Name
-            Storenode.LeftImages.Add(OutboxImage)
-            Storenode.UnreadSize = New System.Drawing.Size(30, 16)
-            SubNode.Nodes.Add(Storenode)
+            folderNode = New StoreTreeNode(String.Format("{0}~Outbox", store.Name), "Outbox")
+            folderNode.Carrier = String.Empty
+            folderNode.Filter = String.Format("Storename='{0}' AND StageID={1}", store.Name, CInt(ShipmentStages.Outbox))
+            folderNode.Stage = ShipmentStages.Outbox
+            folderNode.Store = store.Name
+            folderNode.LeftImages.Add(OutboxImage)
+            folderNode.UnreadSize = New System.Drawing.Size(30, 16)
+            storeNode.Nodes.Add(folderNode)
         Next
 
         ' The old selection went with the cleared nodes, so the root is selected again.
