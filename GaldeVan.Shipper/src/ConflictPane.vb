@@ -40,11 +40,11 @@ Public Class ConflictPane
     ''' Background colour is set on load and again whenever the system colours change, so it
     ''' follows theme changes.
     ''' </summary>
-    Private Sub CaptionPane_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ConflictPane_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetSystemColors()
     End Sub
 
-    Private Sub CaptionPane_SystemColorsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SystemColorsChanged
+    Private Sub ConflictPane_SystemColorsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SystemColorsChanged
         SetSystemColors()
     End Sub
 

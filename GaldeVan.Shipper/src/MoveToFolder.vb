@@ -152,7 +152,7 @@ Public Class MoveToFolder
 
 #End Region
 
-    Private Sub Folders_AfterSelect1(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.SelectEventArgs) Handles Folders.AfterSelect
+    Private Sub Folders_AfterSelect(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.SelectEventArgs) Handles Folders.AfterSelect
         ' OK stays disabled (the designer starts it that way) until a node is selected.
         Me.AcceptBtn.Enabled = Me.Folders.SelectedNodes.Count > 0
     End Sub

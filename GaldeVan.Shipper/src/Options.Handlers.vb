@@ -192,7 +192,7 @@ Partial Public Class Options
     Next
   End Sub
 
-  Private Sub Carriers_ItemCheckStateChanged(ByVal sender As Object, ByVal e As ItemEventArgs) Handles CarriersList.ItemCheckStateChanged
+  Private Sub CarriersList_ItemCheckStateChanged(ByVal sender As Object, ByVal e As ItemEventArgs) Handles CarriersList.ItemCheckStateChanged
     BindSelectedCarrier()
   End Sub
 

@@ -224,7 +224,7 @@ Partial Public Class StoreOptions
         Me.ValidateForm()
     End Sub
 
-    Private Sub HttpProxyUseCredentials_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HttpProxyUseCredentials.CheckedChanged
+    Private Sub HttpProxyUseCredentials_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HttpProxyUseCredentials.CheckedChanged
         ' The name and password fields are editable only while the box is unchecked.
         Me.HttpProxyUsername.Enabled = Not Me.HttpProxyUseCredentials.Checked
         Me.HttpProxyPassword.Enabled = Not Me.HttpProxyUseCredentials.Checked

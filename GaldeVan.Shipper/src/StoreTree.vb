@@ -44,7 +44,7 @@ Public Class StoreTree
         End Set
     End Property
 
-    Private Sub _subject_ConflictsTableChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _subject.ConflictTableChanged
+    Private Sub _subject_ConflictTableChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _subject.ConflictTableChanged
         ' Handlers publish exceptions so they do not propagate back into the subject that raised
         ' the event.
         Try
@@ -88,7 +88,7 @@ Public Class StoreTree
         End Try
     End Sub
 
-    Private Sub UltraTree1_AfterSelect(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.SelectEventArgs) Handles Tree.AfterSelect
+    Private Sub Tree_AfterSelect(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.SelectEventArgs) Handles Tree.AfterSelect
         Try
             If Not _subject Is Nothing AndAlso Not e.NewSelections Is Nothing AndAlso e.NewSelections.Count <> 0 Then
                 Dim Node As UltraTreeNode = e.NewSelections(0)

@@ -114,7 +114,7 @@ Public Class Toast
         End Try
     End Sub
 
-    Private Sub AlertBox_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub Toast_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Stopping the timer here keeps a tick from firing on a closed form.
         If Not m_timer Is Nothing Then
             Try
