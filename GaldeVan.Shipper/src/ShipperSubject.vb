@@ -1724,7 +1724,7 @@ Partial Public Class ShipperSubject
         End Try
     End Sub
 
-    Private Delegate Sub MergeOutboxShipmentsDelegate(ByVal storename As String, ByVal inboxShipments As ShipperDataset.ShipmentsDataTable)
+    Private Delegate Sub MergeOutboxShipmentsDelegate(ByVal storename As String, ByVal outboxShipments As ShipperDataset.ShipmentsDataTable)
 
     Private Sub MergeOutboxShipments(ByVal outboxShipments As ShipperDataset.ShipmentsDataTable)
         Try
