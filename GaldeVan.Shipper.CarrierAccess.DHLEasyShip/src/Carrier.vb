@@ -134,13 +134,6 @@ Public Class Carrier
             "GaldeVan.Shipper.CarrierAccess.DHLEasyShip.SmallIcon.png"), False)
     End Sub
 
-    Private Shared _instanceCount As Integer
-    Private _disposed As Boolean
-
-    Public Sub New()
-        Threading.Interlocked.Increment(_instanceCount)
-    End Sub
-
     ''' <summary>
     ''' The bitmaps are shared fields, so they are disposed only when the last instance of
     ''' this class is disposed.
@@ -148,13 +141,10 @@ Public Class Carrier
     Public Sub Dispose() Implements System.IDisposable.Dispose
         ' Take care of the created images.
         '
-        If Not _disposed Then
-            _disposed = True
-            If Threading.Interlocked.Decrement(_instanceCount) = 0 Then
-                _folderIcon.Dispose()
-                _largeIcon.Dispose()
-                _smallIcon.Dispose()
-            End If
+        If ReleaseInstance() Then
+            _folderIcon.Dispose()
+            _largeIcon.Dispose()
+            _smallIcon.Dispose()
         End If
 
         ' Take care of the singleton(s).

@@ -14,15 +14,6 @@ Public Class Carrier : Inherits CarrierInterfaceBase : Implements ICarrierInterf
   Protected Shared _FolderIcon As System.Drawing.Bitmap
   Protected Shared _LargeIcon As System.Drawing.Bitmap
   Protected Shared _SmallIcon As System.Drawing.Bitmap
-  Private Shared _InstanceCount As Integer
-  Private Shared ReadOnly _CountLock As New Object
-  Private _Disposed As Boolean
-
-  Public Sub New()
-    SyncLock _CountLock
-      _InstanceCount += 1
-    End SyncLock
-  End Sub
 
   ''' <summary>
   ''' Embedded resource names must match the assembly's default namespace and file names exactly,
@@ -77,12 +68,7 @@ Public Class Carrier : Inherits CarrierInterfaceBase : Implements ICarrierInterf
   End Sub
 
   Public Sub Dispose() Implements IDisposable.Dispose
-    SyncLock _CountLock
-      If _Disposed Then Return
-      _Disposed = True
-      _InstanceCount -= 1
-      If _InstanceCount > 0 Then Return
-    End SyncLock
+    If Not ReleaseInstance() Then Return
     Carrier._FolderIcon.Dispose()
     Carrier._LargeIcon.Dispose()
     Carrier._SmallIcon.Dispose()

@@ -14,8 +14,6 @@ Public Class Carrier
     Protected Shared _folderIcon As Bitmap
     Protected Shared _largeIcon As Bitmap
     Protected Shared _smallIcon As Bitmap
-    Private Shared _instanceCount As Integer
-    Private _disposed As Boolean
 
 #End Region
 
@@ -120,10 +118,6 @@ Public Class Carrier
 
     End Sub
 
-    Public Sub New()
-        Threading.Interlocked.Increment(_instanceCount)
-    End Sub
-
 #End Region
 
 
@@ -134,13 +128,10 @@ Public Class Carrier
     ''' instance is disposed.
     ''' </summary>
     Public Sub Dispose() Implements System.IDisposable.Dispose
-        If Not _disposed Then
-            _disposed = True
-            If Threading.Interlocked.Decrement(_instanceCount) = 0 Then
-                _folderIcon.Dispose()
-                _largeIcon.Dispose()
-                _smallIcon.Dispose()
-            End If
+        If ReleaseInstance() Then
+            _folderIcon.Dispose()
+            _largeIcon.Dispose()
+            _smallIcon.Dispose()
         End If
 
         ' The data layer is a single shared instance, so it is disposed only if nothing has

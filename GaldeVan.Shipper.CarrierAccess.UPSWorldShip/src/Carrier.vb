@@ -18,8 +18,6 @@ Public Class Carrier
 	Protected Shared _folderIcon As Bitmap
 	Protected Shared _largeIcon As Bitmap
 	Protected Shared _smallIcon As Bitmap
-	Private Shared _instanceCount As Integer
-	Private _disposed As Boolean
 	
 #End Region
 
@@ -123,10 +121,6 @@ Public Class Carrier
 		)
 	End Sub
 	
-	Public Sub New()
-		Threading.Interlocked.Increment(_instanceCount)
-	End Sub
-	
 #End Region
 
 #Region "Public Members"
@@ -136,13 +130,10 @@ Public Class Carrier
 	''' </summary>
 	Public Sub Dispose() Implements IDisposable.Dispose
 	
-		If Not _disposed Then
-			_disposed = True
-			If Threading.Interlocked.Decrement(_instanceCount) = 0 Then
-				_folderIcon.Dispose()
-				_largeIcon.Dispose()
-				_smallIcon.Dispose()
-			End If
+		If ReleaseInstance() Then
+			_folderIcon.Dispose()
+			_largeIcon.Dispose()
+			_smallIcon.Dispose()
 		End If
 		
 		' The data layer singleton is disposed only if it has not been already, so a second

@@ -56,8 +56,32 @@ Public MustInherit Class CarrierInterfaceBase
 
 #Region " Properties "
     Protected _isActive As Boolean
+    ' Live instances of each carrier class, whose icons are shared by all its instances.
+    Private Shared ReadOnly _instanceCounts As New Collections.Generic.Dictionary(Of Type, Integer)
+    Private _released As Boolean
 
 #End Region ' Properties
+
+    Protected Sub New()
+        SyncLock _instanceCounts
+            Dim count As Integer
+            _instanceCounts.TryGetValue(Me.GetType(), count)
+            _instanceCounts(Me.GetType()) = count + 1
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Counts this instance out once; True when it was the last live instance of its class, so
+    ''' that the class's shared resources may be disposed.
+    ''' </summary>
+    Protected Function ReleaseInstance() As Boolean
+        SyncLock _instanceCounts
+            If _released Then Return False
+            _released = True
+            _instanceCounts(Me.GetType()) -= 1
+            Return _instanceCounts(Me.GetType()) = 0
+        End SyncLock
+    End Function
 
 #Region " Lifecycle "
 
