@@ -37,7 +37,7 @@ Public Class ShipperServiceAccess
         Dim myService As New MyShipperService()
 
         ' The address set for this site (appSetting ShipperService.Url), else the service file
-        ' beside this page over http on port 80.
+        ' beside this page, with the page's own scheme and port.
         Dim serviceUrl As String = System.Configuration.ConfigurationSettings.AppSettings("ShipperService.Url")
         If serviceUrl <> String.Empty Then
             myService.Url = serviceUrl
@@ -46,8 +46,6 @@ Public Class ShipperServiceAccess
             Dim serviceFileName As String = Path.GetFileName(myService.Url)
             Dim directoryName As String = Path.GetDirectoryName(requestUri.Path)
             requestUri.Path = Path.Combine(directoryName, serviceFileName)
-            requestUri.Scheme = Uri.UriSchemeHttp
-            requestUri.Port = 80
             myService.Url = requestUri.Uri.ToString()
         End If
         myService.Credentials = System.Net.CredentialCache.DefaultCredentials
