@@ -179,7 +179,7 @@ Partial Public Class StringCollection
         _array(_count) = value
         _count += 1
 
-        Return _count
+        Return _count - 1
     End Function
 
     Protected Function IListAdd(ByVal value As Object) As Integer
@@ -1264,8 +1264,9 @@ Partial Public Class StringCollection
         End Function
 
         Public Overrides Sub AddRange(ByVal collection As StringCollection)
-            ' Every value is checked against the current contents before any is added, so a
-            ' rejected value leaves the list exactly as it was.
+            ' Every value is checked against the current contents and the others given before any
+            ' is added, so a rejected value leaves the list exactly as it was.
+            Unique(collection)
             For Each value As String In collection
                 CheckUnique(value)
             Next
@@ -1274,6 +1275,7 @@ Partial Public Class StringCollection
         End Sub
 
         Public Overrides Sub AddRange(ByVal array As String())
+            Unique(New StringCollection(array))
             For Each value As String In array
                 CheckUnique(value)
             Next

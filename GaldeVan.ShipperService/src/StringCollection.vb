@@ -159,7 +159,7 @@ Imports System
 		Me._array(Me._count) = value
 		Me._count = Me._count + 1
 
-		Return Me._count
+		Return Me._count - 1
 	End Function
 
 	Protected Function IListAdd(ByVal value As Object) As Integer
@@ -1191,8 +1191,9 @@ Imports System
 
 		Public Overrides Sub AddRange(ByVal collection As StringCollection)
 			Dim value As String
-			' Every value is checked before anything is added, so a duplicate leaves the wrapped
-			' list unchanged.
+			' Every value is checked against the list and the others given before anything is
+			' added, so a duplicate leaves the wrapped list unchanged.
+			Unique(collection)
 			For Each value In collection
 				CheckUnique(value)
 			Next
@@ -1203,8 +1204,9 @@ Imports System
 
 		Public Overrides Sub AddRange(ByVal array() As String)
 			Dim value As String
-			' Every value is checked before anything is added, so a duplicate leaves the wrapped
-			' list unchanged.
+			' Every value is checked against the list and the others given before anything is
+			' added, so a duplicate leaves the wrapped list unchanged.
+			Unique(New StringCollection(array))
 			For Each value In array
 				CheckUnique(value)
 			Next

@@ -28,6 +28,16 @@ Public Class ConfigTests
         Assert.Equal("01", translations.Find("FEDEX", "Next Day").Service)
     End Sub
 
+    <Fact>
+    Public Sub StringListAddGivesTheIndexAndAUniqueListRefusesARepeatedString()
+        Dim list As New GaldeVan.Shipper.Config.StringCollection()
+        Assert.Equal(0, list.Add("Acme"))
+        Assert.Equal(1, CType(list, IList).Add("Zeta"))
+        Dim unique As GaldeVan.Shipper.Config.StringCollection = GaldeVan.Shipper.Config.StringCollection.Unique(list)
+        Assert.Throws(Of ArgumentException)(Sub() unique.AddRange(New String() {"Bolt", "Bolt"}))
+        Assert.Equal(2, list.Count)
+    End Sub
+
     ''' <summary>
     ''' Settings that could not be read are replaced by defaults of this version, so a store added
     ''' to them keeps its service login on the next load.
