@@ -52,6 +52,7 @@ Partial Public Class UserEditor
         If user Is Nothing Then
             Me.Visible = False
         Else
+            Me.Visible = True
             Title.Text = user.Name
             ' The match ignores case and culture, so names that differ only in case still count as
             ' the admin user.

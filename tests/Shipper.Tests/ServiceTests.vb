@@ -3,6 +3,7 @@ Imports System.Reflection
 Imports System.Security.Principal
 Imports System.Web
 Imports System.Web.Services.Protocols
+Imports System.Web.SessionState
 Imports System.Xml
 Imports GaldeVan.ShipperService.Config
 Imports Svc = GaldeVan.ShipperService
@@ -130,16 +131,21 @@ Public Class ServiceTests
         Assert.Null(users.GetByKey("admin").Filters)
     End Sub
 
-    ' A request for the admin page of the site, outside a web server.
+    ' A request for the admin page of the site on port 8080, outside a web server, in an application at /bvc5.
     Private Class PageRequest
         Inherits System.Web.Hosting.SimpleWorkerRequest
         Private _site As String
         Public Sub New(ByVal site As String)
             MyBase.New("/bvc5", site, "Default.aspx", "", TextWriter.Null)
             _site = site
+            AppDomain.CurrentDomain.SetData(".appVPath", "/bvc5")
+            AppDomain.CurrentDomain.SetData(".appPath", site)
         End Sub
         Public Overrides Function MapPath(ByVal virtualPath As String) As String
             Return Path.Combine(_site, Path.GetFileName(virtualPath))
+        End Function
+        Public Overrides Function GetLocalPort() As Integer
+            Return 8080
         End Function
     End Class
 
@@ -188,6 +194,56 @@ Public Class ServiceTests
         Assert.Equal(New String() {"Acme"}, service.GetDropShippers())
         service.Identity = New GenericIdentity("packer")
         Assert.Equal(New String() {"Zeta"}, service.GetDropShippers())
+    End Sub
+
+    <Fact>
+    Public Sub StringListAddGivesTheIndexAndAUniqueListRefusesARepeatedString()
+        Dim list As New Svc.StringCollection()
+        Assert.Equal(0, list.Add("Acme"))
+        Assert.Equal(1, CType(list, IList).Add("Zeta"))
+        Dim unique As Svc.StringCollection = Svc.StringCollection.Unique(list)
+        Assert.Throws(Of ArgumentException)(Sub() unique.AddRange(New String() {"Bolt", "Bolt"}))
+        Assert.Equal(2, list.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AdminPageWithoutASetAddressCallsTheServiceBesideIt()
+        InSite("ServiceBesideThePage")
+    End Sub
+
+    Private Shared Sub ServiceBesideThePage()
+        Dim site As String = CStr(AppDomain.CurrentDomain.GetData("site"))
+        Dim config As New XmlDocument()
+        config.Load(Path.Combine(site, "web.config"))
+        Dim url As XmlNode = config.SelectSingleNode("//appSettings/add[@key='ShipperService.Url']")
+        url.ParentNode.RemoveChild(url)
+        config.Save(Path.Combine(site, "web.config"))
+        HttpContext.Current = New HttpContext(New PageRequest(site))
+        Dim proxy As Object = GetType(ShipperServiceAccess).GetMethod("GetProxy", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        Assert.Equal("http://127.0.0.1:8080/bvc5/shipperservice1.asmx", CType(proxy, System.Web.Services.Protocols.SoapHttpClientProtocol).Url)
+    End Sub
+
+    <Fact>
+    Public Sub UserEditorHiddenForAnUnknownUserShowsTheNextUser()
+        InSite("EditorShownAgain")
+    End Sub
+
+    Private Shared Sub EditorShownAgain()
+        Dim config As ServiceConfiguration = ServiceConfiguration.Instance()
+        config.Users.Add(New User("clerk"))
+        config.Commit()
+        HttpContext.Current = New HttpContext(New PageRequest(CStr(AppDomain.CurrentDomain.GetData("site"))))
+        SessionStateUtility.AddHttpSessionStateToContext(HttpContext.Current, New HttpSessionStateContainer("admin", New SessionStateItemCollection(), New HttpStaticObjectsCollection(), 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False))
+        AdminUser.SetAdminUser("admin", "pw")
+        Dim editor As New UserEditor()
+        editor.Page = New System.Web.UI.Page()
+        For Each field As FieldInfo In GetType(UserEditor).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+            If GetType(System.Web.UI.Control).IsAssignableFrom(field.FieldType) Then field.SetValue(editor, Activator.CreateInstance(field.FieldType))
+        Next
+        editor.Username = "nobody"
+        Assert.False(editor.Visible)
+        editor.Username = "clerk"
+        Assert.True(editor.Visible)
     End Sub
 
     <Fact>
