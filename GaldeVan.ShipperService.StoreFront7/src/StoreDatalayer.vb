@@ -600,7 +600,7 @@ Partial Public Class StoreDatalayer
         For Each shipment In data.Shipments
 
             filter = String.Format("StoreName='{0}' AND StoreShipmentID='{1}'", _
-                shipment.StoreName, shipment.StoreShipmentID)
+                shipment.StoreName.Replace("'", "''"), shipment.StoreShipmentID)
             ' The ship-from address comes from the DropShipper of the first item with this
             ' shipment's store name and id.
             dropshippers = data.Items.Select(filter)

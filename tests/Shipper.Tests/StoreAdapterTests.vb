@@ -246,4 +246,16 @@ Partial Public Class StoreAdapterTests
         Assert.True(CBool(CallShared(GetType(Bvc2004.StoreDatalayer), "NewAddressesAreEqual", address, shipment)))
     End Sub
 
+    <Fact>
+    Public Sub StoreFront7ShipFromOfAStoreNamedWithAnApostropheIsLookedUp()
+        Dim data As New Svc.ShipperDataset()
+        Dim shipment As Svc.ShipperDataset.ShipmentsRow = data.Shipments.NewShipmentsRow()
+        shipment.StoreName = "Bob's Shop"
+        shipment.StoreShipmentID = "1001"
+        shipment.ShipmentIsBackorder = False
+        data.Shipments.AddShipmentsRow(shipment)
+        CallShared(GetType(GaldeVan.ShipperService.StoreFront7.StoreDatalayer), "AddShipFromAddresses", data)
+        Assert.True(shipment.IsShipFromCompanyNull())
+    End Sub
+
 End Class
