@@ -2276,14 +2276,14 @@ namespace Infragistics.Win.Misc
 
 		void System.ComponentModel.ISupportInitialize.EndInit()
 		{
-			// Layout deferred during initialization is done here, before IsInitializing is
-			// cleared. RefreshControlSize would return early if the flag were already false.
+			// Layout deferred during initialization is done here, after IsInitializing is
+			// cleared. RefreshControlSize would return early if the flag were still set.
+			this.IsInitializing = false;
 			if (UIElement != null)
 			{
 				this.UIElement.DirtyChildElements();
 				this.RefreshControlSize();
 			}			
-			this.IsInitializing = false;
 			this.OnEndInit();
 		}
 
