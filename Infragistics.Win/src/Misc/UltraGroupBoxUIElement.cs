@@ -461,12 +461,15 @@ namespace Infragistics.Win.Misc
             if (hasExpansionIndicator)
                 proposedSize.Height = Math.Max(proposedSize.Height, groupBox.ExpansionIndicatorSize.Height);
 
-            // The header width is the content width less outside spacing on both sides; it is not
-            // reduced by the caption, so the header runs along the whole side.
+            // The header width is the content width less outside spacing on both sides; a header
+            // that does not span the content area is narrowed to its caption plus what was taken
+            // from the preliminary width for image, indicator, padding and borders.
             proposedSize.Width -= groupBox.OutsideHeaderSpacing * 2;
 
             if (groupBox.HeaderSpansEntireContentArea)
                 proposedSize.Width -= 2;
+            else
+                proposedSize.Width = Math.Min(proposedSize.Width, proposedSize.Width - preliminarySize.Width + captionSize.Width);
 
             proposedSize.Height += 2;
 
@@ -527,6 +530,8 @@ namespace Infragistics.Win.Misc
 
             if (groupBox.HeaderSpansEntireContentArea)
                 proposedSize.Height -= 2;
+            else
+                proposedSize.Height = Math.Min(proposedSize.Height, proposedSize.Height - preliminarySize.Height + captionSize.Height);
 
             proposedSize.Width += 2;
 
