@@ -200,11 +200,13 @@ End Sub
        Return StyleUtils.GetRole(layout, role, ro)
    End Function
    Friend Shared Function GetRole(ByVal layout As UltraGridLayout, ByVal role As Role, ByRef resOrder As Infragistics.Win.AppStyling.ResolutionOrderInfo) As Infragistics.Win.AppStyling.UIRole
-       ' Unlike GetComponentRole, this dereferences layout, its grid and the component role
-       ' without checks, so all three must be non-null. resOrder is assigned before the role
-       ' lookup.
-       Dim compRole As Infragistics.Win.AppStyling.ComponentRole = layout.Grid.ComponentRole
-       resOrder = compRole.GetResolutionOrderInfo()
+       ' A missing layout, grid or component role gives Nothing. resOrder is assigned before
+       ' the role lookup.
+       Dim compRole As Infragistics.Win.AppStyling.ComponentRole = StyleUtils.GetComponentRole(layout)
+       resOrder = Infragistics.Win.AppStyling.ComponentRole.GetResolutionOrderInfo(compRole)
+       If compRole Is Nothing Then
+           Return Nothing
+       End If
        Return compRole.GetRole(CInt(role))
    End Function
 
