@@ -488,8 +488,11 @@ namespace Infragistics.Win.UltraWinTree
 			treeControl.FireEvent( TreeEventIds.BeforeNodeLayoutItemResize, beforeResizeEventArgs );
 			if ( beforeResizeEventArgs.Cancel )
 				return false;
-			// Handlers may replace the proposed size, so the event's NewSize is read back.
+			// Handlers may replace the proposed size, so the event's NewSize is read back and
+			// the deltas applied below are taken from it.
 			newLabelPreferredSize = beforeResizeEventArgs.NewSize;
+			deltaX = newLabelPreferredSize.Width - oldLabelPreferredSize.Width;
+			deltaY = newLabelPreferredSize.Height - oldLabelPreferredSize.Height;
 
 			// after the event we can start munging our data without the concern of exceptions
 			try
@@ -1223,6 +1226,8 @@ namespace Infragistics.Win.UltraWinTree
 						{
 							this.versionNumber = tree.MetricsVersion;
 							this.cellPositions.Clear();
+							if ( null != this.labelPositions )
+								this.labelPositions.Clear();
 							// Lays out the whole node, which also fills labelPositions if it
 							// exists; cells and labels share one version number.
 							columnSet.LayoutManager.NodeLayoutManager.LayoutContainer( this, null );
@@ -1248,6 +1253,8 @@ namespace Infragistics.Win.UltraWinTree
 						{
 							this.versionNumber = tree.MetricsVersion;
 							this.labelPositions.Clear();
+							if ( null != this.cellPositions )
+								this.cellPositions.Clear();
 							columnSet.LayoutManager.NodeLayoutManager.LayoutContainer( this, null );
 						}
 					}
