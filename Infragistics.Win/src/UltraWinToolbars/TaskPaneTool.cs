@@ -735,15 +735,12 @@ namespace Infragistics.Win.UltraWinToolbars
 			if ( ! (sourceTool is TaskPaneTool) )
 				return;
 
-			// Settings are copied only when copying into an existing collection. New-instance
-			// clones depend on the base copy, so their extra settings start at defaults.
-			if ( ! cloneNewInstance )
-			{
-				this.ExtraSharedProps.headerCaption = ((TaskPaneTool)sourceTool).ExtraSharedProps.HeaderCaption;
-				this.ExtraSharedProps.resizeMode = ((TaskPaneTool)sourceTool).ExtraSharedProps.resizeMode;
-				this.ExtraSharedProps.autoActivateControl = ((TaskPaneTool)sourceTool).ExtraSharedProps.autoActivateControl;
-				this.controlName = ((TaskPaneTool)sourceTool).controlName;
-			}
+			// Settings are copied for both kinds of copy: a new-instance clone's extra shared props
+			// start fresh, and a copy into an existing collection gets the same values back.
+			this.ExtraSharedProps.headerCaption = ((TaskPaneTool)sourceTool).ExtraSharedProps.HeaderCaption;
+			this.ExtraSharedProps.resizeMode = ((TaskPaneTool)sourceTool).ExtraSharedProps.resizeMode;
+			this.ExtraSharedProps.autoActivateControl = ((TaskPaneTool)sourceTool).ExtraSharedProps.autoActivateControl;
+			this.controlName = ((TaskPaneTool)sourceTool).controlName;
 		}
 
 		/// <summary>
