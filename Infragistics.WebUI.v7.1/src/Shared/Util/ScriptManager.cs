@@ -15,11 +15,11 @@ namespace Infragistics.WebUI.Shared.Util
 		{
 			scriptMembers = null;
 			bool scriptManagerFound = false;
-			System.Type type = null;
+			System.Type type = GetScriptManagerType( page );
 			bool isInAsync = false;
 
-			// type is never assigned before this check, so the lookup below is skipped and the
-			// async flag stays false.
+			// without a script manager type (GetScriptManagerType finds none) the lookup below is
+			// skipped and the async flag stays false.
 			if( type != null )
 			{
 				MethodInfo info = type.GetMethod( "GetCurrent" );
