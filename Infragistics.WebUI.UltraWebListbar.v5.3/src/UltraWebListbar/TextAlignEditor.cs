@@ -23,7 +23,8 @@ namespace Infragistics.WebUI.UltraWebListbar
 				{
 					ListBox listBox = CreateListBox(context, value);
 					edSvc.DropDownControl(listBox);
-					value = listBox.SelectedItem;//value contains the selected string
+					if (listBox.SelectedItem != null)
+						value = listBox.SelectedItem;//value contains the selected string
 				}
 			}
 			return value;
