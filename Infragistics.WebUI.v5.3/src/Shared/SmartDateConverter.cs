@@ -135,7 +135,7 @@ namespace Infragistics.WebUI.Shared
 					   str.IndexOf('.') >= 0 ); 
 
 			// A colon anywhere but the first character, or a short string with no date separator,
-			// takes the time path; anything else with a dash, slash or dot goes to the dash split
+			// takes the time path; anything else with a dash, slash or dot goes to the split
 			// below.
 			if ( str.IndexOf(':') > 0 || ( str.Length < 6 && !v ) ) //if time format
 			{
@@ -210,7 +210,7 @@ namespace Infragistics.WebUI.Shared
 			{//due to operator index_out_of_bounds, make split-operation
 				// Splitting avoids indexing past the end: missing parts keep their defaults and
 				// non-numeric parts are skipped, so "2005-3" gives 2005-3-1 00:00:00.
-				string[] list = str.Split('-');
+				string[] list = str.Split('-', '/', '.');
 				for(int i=0;i<6;i++)
 				{
 					if( list.Length > i )
