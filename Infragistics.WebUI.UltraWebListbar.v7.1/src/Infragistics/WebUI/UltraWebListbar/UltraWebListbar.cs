@@ -551,7 +551,7 @@ namespace Infragistics.WebUI.UltraWebListbar
 
 			if ( !IsIE && group.AccessKey.Length == 1 )
 			{
-				w("<a accesskey=\"");w(group.AccessKey.ToUpper(CultureInfo.InvariantCulture));w("\"");
+				w("<a accesskey=\"");w(group.AccessKey.ToUpper(CultureInfo.InvariantCulture));w("\">");
 			}
 
 			wl();
