@@ -220,7 +220,7 @@ Public Class ServiceTests
         config.Save(Path.Combine(site, "web.config"))
         HttpContext.Current = New HttpContext(New PageRequest(site))
         Dim proxy As Object = GetType(ShipperServiceAccess).GetMethod("GetProxy", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-        Assert.Equal("http://127.0.0.1:8080/bvc5/shipperservice1.asmx", CType(proxy, System.Web.Services.Protocols.SoapHttpClientProtocol).Url)
+        Assert.Equal("http://127.0.0.1:8080/bvc5/shipperservice1.asmx", CType(proxy, SoapHttpClientProtocol).Url)
     End Sub
 
     <Fact>

@@ -247,7 +247,7 @@ Partial Public Class StoreAdapterTests
     End Sub
 
     <Fact>
-    Public Sub StoreFront7ShipFromOfAStoreNamedWithAnApostropheIsLookedUp()
+    Public Sub StoreFront7ShipmentOfAStoreNamedWithAnApostropheGetsThroughTheShipFromLookup()
         Dim data As New Svc.ShipperDataset()
         Dim shipment As Svc.ShipperDataset.ShipmentsRow = data.Shipments.NewShipmentsRow()
         shipment.StoreName = "Bob's Shop"
