@@ -231,7 +231,7 @@ Public Class StoreTree
 
     Private Sub Tree_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Tree.DragDrop
         Dim pos As Drawing.Point = Tree.PointToClient(New Drawing.Point(e.X, e.Y))
-        Dim Node As StoreTreeNode = CType(Tree.GetNodeFromPoint(pos), StoreTreeNode)
+        Dim Node As StoreTreeNode = StoreNodeAt(pos)
         If Node Is Nothing Then
             e.Effect = DragDropEffects.None
         ElseIf Node.Level < 2 Then

@@ -390,6 +390,14 @@ Public Class DesktopJobs
         Pump(Function() Highlighted().Equals(_window.Subject.CurrentShipmentKeys))
         Assert.Equal(1, Highlighted().Count)
         Assert.True(Highlighted().Equals(_window.Subject.CurrentShipmentKeys))
+        ' a drop on the All Stores node moves nothing
+        Dim tree As UltraTree = _window.StorePane1.StoreTree1.Tree
+        Dim allStores As Drawing.Rectangle = CType(tree, TreeView).Nodes(0).Bounds
+        Dim at As Drawing.Point = tree.PointToScreen(New Drawing.Point(allStores.X + 2, allStores.Y + 2))
+        Dim drop As New DragEventArgs(Nothing, 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.Move)
+        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, New Object() {drop})
+        Assert.Equal(DragDropEffects.None, drop.Effect)
+        Assert.Equal(1, CountInFedExInbox())
         GaldeVan.Shipper.CarrierAccess.Wrapper.Carrier(FedEx).RemoveShipments(Store)
         Close()
     End Sub
