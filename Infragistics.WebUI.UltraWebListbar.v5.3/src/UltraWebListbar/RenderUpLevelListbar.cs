@@ -91,7 +91,7 @@ namespace Infragistics.WebUI.UltraWebListbar
 
 			w("new iglbar_ListbarGroup(");
 			w("\"" + LBarID + "_" + g.ID + "\",");
-			w("\"" + g.Text + "\",");
+			w("\"" + g.Text.Replace("\\", "\\\\").Replace("\"", "&quot;") + "\",");
 			w("\"" + g.Key + "\",");
 			w((g.Enabled?"true":"false") + ",");
 			w("\"" + ResolveGroupStyleClassName(g) + "\",");
@@ -129,7 +129,7 @@ namespace Infragistics.WebUI.UltraWebListbar
 			string targ = item.TargetFrame;
 			w("new iglbar_Item(");
 			w("\"" + LBarID + "_" + item.ownerItems.ownerGroup.ownerGroups.index(item.ownerItems.ownerGroup) + "_" + item.ID + "\","); 
-			w("\"" + item.Text + "\",");
+			w("\"" + item.Text.Replace("\\", "\\\\").Replace("\"", "&quot;") + "\",");
 			w("\"" + item.Key + "\",");
 			w("\"" + ResolveItemStyleClassName(item.ownerItems.ownerGroup.ownerGroups.index(item.ownerItems.ownerGroup), item.ownerItems.index(item), StyleType.Default) +"\",");
 			w("\"" + ResolveItemStyleClassName(item.ownerItems.ownerGroup.ownerGroups.index(item.ownerItems.ownerGroup), item.ownerItems.index(item), StyleType.Hover) + "\",");

@@ -119,7 +119,7 @@ namespace Infragistics.WebUI.UltraWebListbar
 
 			str += "new iglbar_ListbarGroup(";
 			str += "\"" + LBarID + "_" + g.ID + "\",";
-			str += "\"" + g.Text.Replace("\"","&quot;") + "\",";
+			str += "\"" + g.Text.Replace("\\","\\\\").Replace("\"","&quot;") + "\",";
 			str += "\"" + g.Key + "\",";
 			str += (g.Enabled?"true":"false") + ",";
 			str += "\"" + ResolveGroupStyleClassName(g) + "\",";
@@ -166,7 +166,7 @@ namespace Infragistics.WebUI.UltraWebListbar
 
 			str += "new iglbar_Item(";
 			str += "\"" + LBarID + "_" + item.ownerItems.ownerGroup.ownerGroups.index(item.ownerItems.ownerGroup) + "_" + item.ID + "\",";
-			str += "\"" + item.Text.Replace("\"","&quot;") + "\",";
+			str += "\"" + item.Text.Replace("\\","\\\\").Replace("\"","&quot;") + "\",";
 			str += "\"" + item.Key + "\",";
 			str += "\"" + this.ResolveItemStyleClassName(item.ownerItems.ownerGroup.ownerGroups.index(item.ownerItems.ownerGroup),item.ownerItems.index(item),StyleType.Default) + "\",";
 			str += "\"" + this.ResolveItemStyleClassName(item.ownerItems.ownerGroup.ownerGroups.index(item.ownerItems.ownerGroup),item.ownerItems.index(item),StyleType.Hover) + "\",";
