@@ -185,14 +185,15 @@ namespace Infragistics.WebUI.Util.Serialization
 
 		/// <summary>
 		/// Builds the header written as an XML comment, for example &lt;PresetInfo PresetName="a"
-		/// PresetType="All" /&gt;. Names and descriptions are inserted without escaping.
+		/// PresetType="All" /&gt;. Names and descriptions are escaped for an attribute, with each dash as
+		/// &amp;#45; so that no "--" ends the comment; the reader decodes both.
 		/// </summary>
 		private string GetPresetHeader(string name, string desc, PresetType presetType)
 		{
 			return String.Format("<{0} {1} {2} {3} />",
 				"PresetInfo",
-				(name != null && name.Length > 0 ) ? String.Format("PresetName=\"{0}\"", name) : string.Empty,
-				(desc != null && desc.Length > 0 ) ? String.Format("PresetDescription=\"{0}\"", desc) : string.Empty,
+				(name != null && name.Length > 0 ) ? String.Format("PresetName=\"{0}\"", SecurityElement.Escape(name).Replace("-", "&#45;")) : string.Empty,
+				(desc != null && desc.Length > 0 ) ? String.Format("PresetDescription=\"{0}\"", SecurityElement.Escape(desc).Replace("-", "&#45;")) : string.Empty,
 				String.Format("PresetType=\"{0}\"", Enum.GetName(typeof(PresetType), presetType)));
 		}
 
